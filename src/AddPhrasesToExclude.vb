@@ -1,0 +1,14 @@
+Public Class AddPhrasesToExclude
+    '''''''''
+    'Constructor
+    '''''''''''
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+End Class
