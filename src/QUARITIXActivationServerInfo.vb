@@ -46,7 +46,7 @@ Public Class QUARITIXActivationServerInfo
             arrayActivationServerAddress.SetValue(DefaultActivationServer, 3)
 
         Catch
-            Return Nothing
+            Return arrayActivationServerAddress
         End Try
         Return arrayActivationServerAddress
     End Function

@@ -167,7 +167,7 @@ Public Class dlgSettings
             ' converted through its string form before parsing.
             Me.mySetting.MaxThreads = Integer.Parse(spinEditMaxThreads.EditValue.ToString)
             Me.mySetting.MaxinumURLToFound = Integer.Parse(spinEditMaximunURLs.EditValue.ToString)
-            txtSearchDuration.Text = Me.mySetting.MaximunMinutes.ToString
+            Me.mySetting.MaximunMinutes = Integer.Parse(txtSearchDuration.Text)
 
             Me.mySetting.EnableWebPageVisitCustomDelayInSec = checkEditEnablWebPageVisitDelay.Checked
             ' Unlike the timeout and port, this text is parsed even when it is blank. A blank

@@ -105,6 +105,7 @@ Partial Public Class frmMain
         procount = 0
         processedURLs = 0
         maximunSetExtractionReached = False
+        foundEmail = New List(Of String)
 
 
         LoadSettings()
@@ -301,7 +302,7 @@ Partial Public Class frmMain
                             ' on its own and the batch is cleared right after, so the key is
                             ' always 0.
                             searchresultlink = "http://search.yahoo.com/search?p="
-                            keyword = GenerateSearchQuery(line)
+                            keyword = GenerateSearchQuery(line.Replace(vbCr, "").Replace(vbLf, ""))
                             searchresultlink += keyword
                             searchresultlink += "&b=" & startindex
 
@@ -638,9 +639,9 @@ Partial Public Class frmMain
 
                             searchresultlink += keyword
 
-                            ' String.Format puts the line as read into {0}. This replaces the
+                            ' String.Format puts the encoded keyword into {0}. This replaces the
                             ' string built from keyword on the lines just above.
-                            searchresultlink = String.Format(searchQueryUndercode, line, startindex)
+                            searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
 
                             If String.IsNullOrEmpty(searchresultlink) Then
                                 searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -743,7 +744,7 @@ Partial Public Class frmMain
 
                             searchresultlink += keyword
 
-                            searchresultlink = String.Format(searchQueryUndercode, line, startindex)
+                            searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
 
                             If String.IsNullOrEmpty(searchresultlink) Then
                                 searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -1040,7 +1041,7 @@ Partial Public Class frmMain
                 Else
                     webReq.Credentials = CredentialCache.DefaultCredentials
                 End If
-                webReq.Proxy = New WebProxy(mySetting.ProxyServerName, mySetting.ProxyServerPort)
+                webReq.Proxy = New WebProxy(mySetting.ProxyServerName, mySetting.ProxyServerPort) With {.Credentials = webReq.Credentials}
             Else
                 webReq.Credentials = CredentialCache.DefaultCredentials
             End If

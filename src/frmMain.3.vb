@@ -21,9 +21,6 @@ Partial Public Class frmMain
 
     Private jobTimeOut As Boolean
 
-    'Is It Dirty
-    Private Property IfDirty As Boolean
-
     Private totalJobToDo As Integer
 
     'to determine if job is pause

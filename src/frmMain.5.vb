@@ -496,6 +496,7 @@ Partial Public Class frmMain
 
         System.Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo(UILanguage)
         culture = CultureInfo.CurrentUICulture
+        Properties.Resources.Culture = culture
 
         SetMessage()
 
@@ -532,7 +533,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub iToolLanguageChinese_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs)
         Application.DoEvents()
-        ApplyUISelectedLanguage("ch")
+        ApplyUISelectedLanguage("zh-CN")
 
         iToolLanguageChinese.Checked = True
         iToolLanguageDeutsch.Checked = False

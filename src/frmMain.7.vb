@@ -120,7 +120,19 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub backgroundWorkerSearchAndReplace_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
-
+        Dim worker As BackgroundWorker = DirectCast(sender, BackgroundWorker)
+        Dim theGroup As String = If(iBatchGroupName.EditValue Is Nothing, "", iBatchGroupName.EditValue.ToString)
+        Dim rows As Integer()
+        If CBool(e.Argument) Then
+            rows = CType(gridControlEmailList.Invoke(New Func(Of Integer())(AddressOf gridViewEmailList.GetSelectedRows)), Integer())
+        Else
+            rows = Enumerable.Range(0, gridViewEmailList.RowCount).ToArray
+        End If
+        For i As Integer = 0 To rows.Length - 1
+            If CancelJob Then e.Cancel = True : Exit Sub
+            SearcAndReplace(colColumnGroup.FieldName, theGroup, rows(i), CInt((i + 1) * 100 / rows.Length))
+            worker.ReportProgress(CInt((i + 1) * 100 / rows.Length))
+        Next
     End Sub
 
     ''' <summary>
@@ -753,11 +765,16 @@ Partial Public Class frmMain
         Dim ofile As New OpenFileDialog
         ofile.Multiselect = True
 
-        ofile.ShowDialog()
+        If ofile.ShowDialog() <> DialogResult.OK Then Exit Sub
+        For Each fileName As String In ofile.FileNames
+            AddURLList(IO.File.ReadAllText(fileName))
+        Next
 
     End Sub
     Private Sub AddURLList(ByRef URLList As String)
-
+        For Each line As String In URLList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+            If line.Trim <> "" Then memoEditURLList.Text &= If(memoEditURLList.Text.Trim = "", "", Environment.NewLine) & line.Trim
+        Next
     End Sub
 
     ''' <summary>

@@ -99,7 +99,6 @@ Partial Public Class frmMain
     Private panelControl1 As DevExpress.XtraEditors.PanelControl
 
     Private fileTitle As String
-    Private Property IfDirty() As Boolean
     ''' <summary>
     ''' Used as a format string by StartJob with the extracted-contact count as argument {0}.
     ''' </summary>

@@ -1,0 +1,27 @@
+''' <summary>
+''' One found address of a profile. The constructor takes the grid columns that SaveFilePart2 reads
+''' (0, 4, 1, 5, 3 and 7 of EmailAddressTable) in the order of its parameters.
+''' </summary>
+Public Class Address
+
+    Public Property EmailAddress As String = ""
+    Public Property URLSourceForMailingList As String = ""
+    Public Property URLSourcePageTitle As String = ""
+    Public Property URLSourceGroupClassification As String = ""
+    Public Property URLSourceDateAdd As String = ""
+    Public Property URLSourcePhone As String = ""
+
+    ''' <summary>Needed by XmlSerializer.</summary>
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal name As String, ByVal state As String, ByVal street As String, ByVal postalCode As String, ByVal country As String, ByVal email As String)
+        EmailAddress = name
+        URLSourceForMailingList = state
+        URLSourcePageTitle = street
+        URLSourceGroupClassification = postalCode
+        URLSourceDateAdd = country
+        URLSourcePhone = email
+    End Sub
+
+End Class

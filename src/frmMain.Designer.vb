@@ -1,0 +1,1003 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.barManager1 = New DevExpress.XtraBars.BarManager(Me.components)
+        Me.barMainMenu = New DevExpress.XtraBars.Bar
+        Me.barTools = New DevExpress.XtraBars.Bar
+        Me.barStatus = New DevExpress.XtraBars.Bar
+        Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlRight = New DevExpress.XtraBars.BarDockControl
+        Me.repositoryItemMarqueeProgressBar1 = New DevExpress.XtraEditors.Repository.RepositoryItemMarqueeProgressBar
+        Me.repositoryItemProgressBar1 = New DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+        Me.repositoryItemTextEditGroup = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+        Me.iFileMenu = New DevExpress.XtraBars.BarSubItem
+        Me.iSearchMenu = New DevExpress.XtraBars.BarSubItem
+        Me.iToolsMenu = New DevExpress.XtraBars.BarSubItem
+        Me.iToolbarSaveResults = New DevExpress.XtraBars.BarSubItem
+        Me.iHelpMenu = New DevExpress.XtraBars.BarSubItem
+        Me.iToolsLanguageMenu = New DevExpress.XtraBars.BarSubItem
+        Me.iFileRecentFiles = New DevExpress.XtraBars.BarSubItem
+        Me.iFileNew = New DevExpress.XtraBars.BarButtonItem
+        Me.iOpenFile = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveProfile = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iSaveProfileAs = New DevExpress.XtraBars.BarButtonItem
+        Me.iFileImportURL = New DevExpress.XtraBars.BarButtonItem
+        Me.liMostRecentFiles = New DevExpress.XtraBars.BarListItem
+        Me.iFileExit = New DevExpress.XtraBars.BarButtonItem
+        Me.iExtractURLsFromWebSite = New DevExpress.XtraBars.BarButtonItem
+        Me.iSearchSettings = New DevExpress.XtraBars.BarButtonItem
+        Me.iUndo = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolEmailSelectAll = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolsInverseSelection = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolsSelectDuplicates = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolsDeleteSelected = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolsClearEmailList = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolsEnableTAbleEditing = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolFilterEditor = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolColumnChooser = New DevExpress.XtraBars.BarButtonItem
+        Me.iBatchGroupName = New DevExpress.XtraBars.BarEditItem
+        Me.iToolAddGroupBatch = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iToolAddGroupBatchSelected = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolExtractEmailsFromFile = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolExtractEmailsFromDirectories = New DevExpress.XtraBars.BarButtonItem
+        Me.iToolLanguageEnglish = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguageFrench = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguageSpanish = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguageDeutsch = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguageMagyar = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguagePolski = New DevExpress.XtraBars.BarCheckItem
+        Me.iToolLanguageChinese = New DevExpress.XtraBars.BarCheckItem
+        Me.iSaveAllAddressCSV = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveSelectedAddressCSV = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveXML = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveHTML = New DevExpress.XtraBars.BarButtonItem
+        Me.uSavePDF = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveRTF = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveXLS = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveEmailAddreOnlyAll = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveEmailAddreOnlySelected = New DevExpress.XtraBars.BarButtonItem
+        Me.iSaveEmailAddreOnlyChecked = New DevExpress.XtraBars.BarButtonItem
+        Me.iHelpTopics = New DevExpress.XtraBars.BarButtonItem
+        Me.iHelpSupportRequest = New DevExpress.XtraBars.BarButtonItem
+        Me.iHelpProductHomePage = New DevExpress.XtraBars.BarButtonItem
+        Me.iHelpBuyNow = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iHelpRegister = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iHelpTransferLicense = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iHelpAboutUs = New DevExpress.XtraBars.BarButtonItem
+        Me.btnstart = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.btnPause = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.btnstop = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.ibtnImportCancel = New DevExpress.XtraBars.BarLargeButtonItem
+        Me.iStatusTotalURL = New DevExpress.XtraBars.BarStaticItem
+        Me.iStatusTotalURLDone = New DevExpress.XtraBars.BarStaticItem
+        Me.iStatusTotalExtractedEmail = New DevExpress.XtraBars.BarStaticItem
+        Me.pbar = New DevExpress.XtraBars.BarEditItem
+        Me.iStatusProgressBar = New DevExpress.XtraBars.BarEditItem
+        Me.popupMenu1 = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.xtraTabControlSearchOption = New DevExpress.XtraTab.XtraTabControl
+        Me.xtraTabPageSearchEngine = New DevExpress.XtraTab.XtraTabPage
+        Me.label1 = New System.Windows.Forms.Label
+        Me.label2 = New System.Windows.Forms.Label
+        Me.label3 = New System.Windows.Forms.Label
+        Me.label4 = New System.Windows.Forms.Label
+        Me.label5 = New System.Windows.Forms.Label
+        Me.label6 = New System.Windows.Forms.Label
+        Me.label7 = New System.Windows.Forms.Label
+        Me.label8 = New System.Windows.Forms.Label
+        Me.txtkeyword = New DevExpress.XtraEditors.TextEdit
+        Me.txtKeywordWithAtLeast = New DevExpress.XtraEditors.TextEdit
+        Me.txtKeywordExactPhrase = New DevExpress.XtraEditors.TextEdit
+        Me.txtKeywordWithoutWords = New DevExpress.XtraEditors.TextEdit
+        Me.SearchEngineList = New DevExpress.XtraEditors.ImageComboBoxEdit
+        Me.comboBoxEditLanguageList = New DevExpress.XtraEditors.ComboBoxEdit
+        Me.comboBoxEditCountryListForGoogle = New DevExpress.XtraEditors.ComboBoxEdit
+        Me.cmbmaxnooflinks = New DevExpress.XtraEditors.SpinEdit
+        Me.checkEditSearchUsingKeywordList = New DevExpress.XtraEditors.CheckEdit
+        Me.memoKeywordList = New DevExpress.XtraEditors.MemoEdit
+        Me.checkEditSearchEngineFollowFoundURLs = New DevExpress.XtraEditors.CheckEdit
+        Me.hyperLinkEditKeywordIdeas = New DevExpress.XtraEditors.HyperLinkEdit
+        Me.xtraTabPageStartURL = New DevExpress.XtraTab.XtraTabPage
+        Me.radioGroupSearchOptions = New DevExpress.XtraEditors.RadioGroup
+        Me.label9 = New System.Windows.Forms.Label
+        Me.cbStartURLSpecificPage = New DevExpress.XtraEditors.ComboBoxEdit
+        Me.label10 = New System.Windows.Forms.Label
+        Me.memoEditURLList = New DevExpress.XtraEditors.MemoEdit
+        Me.checkEditFollowFoundURLsSpecificPage = New DevExpress.XtraEditors.CheckEdit
+        Me.checkEditPhone2 = New DevExpress.XtraEditors.CheckEdit
+        Me.label11 = New System.Windows.Forms.Label
+        Me.comboBoxEditMaxURLStart = New DevExpress.XtraEditors.SpinEdit
+        Me.radioGroupUrlType = New DevExpress.XtraEditors.RadioGroup
+        Me.label12 = New System.Windows.Forms.Label
+        Me.txtFirstNumber = New DevExpress.XtraEditors.TextEdit
+        Me.label13 = New System.Windows.Forms.Label
+        Me.txtTotalPages = New DevExpress.XtraEditors.TextEdit
+        Me.label14 = New System.Windows.Forms.Label
+        Me.txtStepSize = New DevExpress.XtraEditors.TextEdit
+        Me.label15 = New System.Windows.Forms.Label
+        Me.cbLeadingZeros = New DevExpress.XtraEditors.ImageComboBoxEdit
+        Me.label16 = New System.Windows.Forms.Label
+        Me.textEdit1 = New DevExpress.XtraEditors.TextEdit
+        Me.splitContainerControl1 = New DevExpress.XtraEditors.SplitContainerControl
+        Me.gridControlEmailList = New DevExpress.XtraGrid.GridControl
+        Me.dataSetEmailList = New System.Data.DataSet
+        Me.dataTableEmailAddress = New System.Data.DataTable
+        Me.dataColumn1 = New System.Data.DataColumn
+        Me.dataColumn2 = New System.Data.DataColumn
+        Me.dataColumn3 = New System.Data.DataColumn
+        Me.dataColumn4 = New System.Data.DataColumn
+        Me.dataColumn5 = New System.Data.DataColumn
+        Me.dataColumn6 = New System.Data.DataColumn
+        Me.dataColumn7 = New System.Data.DataColumn
+        Me.dataColumn8 = New System.Data.DataColumn
+        Me.gridViewEmailList = New DevExpress.XtraGrid.Views.Grid.GridView
+        Me.colColumnEmailAddress = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnURL = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnPageTitle = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnDateAdded = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnSource = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnGroup = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnReference = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.colColumnPhone = New DevExpress.XtraGrid.Columns.GridColumn
+        Me.groupControl1 = New DevExpress.XtraEditors.GroupControl
+        Me.imageListBoxControlLog = New DevExpress.XtraEditors.ImageListBoxControl
+        Me.panelControl1 = New DevExpress.XtraEditors.PanelControl
+        Me.pictureBox1 = New System.Windows.Forms.PictureBox
+        Me.lblScanning = New System.Windows.Forms.Label
+        Me.timerAutoSave = New System.Windows.Forms.Timer(Me.components)
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
+        Me.webBrowser1 = New System.Windows.Forms.WebBrowser
+        CType(Me.barManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.xtraTabControlSearchOption, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.xtraTabControlSearchOption.SuspendLayout()
+        Me.xtraTabPageSearchEngine.SuspendLayout()
+        Me.xtraTabPageStartURL.SuspendLayout()
+        Me.splitContainerControl1.SuspendLayout()
+        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dataSetEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dataTableEmailAddress, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.gridViewEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.groupControl1.SuspendLayout()
+        Me.panelControl1.SuspendLayout()
+        CType(Me.pictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'barManager1
+        '
+        Me.barManager1.Bars.AddRange(New DevExpress.XtraBars.Bar() {Me.barMainMenu, Me.barTools, Me.barStatus})
+        Me.barManager1.DockControls.Add(Me.barDockControlTop)
+        Me.barManager1.DockControls.Add(Me.barDockControlBottom)
+        Me.barManager1.DockControls.Add(Me.barDockControlLeft)
+        Me.barManager1.DockControls.Add(Me.barDockControlRight)
+        Me.barManager1.Form = Me
+        Me.barManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.iFileMenu, Me.iSearchMenu, Me.iToolsMenu, Me.iToolbarSaveResults, Me.iHelpMenu, Me.iToolsLanguageMenu, Me.iFileRecentFiles, Me.iFileNew, Me.iOpenFile, Me.iSaveProfile, Me.iSaveProfileAs, Me.iFileImportURL, Me.liMostRecentFiles, Me.iFileExit, Me.iExtractURLsFromWebSite, Me.iSearchSettings, Me.iUndo, Me.iToolEmailSelectAll, Me.iToolsInverseSelection, Me.iToolsSelectDuplicates, Me.iToolsDeleteSelected, Me.iToolsClearEmailList, Me.iToolsEnableTAbleEditing, Me.iToolFilterEditor, Me.iToolColumnChooser, Me.iBatchGroupName, Me.iToolAddGroupBatch, Me.iToolAddGroupBatchSelected, Me.iToolExtractEmailsFromFile, Me.iToolExtractEmailsFromDirectories, Me.iToolLanguageEnglish, Me.iToolLanguageFrench, Me.iToolLanguageSpanish, Me.iToolLanguageDeutsch, Me.iToolLanguageMagyar, Me.iToolLanguagePolski, Me.iToolLanguageChinese, Me.iSaveAllAddressCSV, Me.iSaveSelectedAddressCSV, Me.iSaveXML, Me.iSaveHTML, Me.uSavePDF, Me.iSaveRTF, Me.iSaveXLS, Me.iSaveEmailAddreOnlyAll, Me.iSaveEmailAddreOnlySelected, Me.iSaveEmailAddreOnlyChecked, Me.iHelpTopics, Me.iHelpSupportRequest, Me.iHelpProductHomePage, Me.iHelpBuyNow, Me.iHelpRegister, Me.iHelpTransferLicense, Me.iHelpAboutUs, Me.btnstart, Me.btnPause, Me.btnstop, Me.ibtnImportCancel, Me.iStatusTotalURL, Me.iStatusTotalURLDone, Me.iStatusTotalExtractedEmail, Me.pbar, Me.iStatusProgressBar})
+        Me.barManager1.MainMenu = Me.barMainMenu
+        Me.barManager1.MaxItemId = 63
+        Me.barManager1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.repositoryItemMarqueeProgressBar1, Me.repositoryItemProgressBar1, Me.repositoryItemTextEditGroup})
+        Me.barManager1.StatusBar = Me.barStatus
+        AddHandler Me.barManager1.QueryShowPopupMenu, AddressOf Me.barManager1_QueryShowPopupMenu
+        '
+        'barMainMenu
+        '
+        Me.barMainMenu.BarName = "Main menu"
+        Me.barMainMenu.DockCol = 0
+        Me.barMainMenu.DockRow = 0
+        Me.barMainMenu.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
+        Me.barMainMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iFileMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iSearchMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolbarSaveResults), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpMenu)})
+        Me.barMainMenu.OptionsBar.MultiLine = True
+        Me.barMainMenu.OptionsBar.UseWholeRow = True
+        Me.barMainMenu.Text = "Main menu"
+        '
+        'barTools
+        '
+        Me.barTools.BarName = "Tools"
+        Me.barTools.DockCol = 0
+        Me.barTools.DockRow = 1
+        Me.barTools.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
+        Me.barTools.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.btnstart), New DevExpress.XtraBars.LinkPersistInfo(Me.btnPause), New DevExpress.XtraBars.LinkPersistInfo(Me.btnstop), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.ibtnImportCancel, True)})
+        Me.barTools.Text = "Tools"
+        '
+        'barStatus
+        '
+        Me.barStatus.BarName = "Status bar"
+        Me.barStatus.CanDockStyle = DevExpress.XtraBars.BarCanDockStyle.Bottom
+        Me.barStatus.DockCol = 0
+        Me.barStatus.DockRow = 0
+        Me.barStatus.DockStyle = DevExpress.XtraBars.BarDockStyle.Bottom
+        Me.barStatus.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iStatusTotalURL), New DevExpress.XtraBars.LinkPersistInfo(Me.iStatusTotalURLDone, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iStatusTotalExtractedEmail, True), New DevExpress.XtraBars.LinkPersistInfo(Me.pbar, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iStatusProgressBar)})
+        Me.barStatus.OptionsBar.AllowQuickCustomization = False
+        Me.barStatus.OptionsBar.DrawDragBorder = False
+        Me.barStatus.OptionsBar.UseWholeRow = True
+        Me.barStatus.Text = "Status bar"
+        '
+        'barDockControlTop
+        '
+        Me.barDockControlTop.CausesValidation = False
+        Me.barDockControlTop.Dock = System.Windows.Forms.DockStyle.Top
+        Me.barDockControlTop.Location = New System.Drawing.Point(0, 0)
+        Me.barDockControlTop.Size = New System.Drawing.Size(900, 52)
+        '
+        'barDockControlBottom
+        '
+        Me.barDockControlBottom.CausesValidation = False
+        Me.barDockControlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.barDockControlBottom.Location = New System.Drawing.Point(0, 636)
+        Me.barDockControlBottom.Size = New System.Drawing.Size(900, 24)
+        '
+        'barDockControlLeft
+        '
+        Me.barDockControlLeft.CausesValidation = False
+        Me.barDockControlLeft.Dock = System.Windows.Forms.DockStyle.Left
+        Me.barDockControlLeft.Location = New System.Drawing.Point(0, 52)
+        Me.barDockControlLeft.Size = New System.Drawing.Size(0, 584)
+        '
+        'barDockControlRight
+        '
+        Me.barDockControlRight.CausesValidation = False
+        Me.barDockControlRight.Dock = System.Windows.Forms.DockStyle.Right
+        Me.barDockControlRight.Location = New System.Drawing.Point(900, 52)
+        Me.barDockControlRight.Size = New System.Drawing.Size(0, 584)
+
+        '
+        'repositoryItemMarqueeProgressBar1
+        '
+        Me.repositoryItemMarqueeProgressBar1.Name = "repositoryItemMarqueeProgressBar1"
+        '
+        'repositoryItemProgressBar1
+        '
+        Me.repositoryItemProgressBar1.Name = "repositoryItemProgressBar1"
+        '
+        'repositoryItemTextEditGroup
+        '
+        Me.repositoryItemTextEditGroup.AutoHeight = False
+        Me.repositoryItemTextEditGroup.Name = "repositoryItemTextEditGroup"
+        '
+        'popupMenu1
+        '
+        Me.popupMenu1.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iToolEmailSelectAll), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsInverseSelection), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsSelectDuplicates, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsDeleteSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iBatchGroupName, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveSelectedAddressCSV, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlySelected)})
+        Me.popupMenu1.Manager = Me.barManager1
+        Me.popupMenu1.Name = "popupMenu1"
+        AddHandler Me.popupMenu1.BeforePopup, AddressOf Me.popupMenu1_BeforePopup
+        '
+        'xtraTabControlSearchOption
+        '
+        Me.xtraTabControlSearchOption.Dock = System.Windows.Forms.DockStyle.Top
+        Me.xtraTabControlSearchOption.Location = New System.Drawing.Point(0, 52)
+        Me.xtraTabControlSearchOption.Name = "xtraTabControlSearchOption"
+        Me.xtraTabControlSearchOption.SelectedTabPage = Me.xtraTabPageSearchEngine
+        Me.xtraTabControlSearchOption.Size = New System.Drawing.Size(900, 240)
+        Me.xtraTabControlSearchOption.TabIndex = 0
+        Me.xtraTabControlSearchOption.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.xtraTabPageSearchEngine, Me.xtraTabPageStartURL})
+        '
+        'xtraTabPageSearchEngine
+        '
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label1)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.txtkeyword)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label2)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.txtKeywordWithAtLeast)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label3)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.txtKeywordExactPhrase)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label4)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.txtKeywordWithoutWords)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label5)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.SearchEngineList)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label6)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.comboBoxEditLanguageList)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label7)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.comboBoxEditCountryListForGoogle)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.label8)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.cmbmaxnooflinks)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.checkEditSearchUsingKeywordList)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.memoKeywordList)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.checkEditSearchEngineFollowFoundURLs)
+        Me.xtraTabPageSearchEngine.Controls.Add(Me.hyperLinkEditKeywordIdeas)
+        Me.xtraTabPageSearchEngine.Name = "xtraTabPageSearchEngine"
+        Me.xtraTabPageSearchEngine.Size = New System.Drawing.Size(893, 211)
+        Me.xtraTabPageSearchEngine.Text = "Search engine"
+        '
+        'label1
+        '
+        Me.label1.AutoSize = True
+        Me.label1.Location = New System.Drawing.Point(10, 13)
+        Me.label1.Name = "label1"
+        Me.label1.Text = "Keyword:"
+        '
+        'txtkeyword
+        '
+        Me.txtkeyword.Location = New System.Drawing.Point(160, 10)
+        Me.txtkeyword.Name = "txtkeyword"
+        Me.txtkeyword.Size = New System.Drawing.Size(270, 20)
+        Me.txtkeyword.TabIndex = 0
+        AddHandler Me.txtkeyword.KeyDown, AddressOf Me.txtkeyword_KeyDown
+        '
+        'label2
+        '
+        Me.label2.AutoSize = True
+        Me.label2.Location = New System.Drawing.Point(10, 41)
+        Me.label2.Name = "label2"
+        Me.label2.Text = "At least one of the words:"
+        '
+        'txtKeywordWithAtLeast
+        '
+        Me.txtKeywordWithAtLeast.Location = New System.Drawing.Point(160, 38)
+        Me.txtKeywordWithAtLeast.Name = "txtKeywordWithAtLeast"
+        Me.txtKeywordWithAtLeast.Size = New System.Drawing.Size(270, 20)
+        Me.txtKeywordWithAtLeast.TabIndex = 1
+        '
+        'label3
+        '
+        Me.label3.AutoSize = True
+        Me.label3.Location = New System.Drawing.Point(10, 69)
+        Me.label3.Name = "label3"
+        Me.label3.Text = "The exact phrase:"
+        '
+        'txtKeywordExactPhrase
+        '
+        Me.txtKeywordExactPhrase.Location = New System.Drawing.Point(160, 66)
+        Me.txtKeywordExactPhrase.Name = "txtKeywordExactPhrase"
+        Me.txtKeywordExactPhrase.Size = New System.Drawing.Size(270, 20)
+        Me.txtKeywordExactPhrase.TabIndex = 2
+        '
+        'label4
+        '
+        Me.label4.AutoSize = True
+        Me.label4.Location = New System.Drawing.Point(10, 97)
+        Me.label4.Name = "label4"
+        Me.label4.Text = "Without the words:"
+        '
+        'txtKeywordWithoutWords
+        '
+        Me.txtKeywordWithoutWords.Location = New System.Drawing.Point(160, 94)
+        Me.txtKeywordWithoutWords.Name = "txtKeywordWithoutWords"
+        Me.txtKeywordWithoutWords.Size = New System.Drawing.Size(270, 20)
+        Me.txtKeywordWithoutWords.TabIndex = 3
+        '
+        'label5
+        '
+        Me.label5.AutoSize = True
+        Me.label5.Location = New System.Drawing.Point(460, 13)
+        Me.label5.Name = "label5"
+        Me.label5.Text = "Search engine:"
+        '
+        'SearchEngineList
+        '
+        Me.SearchEngineList.Location = New System.Drawing.Point(570, 10)
+        Me.SearchEngineList.Name = "SearchEngineList"
+        Me.SearchEngineList.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.SearchEngineList.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Google", 0, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Yahoo", 1, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Bing", 2, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Altavista", 3, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Ask", 4, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Baidu", 5, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Dmoz", 6, -1)})
+        Me.SearchEngineList.Size = New System.Drawing.Size(200, 20)
+        Me.SearchEngineList.TabIndex = 4
+        AddHandler Me.SearchEngineList.SelectedIndexChanged, AddressOf Me.SearchEngineList_SelectedIndexChanged
+        '
+        'label6
+        '
+        Me.label6.AutoSize = True
+        Me.label6.Location = New System.Drawing.Point(460, 41)
+        Me.label6.Name = "label6"
+        Me.label6.Text = "Language:"
+        '
+        'comboBoxEditLanguageList
+        '
+        Me.comboBoxEditLanguageList.Location = New System.Drawing.Point(570, 38)
+        Me.comboBoxEditLanguageList.Name = "comboBoxEditLanguageList"
+        Me.comboBoxEditLanguageList.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.comboBoxEditLanguageList.Properties.Items.AddRange(New Object() {"English", "French", "German", "Italian", "Spanish"})
+        Me.comboBoxEditLanguageList.Size = New System.Drawing.Size(200, 20)
+        Me.comboBoxEditLanguageList.TabIndex = 5
+        '
+        'label7
+        '
+        Me.label7.AutoSize = True
+        Me.label7.Location = New System.Drawing.Point(460, 69)
+        Me.label7.Name = "label7"
+        Me.label7.Text = "Google country:"
+        '
+        'comboBoxEditCountryListForGoogle
+        '
+        Me.comboBoxEditCountryListForGoogle.Location = New System.Drawing.Point(570, 66)
+        Me.comboBoxEditCountryListForGoogle.Name = "comboBoxEditCountryListForGoogle"
+        Me.comboBoxEditCountryListForGoogle.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.comboBoxEditCountryListForGoogle.Properties.Items.AddRange(New Object() {"Default (google.com)", "United States", "Argentina", "Australia", "Austria", "Belgium", "Brazil", "Canada", "Chile", "China", "Denmark", "Finland", "France", "Germany", "Greece", "Hong Kong", "Hungary", "India", "Ireland", "Italy", "Japan", "Mexico", "Netherlands", "New Zealand", "Norway", "Poland", "Portugal", "Russia", "South Africa", "Spain", "Sweden", "Switzerland", "Turkey", "United Kingdom"})
+        Me.comboBoxEditCountryListForGoogle.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+        Me.comboBoxEditCountryListForGoogle.Size = New System.Drawing.Size(200, 20)
+        Me.comboBoxEditCountryListForGoogle.TabIndex = 6
+        '
+        'label8
+        '
+        Me.label8.AutoSize = True
+        Me.label8.Location = New System.Drawing.Point(460, 97)
+        Me.label8.Name = "label8"
+        Me.label8.Text = "Maximum links:"
+        '
+        'cmbmaxnooflinks
+        '
+        Me.cmbmaxnooflinks.EditValue = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.cmbmaxnooflinks.Location = New System.Drawing.Point(570, 94)
+        Me.cmbmaxnooflinks.Name = "cmbmaxnooflinks"
+        Me.cmbmaxnooflinks.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})
+        Me.cmbmaxnooflinks.Properties.IsFloatValue = False
+        Me.cmbmaxnooflinks.Properties.MaxValue = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.cmbmaxnooflinks.Properties.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.cmbmaxnooflinks.Size = New System.Drawing.Size(100, 20)
+        Me.cmbmaxnooflinks.TabIndex = 7
+        '
+        'checkEditSearchUsingKeywordList
+        '
+        Me.checkEditSearchUsingKeywordList.Location = New System.Drawing.Point(8, 122)
+        Me.checkEditSearchUsingKeywordList.Name = "checkEditSearchUsingKeywordList"
+        Me.checkEditSearchUsingKeywordList.Properties.Caption = "Search with a keyword list (one keyword a line):"
+        Me.checkEditSearchUsingKeywordList.Size = New System.Drawing.Size(424, 19)
+        Me.checkEditSearchUsingKeywordList.TabIndex = 8
+        AddHandler Me.checkEditSearchUsingKeywordList.CheckedChanged, AddressOf Me.checkEditSearchUsingKeywordList_CheckedChanged
+        '
+        'memoKeywordList
+        '
+        Me.memoKeywordList.Location = New System.Drawing.Point(10, 145)
+        Me.memoKeywordList.Name = "memoKeywordList"
+        Me.memoKeywordList.Size = New System.Drawing.Size(420, 58)
+        Me.memoKeywordList.TabIndex = 9
+        AddHandler Me.memoKeywordList.EditValueChanged, AddressOf Me.memoKeywordList_EditValueChanged
+        '
+        'checkEditSearchEngineFollowFoundURLs
+        '
+        Me.checkEditSearchEngineFollowFoundURLs.Location = New System.Drawing.Point(458, 122)
+        Me.checkEditSearchEngineFollowFoundURLs.Name = "checkEditSearchEngineFollowFoundURLs"
+        Me.checkEditSearchEngineFollowFoundURLs.Properties.Caption = "Follow the found URLs and read phone numbers"
+        Me.checkEditSearchEngineFollowFoundURLs.Size = New System.Drawing.Size(320, 19)
+        Me.checkEditSearchEngineFollowFoundURLs.TabIndex = 10
+        AddHandler Me.checkEditSearchEngineFollowFoundURLs.CheckedChanged, AddressOf Me.checkEditSearchEngineFollowFoundURLs_CheckedChanged
+        '
+        'hyperLinkEditKeywordIdeas
+        '
+        Me.hyperLinkEditKeywordIdeas.EditValue = "Keyword ideas"
+        Me.hyperLinkEditKeywordIdeas.Location = New System.Drawing.Point(460, 150)
+        Me.hyperLinkEditKeywordIdeas.Name = "hyperLinkEditKeywordIdeas"
+        Me.hyperLinkEditKeywordIdeas.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.hyperLinkEditKeywordIdeas.Size = New System.Drawing.Size(150, 18)
+        Me.hyperLinkEditKeywordIdeas.TabIndex = 11
+        AddHandler Me.hyperLinkEditKeywordIdeas.OpenLink, AddressOf Me.hyperLinkEditKeywordIdeas_OpenLink
+        '
+        'xtraTabPageStartURL
+        '
+        Me.xtraTabPageStartURL.Controls.Add(Me.radioGroupSearchOptions)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label9)
+        Me.xtraTabPageStartURL.Controls.Add(Me.cbStartURLSpecificPage)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label10)
+        Me.xtraTabPageStartURL.Controls.Add(Me.memoEditURLList)
+        Me.xtraTabPageStartURL.Controls.Add(Me.checkEditFollowFoundURLsSpecificPage)
+        Me.xtraTabPageStartURL.Controls.Add(Me.checkEditPhone2)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label11)
+        Me.xtraTabPageStartURL.Controls.Add(Me.comboBoxEditMaxURLStart)
+        Me.xtraTabPageStartURL.Controls.Add(Me.radioGroupUrlType)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label12)
+        Me.xtraTabPageStartURL.Controls.Add(Me.txtFirstNumber)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label13)
+        Me.xtraTabPageStartURL.Controls.Add(Me.txtTotalPages)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label14)
+        Me.xtraTabPageStartURL.Controls.Add(Me.txtStepSize)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label15)
+        Me.xtraTabPageStartURL.Controls.Add(Me.cbLeadingZeros)
+        Me.xtraTabPageStartURL.Controls.Add(Me.label16)
+        Me.xtraTabPageStartURL.Controls.Add(Me.textEdit1)
+        Me.xtraTabPageStartURL.Name = "xtraTabPageStartURL"
+        Me.xtraTabPageStartURL.Size = New System.Drawing.Size(893, 211)
+        Me.xtraTabPageStartURL.Text = "Start page or URL list"
+        '
+        'radioGroupSearchOptions
+        '
+        Me.radioGroupSearchOptions.Location = New System.Drawing.Point(10, 10)
+        Me.radioGroupSearchOptions.Name = "radioGroupSearchOptions"
+        Me.radioGroupSearchOptions.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Single start page"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "List of URLs (one a line)")})
+        Me.radioGroupSearchOptions.Size = New System.Drawing.Size(200, 56)
+        Me.radioGroupSearchOptions.TabIndex = 0
+        AddHandler Me.radioGroupSearchOptions.SelectedIndexChanged, AddressOf Me.radioGroup2_SelectedIndexChanged
+        '
+        'label9
+        '
+        Me.label9.AutoSize = True
+        Me.label9.Location = New System.Drawing.Point(220, 13)
+        Me.label9.Name = "label9"
+        Me.label9.Text = "Start page:"
+        '
+        'cbStartURLSpecificPage
+        '
+        Me.cbStartURLSpecificPage.Location = New System.Drawing.Point(310, 10)
+        Me.cbStartURLSpecificPage.Name = "cbStartURLSpecificPage"
+        Me.cbStartURLSpecificPage.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbStartURLSpecificPage.Properties.Items.AddRange(New Object() {"http://"})
+        Me.cbStartURLSpecificPage.Size = New System.Drawing.Size(370, 20)
+        Me.cbStartURLSpecificPage.TabIndex = 1
+        AddHandler Me.cbStartURLSpecificPage.KeyDown, AddressOf Me.cbStartURLSpecificPage_KeyDown
+        '
+        'label10
+        '
+        Me.label10.AutoSize = True
+        Me.label10.Location = New System.Drawing.Point(220, 41)
+        Me.label10.Name = "label10"
+        Me.label10.Text = "URL list:"
+        '
+        'memoEditURLList
+        '
+        Me.memoEditURLList.Location = New System.Drawing.Point(310, 38)
+        Me.memoEditURLList.Name = "memoEditURLList"
+        Me.memoEditURLList.Size = New System.Drawing.Size(370, 70)
+        Me.memoEditURLList.TabIndex = 2
+        '
+        'checkEditFollowFoundURLsSpecificPage
+        '
+        Me.checkEditFollowFoundURLsSpecificPage.Location = New System.Drawing.Point(698, 10)
+        Me.checkEditFollowFoundURLsSpecificPage.Name = "checkEditFollowFoundURLsSpecificPage"
+        Me.checkEditFollowFoundURLsSpecificPage.Properties.Caption = "Follow the found URLs"
+        Me.checkEditFollowFoundURLsSpecificPage.Size = New System.Drawing.Size(190, 19)
+        Me.checkEditFollowFoundURLsSpecificPage.TabIndex = 3
+        AddHandler Me.checkEditFollowFoundURLsSpecificPage.CheckedChanged, AddressOf Me.checkEditFollowFoundURLsSpecificPage_CheckedChanged
+        '
+        'checkEditPhone2
+        '
+        Me.checkEditPhone2.Location = New System.Drawing.Point(698, 35)
+        Me.checkEditPhone2.Name = "checkEditPhone2"
+        Me.checkEditPhone2.Properties.Caption = "Read the phone numbers"
+        Me.checkEditPhone2.Size = New System.Drawing.Size(190, 19)
+        Me.checkEditPhone2.TabIndex = 4
+        '
+        'label11
+        '
+        Me.label11.AutoSize = True
+        Me.label11.Location = New System.Drawing.Point(700, 64)
+        Me.label11.Name = "label11"
+        Me.label11.Text = "Maximum URLs:"
+        '
+        'comboBoxEditMaxURLStart
+        '
+        Me.comboBoxEditMaxURLStart.EditValue = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.comboBoxEditMaxURLStart.Location = New System.Drawing.Point(700, 82)
+        Me.comboBoxEditMaxURLStart.Name = "comboBoxEditMaxURLStart"
+        Me.comboBoxEditMaxURLStart.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})
+        Me.comboBoxEditMaxURLStart.Properties.IsFloatValue = False
+        Me.comboBoxEditMaxURLStart.Properties.MaxValue = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.comboBoxEditMaxURLStart.Properties.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.comboBoxEditMaxURLStart.Size = New System.Drawing.Size(100, 20)
+        Me.comboBoxEditMaxURLStart.TabIndex = 5
+        '
+        'radioGroupUrlType
+        '
+        Me.radioGroupUrlType.Location = New System.Drawing.Point(10, 118)
+        Me.radioGroupUrlType.Name = "radioGroupUrlType"
+        Me.radioGroupUrlType.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Normal addresses"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Numbered pages (<N> in the address)")})
+        Me.radioGroupUrlType.Size = New System.Drawing.Size(200, 56)
+        Me.radioGroupUrlType.TabIndex = 6
+        AddHandler Me.radioGroupUrlType.SelectedIndexChanged, AddressOf Me.radioGroupUrlType_SelectedIndexChanged
+        '
+        'label12
+        '
+        Me.label12.AutoSize = True
+        Me.label12.Location = New System.Drawing.Point(220, 121)
+        Me.label12.Name = "label12"
+        Me.label12.Text = "First number:"
+        '
+        'txtFirstNumber
+        '
+        Me.txtFirstNumber.EditValue = "1"
+        Me.txtFirstNumber.Location = New System.Drawing.Point(310, 118)
+        Me.txtFirstNumber.Name = "txtFirstNumber"
+        Me.txtFirstNumber.Size = New System.Drawing.Size(60, 20)
+        Me.txtFirstNumber.TabIndex = 7
+        AddHandler Me.txtFirstNumber.EditValueChanged, AddressOf Me.txtFirstNumber_EditValueChanged
+        '
+        'label13
+        '
+        Me.label13.AutoSize = True
+        Me.label13.Location = New System.Drawing.Point(385, 121)
+        Me.label13.Name = "label13"
+        Me.label13.Text = "Total pages:"
+        '
+        'txtTotalPages
+        '
+        Me.txtTotalPages.EditValue = "10"
+        Me.txtTotalPages.Location = New System.Drawing.Point(465, 118)
+        Me.txtTotalPages.Name = "txtTotalPages"
+        Me.txtTotalPages.Size = New System.Drawing.Size(60, 20)
+        Me.txtTotalPages.TabIndex = 8
+        '
+        'label14
+        '
+        Me.label14.AutoSize = True
+        Me.label14.Location = New System.Drawing.Point(540, 121)
+        Me.label14.Name = "label14"
+        Me.label14.Text = "Step:"
+        '
+        'txtStepSize
+        '
+        Me.txtStepSize.EditValue = "1"
+        Me.txtStepSize.Location = New System.Drawing.Point(580, 118)
+        Me.txtStepSize.Name = "txtStepSize"
+        Me.txtStepSize.Size = New System.Drawing.Size(60, 20)
+        Me.txtStepSize.TabIndex = 9
+        '
+        'label15
+        '
+        Me.label15.AutoSize = True
+        Me.label15.Location = New System.Drawing.Point(220, 149)
+        Me.label15.Name = "label15"
+        Me.label15.Text = "Leading zeros:"
+        '
+        'cbLeadingZeros
+        '
+        Me.cbLeadingZeros.Location = New System.Drawing.Point(310, 146)
+        Me.cbLeadingZeros.Name = "cbLeadingZeros"
+        Me.cbLeadingZeros.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbLeadingZeros.Size = New System.Drawing.Size(170, 20)
+        Me.cbLeadingZeros.TabIndex = 10
+        AddHandler Me.cbLeadingZeros.SelectedIndexChanged, AddressOf Me.cbLeadingZeros_SelectedIndexChanged
+        '
+        'label16
+        '
+        Me.label16.AutoSize = True
+        Me.label16.Location = New System.Drawing.Point(220, 177)
+        Me.label16.Name = "label16"
+        Me.label16.Text = "Preview:"
+        '
+        'textEdit1
+        '
+        Me.textEdit1.Location = New System.Drawing.Point(310, 174)
+        Me.textEdit1.Name = "textEdit1"
+        Me.textEdit1.Properties.ReadOnly = True
+        Me.textEdit1.Size = New System.Drawing.Size(570, 20)
+        Me.textEdit1.TabIndex = 11
+        '
+        'splitContainerControl1
+        '
+        Me.splitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.splitContainerControl1.Horizontal = False
+        Me.splitContainerControl1.Location = New System.Drawing.Point(0, 292)
+        Me.splitContainerControl1.Name = "splitContainerControl1"
+        Me.splitContainerControl1.Panel1.Controls.Add(Me.gridControlEmailList)
+        Me.splitContainerControl1.Panel1.Text = "Panel1"
+        Me.splitContainerControl1.Panel2.Controls.Add(Me.groupControl1)
+        Me.splitContainerControl1.Panel2.Controls.Add(Me.panelControl1)
+        Me.splitContainerControl1.Panel2.Text = "Panel2"
+        Me.splitContainerControl1.PanelVisibility = DevExpress.XtraEditors.SplitPanelVisibility.Panel1
+        Me.splitContainerControl1.Size = New System.Drawing.Size(900, 344)
+        Me.splitContainerControl1.SplitterPosition = 200
+        Me.splitContainerControl1.TabIndex = 1
+        Me.splitContainerControl1.Text = "splitContainerControl1"
+        '
+        'gridControlEmailList
+        '
+        Me.gridControlEmailList.DataMember = "EmailAddressTable"
+        Me.gridControlEmailList.DataSource = Me.dataSetEmailList
+        Me.gridControlEmailList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gridControlEmailList.Location = New System.Drawing.Point(0, 0)
+        Me.gridControlEmailList.MainView = Me.gridViewEmailList
+        Me.gridControlEmailList.Name = "gridControlEmailList"
+        Me.barManager1.SetPopupContextMenu(Me.gridControlEmailList, Me.popupMenu1)
+        Me.gridControlEmailList.Size = New System.Drawing.Size(900, 344)
+        Me.gridControlEmailList.TabIndex = 0
+        Me.gridControlEmailList.UseEmbeddedNavigator = True
+        Me.gridControlEmailList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.gridViewEmailList})
+        '
+        'dataSetEmailList
+        '
+        Me.dataSetEmailList.DataSetName = "EmailList"
+        Me.dataSetEmailList.Tables.AddRange(New System.Data.DataTable() {Me.dataTableEmailAddress})
+        '
+        'dataTableEmailAddress
+        '
+        Me.dataTableEmailAddress.Columns.AddRange(New System.Data.DataColumn() {Me.dataColumn1, Me.dataColumn2, Me.dataColumn3, Me.dataColumn4, Me.dataColumn5, Me.dataColumn6, Me.dataColumn7, Me.dataColumn8})
+        Me.dataTableEmailAddress.TableName = "EmailAddressTable"
+        '
+        'dataColumn1
+        '
+        Me.dataColumn1.ColumnName = "EmailAddress"
+        '
+        'dataColumn2
+        '
+        Me.dataColumn2.ColumnName = "URL"
+        '
+        'dataColumn3
+        '
+        Me.dataColumn3.ColumnName = "PageTitle"
+        '
+        'dataColumn4
+        '
+        Me.dataColumn4.ColumnName = "DateAdded"
+        '
+        'dataColumn5
+        '
+        Me.dataColumn5.ColumnName = "Source"
+        '
+        'dataColumn6
+        '
+        Me.dataColumn6.ColumnName = "Group"
+        '
+        'dataColumn7
+        '
+        Me.dataColumn7.ColumnName = "Reference"
+        '
+        'dataColumn8
+        '
+        Me.dataColumn8.ColumnName = "Phone"
+        '
+        'gridViewEmailList
+        '
+        Me.gridViewEmailList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.colColumnEmailAddress, Me.colColumnURL, Me.colColumnGroup, Me.colColumnPhone, Me.colColumnReference, Me.colColumnPageTitle, Me.colColumnDateAdded, Me.colColumnSource})
+        Me.gridViewEmailList.GridControl = Me.gridControlEmailList
+        Me.gridViewEmailList.Name = "gridViewEmailList"
+        Me.gridViewEmailList.OptionsBehavior.Editable = False
+        Me.gridViewEmailList.OptionsSelection.MultiSelect = True
+        AddHandler Me.gridViewEmailList.KeyDown, AddressOf Me.gridViewEmailList_KeyDown
+        AddHandler Me.gridViewEmailList.MouseDown, AddressOf Me.gridViewEmailList_MouseDown
+        AddHandler Me.gridViewEmailList.MouseUp, AddressOf Me.gridViewEmailList_MouseUp
+        '
+        'colColumnEmailAddress
+        '
+        Me.colColumnEmailAddress.Caption = "E-mail address"
+        Me.colColumnEmailAddress.FieldName = "EmailAddress"
+        Me.colColumnEmailAddress.Name = "colColumnEmailAddress"
+        Me.colColumnEmailAddress.Visible = True
+        Me.colColumnEmailAddress.VisibleIndex = 0
+        Me.colColumnEmailAddress.Width = 190
+        '
+        'colColumnURL
+        '
+        Me.colColumnURL.Caption = "URL"
+        Me.colColumnURL.FieldName = "URL"
+        Me.colColumnURL.Name = "colColumnURL"
+        Me.colColumnURL.Visible = True
+        Me.colColumnURL.VisibleIndex = 1
+        Me.colColumnURL.Width = 220
+        '
+        'colColumnGroup
+        '
+        Me.colColumnGroup.Caption = "Group"
+        Me.colColumnGroup.FieldName = "Group"
+        Me.colColumnGroup.Name = "colColumnGroup"
+        Me.colColumnGroup.Visible = True
+        Me.colColumnGroup.VisibleIndex = 2
+        Me.colColumnGroup.Width = 90
+        '
+        'colColumnPhone
+        '
+        Me.colColumnPhone.Caption = "Phone"
+        Me.colColumnPhone.FieldName = "Phone"
+        Me.colColumnPhone.Name = "colColumnPhone"
+        Me.colColumnPhone.Visible = True
+        Me.colColumnPhone.VisibleIndex = 3
+        Me.colColumnPhone.Width = 100
+        '
+        'colColumnReference
+        '
+        Me.colColumnReference.Caption = "Reference"
+        Me.colColumnReference.FieldName = "Reference"
+        Me.colColumnReference.Name = "colColumnReference"
+        Me.colColumnReference.Visible = True
+        Me.colColumnReference.VisibleIndex = 4
+        Me.colColumnReference.Width = 110
+        '
+        'colColumnPageTitle
+        '
+        Me.colColumnPageTitle.Caption = "Page title"
+        Me.colColumnPageTitle.FieldName = "PageTitle"
+        Me.colColumnPageTitle.Name = "colColumnPageTitle"
+        Me.colColumnPageTitle.Visible = True
+        Me.colColumnPageTitle.VisibleIndex = 5
+        Me.colColumnPageTitle.Width = 150
+        '
+        'colColumnDateAdded
+        '
+        Me.colColumnDateAdded.Caption = "Date added"
+        Me.colColumnDateAdded.FieldName = "DateAdded"
+        Me.colColumnDateAdded.Name = "colColumnDateAdded"
+        Me.colColumnDateAdded.Visible = True
+        Me.colColumnDateAdded.VisibleIndex = 6
+        Me.colColumnDateAdded.Width = 110
+        '
+        'colColumnSource
+        '
+        Me.colColumnSource.Caption = "Source"
+        Me.colColumnSource.FieldName = "Source"
+        Me.colColumnSource.Name = "colColumnSource"
+        Me.colColumnSource.Visible = True
+        Me.colColumnSource.VisibleIndex = 7
+        Me.colColumnSource.Width = 90
+        '
+        'groupControl1
+        '
+        Me.groupControl1.Controls.Add(Me.imageListBoxControlLog)
+        Me.groupControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.groupControl1.Location = New System.Drawing.Point(0, 34)
+        Me.groupControl1.Name = "groupControl1"
+        Me.groupControl1.Size = New System.Drawing.Size(900, 104)
+        Me.groupControl1.TabIndex = 1
+        Me.groupControl1.Text = "Log"
+        AddHandler Me.groupControl1.MouseDown, AddressOf Me.groupControl1_MouseDown
+        '
+        'imageListBoxControlLog
+        '
+        Me.imageListBoxControlLog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.imageListBoxControlLog.Location = New System.Drawing.Point(2, 20)
+        Me.imageListBoxControlLog.Name = "imageListBoxControlLog"
+        Me.imageListBoxControlLog.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        Me.imageListBoxControlLog.Size = New System.Drawing.Size(896, 82)
+        Me.imageListBoxControlLog.TabIndex = 0
+        AddHandler Me.imageListBoxControlLog.KeyDown, AddressOf Me.imageListBoxControlLog_KeyDown
+        '
+        'panelControl1
+        '
+        Me.panelControl1.Controls.Add(Me.pictureBox1)
+        Me.panelControl1.Controls.Add(Me.lblScanning)
+        Me.panelControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.panelControl1.Location = New System.Drawing.Point(0, 0)
+        Me.panelControl1.Name = "panelControl1"
+        Me.panelControl1.Size = New System.Drawing.Size(900, 34)
+        Me.panelControl1.TabIndex = 0
+        '
+        'pictureBox1
+        '
+        Me.pictureBox1.Image = Global.EmailAddressFinder.Properties.Resources.bigrotation2
+        Me.pictureBox1.Location = New System.Drawing.Point(6, 5)
+        Me.pictureBox1.Name = "pictureBox1"
+        Me.pictureBox1.Size = New System.Drawing.Size(24, 24)
+        Me.pictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.pictureBox1.TabIndex = 0
+        Me.pictureBox1.TabStop = False
+        Me.pictureBox1.Visible = False
+        '
+        'lblScanning
+        '
+        Me.lblScanning.AutoSize = True
+        Me.lblScanning.Location = New System.Drawing.Point(38, 10)
+        Me.lblScanning.Name = "lblScanning"
+        Me.lblScanning.Visible = False
+        '
+        'timerAutoSave
+        '
+        Me.timerAutoSave.Interval = 300000
+        AddHandler Me.timerAutoSave.Tick, AddressOf Me.timerAutoSave_Tick
+        '
+        'webBrowser1
+        '
+        Me.webBrowser1.Location = New System.Drawing.Point(0, 0)
+        Me.webBrowser1.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.webBrowser1.Name = "webBrowser1"
+        Me.webBrowser1.ScriptErrorsSuppressed = True
+        Me.webBrowser1.Size = New System.Drawing.Size(20, 20)
+        Me.webBrowser1.TabIndex = 2
+        Me.webBrowser1.Visible = False
+        AddHandler Me.webBrowser1.DocumentCompleted, AddressOf Me.webBrowser1_DocumentCompleted
+        AddHandler Me.webBrowser1.Navigated, AddressOf Me.webBrowser1_Navigated
+        '
+        'frmMain
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(900, 660)
+        Me.Controls.Add(Me.splitContainerControl1)
+        Me.Controls.Add(Me.xtraTabControlSearchOption)
+        Me.Controls.Add(Me.webBrowser1)
+        Me.Controls.Add(Me.barDockControlLeft)
+        Me.Controls.Add(Me.barDockControlRight)
+        Me.Controls.Add(Me.barDockControlBottom)
+        Me.Controls.Add(Me.barDockControlTop)
+        Me.Name = "frmMain"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Email Address Finder"
+        AddHandler Me.Load, AddressOf Me.frmMain_Load
+        AddHandler Me.Activated, AddressOf Me.frmMain_Activated
+        AddHandler Me.FormClosing, AddressOf Me.frmMain_FormClosing
+        CType(Me.barManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.xtraTabControlSearchOption, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.xtraTabControlSearchOption.ResumeLayout(False)
+        Me.xtraTabPageSearchEngine.ResumeLayout(False)
+        Me.xtraTabPageSearchEngine.PerformLayout()
+        Me.xtraTabPageStartURL.ResumeLayout(False)
+        Me.xtraTabPageStartURL.PerformLayout()
+        Me.splitContainerControl1.ResumeLayout(False)
+        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dataSetEmailList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dataTableEmailAddress, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.gridViewEmailList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.groupControl1.ResumeLayout(False)
+        Me.panelControl1.ResumeLayout(False)
+        Me.panelControl1.PerformLayout()
+        CType(Me.pictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Private barMainMenu As DevExpress.XtraBars.Bar
+    Private barTools As DevExpress.XtraBars.Bar
+    Private barStatus As DevExpress.XtraBars.Bar
+    Private barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Private barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Private barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Private barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Private repositoryItemMarqueeProgressBar1 As DevExpress.XtraEditors.Repository.RepositoryItemMarqueeProgressBar
+    Private repositoryItemProgressBar1 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Private repositoryItemTextEditGroup As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Private iFileMenu As DevExpress.XtraBars.BarSubItem
+    Private iSearchMenu As DevExpress.XtraBars.BarSubItem
+    Private iToolsMenu As DevExpress.XtraBars.BarSubItem
+    Private iToolbarSaveResults As DevExpress.XtraBars.BarSubItem
+    Private iHelpMenu As DevExpress.XtraBars.BarSubItem
+    Private iToolsLanguageMenu As DevExpress.XtraBars.BarSubItem
+    Private iFileRecentFiles As DevExpress.XtraBars.BarSubItem
+    Private iFileNew As DevExpress.XtraBars.BarButtonItem
+    Private iOpenFile As DevExpress.XtraBars.BarButtonItem
+    Private iSaveProfileAs As DevExpress.XtraBars.BarButtonItem
+    Private iFileImportURL As DevExpress.XtraBars.BarButtonItem
+    Private iFileExit As DevExpress.XtraBars.BarButtonItem
+    Private iExtractURLsFromWebSite As DevExpress.XtraBars.BarButtonItem
+    Private iSearchSettings As DevExpress.XtraBars.BarButtonItem
+    Private iUndo As DevExpress.XtraBars.BarButtonItem
+    Private iToolEmailSelectAll As DevExpress.XtraBars.BarButtonItem
+    Private iToolsInverseSelection As DevExpress.XtraBars.BarButtonItem
+    Private iToolsSelectDuplicates As DevExpress.XtraBars.BarButtonItem
+    Private iToolsDeleteSelected As DevExpress.XtraBars.BarButtonItem
+    Private iToolsClearEmailList As DevExpress.XtraBars.BarButtonItem
+    Private iToolsEnableTAbleEditing As DevExpress.XtraBars.BarCheckItem
+    Private iToolFilterEditor As DevExpress.XtraBars.BarButtonItem
+    Private iToolColumnChooser As DevExpress.XtraBars.BarButtonItem
+    Private iBatchGroupName As DevExpress.XtraBars.BarEditItem
+    Private iToolAddGroupBatchSelected As DevExpress.XtraBars.BarButtonItem
+    Private iToolExtractEmailsFromFile As DevExpress.XtraBars.BarButtonItem
+    Private iToolExtractEmailsFromDirectories As DevExpress.XtraBars.BarButtonItem
+    Private iSaveAllAddressCSV As DevExpress.XtraBars.BarButtonItem
+    Private iSaveSelectedAddressCSV As DevExpress.XtraBars.BarButtonItem
+    Private iSaveXML As DevExpress.XtraBars.BarButtonItem
+    Private iSaveHTML As DevExpress.XtraBars.BarButtonItem
+    Private uSavePDF As DevExpress.XtraBars.BarButtonItem
+    Private iSaveRTF As DevExpress.XtraBars.BarButtonItem
+    Private iSaveXLS As DevExpress.XtraBars.BarButtonItem
+    Private iSaveEmailAddreOnlyAll As DevExpress.XtraBars.BarButtonItem
+    Private iSaveEmailAddreOnlySelected As DevExpress.XtraBars.BarButtonItem
+    Private iSaveEmailAddreOnlyChecked As DevExpress.XtraBars.BarButtonItem
+    Private iHelpTopics As DevExpress.XtraBars.BarButtonItem
+    Private iHelpSupportRequest As DevExpress.XtraBars.BarButtonItem
+    Private iHelpProductHomePage As DevExpress.XtraBars.BarButtonItem
+    Private iHelpAboutUs As DevExpress.XtraBars.BarButtonItem
+    Private xtraTabPageSearchEngine As DevExpress.XtraTab.XtraTabPage
+    Private xtraTabPageStartURL As DevExpress.XtraTab.XtraTabPage
+    Private label1 As System.Windows.Forms.Label
+    Private label2 As System.Windows.Forms.Label
+    Private label3 As System.Windows.Forms.Label
+    Private label4 As System.Windows.Forms.Label
+    Private label5 As System.Windows.Forms.Label
+    Private label6 As System.Windows.Forms.Label
+    Private label7 As System.Windows.Forms.Label
+    Private label8 As System.Windows.Forms.Label
+    Private label9 As System.Windows.Forms.Label
+    Private label10 As System.Windows.Forms.Label
+    Private label11 As System.Windows.Forms.Label
+    Private label12 As System.Windows.Forms.Label
+    Private label13 As System.Windows.Forms.Label
+    Private label14 As System.Windows.Forms.Label
+    Private label15 As System.Windows.Forms.Label
+    Private label16 As System.Windows.Forms.Label
+    Private hyperLinkEditKeywordIdeas As DevExpress.XtraEditors.HyperLinkEdit
+    Private dataTableEmailAddress As System.Data.DataTable
+    Private dataColumn1 As System.Data.DataColumn
+    Private dataColumn2 As System.Data.DataColumn
+    Private dataColumn3 As System.Data.DataColumn
+    Private dataColumn4 As System.Data.DataColumn
+    Private dataColumn5 As System.Data.DataColumn
+    Private dataColumn6 As System.Data.DataColumn
+    Private dataColumn7 As System.Data.DataColumn
+    Private dataColumn8 As System.Data.DataColumn
+    Private colColumnPageTitle As DevExpress.XtraGrid.Columns.GridColumn
+    Private colColumnDateAdded As DevExpress.XtraGrid.Columns.GridColumn
+    Private colColumnSource As DevExpress.XtraGrid.Columns.GridColumn
+    Private groupControl1 As DevExpress.XtraEditors.GroupControl
+End Class

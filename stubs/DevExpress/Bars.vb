@@ -1,0 +1,816 @@
+' Stands in for DevExpress (XtraBars): the bar manager, its items, menus and popup menu, shown as a
+' MenuStrip, ToolStrips and a StatusStrip of System.Windows.Forms. Only the members the program uses.
+Imports System.ComponentModel
+Imports DevExpress.XtraEditors.Repository
+
+Namespace DevExpress.XtraBars
+    Public Enum BarItemVisibility
+        Always
+        Never
+        OnlyInCustomizing
+        OnlyInRuntime
+    End Enum
+
+    Public Enum BarDockStyle
+        None
+        Left
+        Top
+        Right
+        Bottom
+        Standalone
+    End Enum
+
+    <Flags>
+    Public Enum BarCanDockStyle
+        Floating = 1
+        Left = 2
+        Top = 4
+        Right = 8
+        Bottom = 16
+        Standalone = 32
+        All = 63
+    End Enum
+
+    Public Enum BarItemPaintStyle
+        Standard
+        Caption
+        CaptionInMenu
+        CaptionGlyph
+    End Enum
+
+    Public Enum BarStaticItemSize
+        None
+        Content
+        Spring
+    End Enum
+
+    Public Enum BarButtonStyle
+        [Default]
+        Check
+        DropDown
+        CheckDropDown
+    End Enum
+
+    Public Class ItemClickEventArgs
+        Inherits EventArgs
+        Public Sub New(item As BarItem, link As BarItemLink)
+            Me.Item = item : Me.Link = link
+        End Sub
+        Public ReadOnly Property Item As BarItem
+        Public ReadOnly Property Link As BarItemLink
+    End Class
+    Public Delegate Sub ItemClickEventHandler(sender As Object, e As ItemClickEventArgs)
+
+    Public Class ListItemClickEventArgs
+        Inherits EventArgs
+        Public Sub New(index As Integer)
+            Me.Index = index
+        End Sub
+        Public ReadOnly Property Index As Integer
+    End Class
+    Public Delegate Sub ListItemClickEventHandler(sender As Object, e As ListItemClickEventArgs)
+
+    Public Class QueryShowPopupMenuEventArgs
+        Inherits CancelEventArgs
+        Public Sub New(menu As PopupMenu, control As Control, position As Point)
+            Me.Menu = menu : Me.Control = control : Me.Position = position
+        End Sub
+        Public ReadOnly Property Menu As PopupMenu
+        Public ReadOnly Property Control As Control
+        ''' <summary>Where the menu is asked for, in screen coordinates.</summary>
+        Public ReadOnly Property Position As Point
+    End Class
+    Public Delegate Sub QueryShowPopupMenuEventHandler(sender As Object, e As QueryShowPopupMenuEventArgs)
+
+    Public Class BarShortcut
+        Public Sub New(key As Keys)
+            Me.Key = key
+        End Sub
+        Public ReadOnly Property Key As Keys
+    End Class
+
+    Public Class BarManagerCategory
+        Public Sub New(name As String, guid As Guid)
+            Me.Name = name : Me.Guid = guid
+        End Sub
+        Public Property Name As String
+        Public Property Guid As Guid
+    End Class
+
+    ''' <summary>Where a link is shown; the view made for it differs.</summary>
+    Friend Enum LinkPlace
+        Menu
+        Toolbar
+        Status
+    End Enum
+
+    Public Class BarItemLink
+        Friend Sub New(item As BarItem, beginGroup As Boolean)
+            Me.Item = item : Me.BeginGroup = beginGroup
+        End Sub
+        Public ReadOnly Property Item As BarItem
+        Public Property BeginGroup As Boolean
+        Public ReadOnly Property Caption As String
+            Get
+                Return Item.Caption
+            End Get
+        End Property
+    End Class
+
+    Public Class BarItemLinkCollection
+        Inherits System.Collections.ObjectModel.Collection(Of BarItemLink)
+        Friend Event Changed As EventHandler
+        Public Overloads Function Add(item As BarItem) As BarItemLink
+            Return Add(item, False)
+        End Function
+        Public Overloads Function Add(item As BarItem, beginGroup As Boolean) As BarItemLink
+            Dim l As New BarItemLink(item, beginGroup)
+            MyBase.Add(l)
+            Return l
+        End Function
+        Public Overloads Sub Remove(item As BarItem)
+            For i = Count - 1 To 0 Step -1
+                If Me(i).Item Is item Then RemoveAt(i)
+            Next
+        End Sub
+        Protected Overrides Sub InsertItem(index As Integer, item As BarItemLink)
+            MyBase.InsertItem(index, item) : RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+        Protected Overrides Sub RemoveItem(index As Integer)
+            MyBase.RemoveItem(index) : RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems() : RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    Public Class LinkPersistInfo
+        Public Sub New(item As BarItem)
+            Me.New(item, False)
+        End Sub
+        Public Sub New(item As BarItem, beginGroup As Boolean)
+            Me.Item = item : Me.BeginGroup = beginGroup
+        End Sub
+        Public Property Item As BarItem
+        Public Property BeginGroup As Boolean
+    End Class
+
+    ''' <summary>The designer's list of links; each one added becomes a link of the owner.</summary>
+    Public Class LinksInfo
+        Inherits System.Collections.ObjectModel.Collection(Of LinkPersistInfo)
+        Private ReadOnly links As BarItemLinkCollection
+        Friend Sub New(links As BarItemLinkCollection)
+            Me.links = links
+        End Sub
+        Public Sub AddRange(infos As LinkPersistInfo())
+            For Each i In infos
+                Add(i)
+            Next
+        End Sub
+        Protected Overrides Sub InsertItem(index As Integer, item As LinkPersistInfo)
+            MyBase.InsertItem(index, item)
+            links.Add(item.Item, item.BeginGroup)
+        End Sub
+    End Class
+
+    Public Class BarItem
+        Inherits Component
+        Private _caption As String = ""
+        Private _enabled As Boolean = True
+        Private _visibility As BarItemVisibility = BarItemVisibility.Always
+        Private _glyph As Image
+        Private _manager As BarManager
+        Friend ReadOnly Views As New List(Of ToolStripItem)
+        Public Event ItemClick As ItemClickEventHandler
+
+        Public Property Manager As BarManager
+            Get
+                Return _manager
+            End Get
+            Set(value As BarManager)
+                _manager = value
+            End Set
+        End Property
+
+        Public Property Caption As String
+            Get
+                Return _caption
+            End Get
+            Set(value As String)
+                _caption = If(value, "") : UpdateViews()
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value : UpdateViews()
+            End Set
+        End Property
+
+        Public Property Visibility As BarItemVisibility
+            Get
+                Return _visibility
+            End Get
+            Set(value As BarItemVisibility)
+                _visibility = value : UpdateViews()
+            End Set
+        End Property
+
+        Public Property Glyph As Image
+            Get
+                Return _glyph
+            End Get
+            Set(value As Image)
+                _glyph = value : UpdateViews()
+            End Set
+        End Property
+
+        Public Property LargeGlyph As Image
+        Public Property ImageIndex As Integer = -1
+        Public Property LargeImageIndex As Integer = -1
+        Public Property Hint As String
+        Public Property Description As String
+        Public Property Id As Integer
+        Public Property Name As String
+        Public Property ItemShortcut As BarShortcut
+        Public Property PaintStyle As BarItemPaintStyle
+        Public Property CategoryGuid As Guid
+        Public Property Tag As Object
+
+        Friend ReadOnly Property Shown As Boolean
+            Get
+                Return _visibility = BarItemVisibility.Always OrElse _visibility = BarItemVisibility.OnlyInRuntime
+            End Get
+        End Property
+
+        Friend Function SmallImage() As Image
+            If _glyph IsNot Nothing Then Return _glyph
+            Dim il = TryCast(_manager?.Images, ImageList)
+            If il IsNot Nothing AndAlso ImageIndex >= 0 AndAlso ImageIndex < il.Images.Count Then Return il.Images(ImageIndex)
+            Return Nothing
+        End Function
+
+        Friend Overridable Function LargeImage() As Image
+            If LargeGlyph IsNot Nothing Then Return LargeGlyph
+            Dim il = TryCast(_manager?.LargeImages, ImageList)
+            If il IsNot Nothing AndAlso LargeImageIndex >= 0 AndAlso LargeImageIndex < il.Images.Count Then Return il.Images(LargeImageIndex)
+            Return SmallImage()
+        End Function
+
+        ''' <summary>Makes the Windows Forms item that shows a link of this item.</summary>
+        Friend Overridable Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v As ToolStripItem
+            If place = LinkPlace.Menu Then
+                v = New ToolStripMenuItem
+            Else
+                v = New ToolStripButton With {.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText}
+            End If
+            AddHandler v.Click, Sub(s, e) OnClick(link)
+            Return v
+        End Function
+
+        Friend Function MakeView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v = CreateView(place, link)
+            v.Tag = Me
+            Views.Add(v)
+            ShowState(v)
+            Return v
+        End Function
+
+        ''' <summary>Shows a changed state on every view, on the thread that owns them.</summary>
+        Friend Sub UpdateViews()
+            Dim host = Views.ToArray().Select(Function(v) v.Owner).FirstOrDefault(Function(o) o IsNot Nothing AndAlso o.IsHandleCreated)
+            If host IsNot Nothing AndAlso host.InvokeRequired Then
+                host.BeginInvoke(New MethodInvoker(AddressOf UpdateViews))
+                Return
+            End If
+            For Each v In Views.ToArray()
+                ShowState(v)
+            Next
+        End Sub
+
+        ''' <summary>Puts caption, image, enabled and visible state onto one view.</summary>
+        Friend Overridable Sub ShowState(v As ToolStripItem)
+            If Not TypeOf v Is ToolStripControlHost Then v.Text = _caption
+            v.ToolTipText = If(Hint, "")
+            v.Enabled = _enabled
+            v.Available = Shown
+            If Not TypeOf v Is ToolStripControlHost Then v.Image = If(v.TextImageRelation = TextImageRelation.ImageAboveText, LargeImage(), SmallImage())
+            Dim mi = TryCast(v, ToolStripMenuItem)
+            If mi IsNot Nothing AndAlso ItemShortcut IsNot Nothing AndAlso mi.OwnerItem IsNot Nothing Then
+                Try
+                    mi.ShortcutKeys = ItemShortcut.Key
+                Catch
+                End Try
+            End If
+        End Sub
+
+        Friend Overridable Sub OnClick(link As BarItemLink)
+            If Not _enabled Then Return
+            Dim e As New ItemClickEventArgs(Me, link)
+            RaiseEvent ItemClick(If(CObj(_manager), Me), e)
+            _manager?.OnItemClick(e)
+        End Sub
+
+        Public Sub PerformClick()
+            OnClick(Nothing)
+        End Sub
+    End Class
+
+    Public Class BarButtonItem
+        Inherits BarItem
+        Public Property ButtonStyle As BarButtonStyle
+        Public Property DropDownControl As PopupMenu
+    End Class
+
+    Public Class BarLargeButtonItem
+        Inherits BarButtonItem
+        Public Property CaptionAlignment As BarItemCaptionAlignment = BarItemCaptionAlignment.Bottom
+        Public Property MinSize As Size
+        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v = MyBase.CreateView(place, link)
+            If place = LinkPlace.Toolbar Then
+                v.TextImageRelation = TextImageRelation.ImageAboveText
+                v.ImageScaling = ToolStripItemImageScaling.None
+            End If
+            Return v
+        End Function
+    End Class
+
+    Public Enum BarItemCaptionAlignment
+        Left
+        Top
+        Right
+        Bottom
+    End Enum
+
+    Public Class BarCheckItem
+        Inherits BarItem
+        Private _checked As Boolean
+        Public Event CheckedChanged As ItemClickEventHandler
+
+        Public Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                If value = _checked Then Return
+                _checked = value
+                UpdateViews()
+                RaiseEvent CheckedChanged(If(CObj(Manager), Me), New ItemClickEventArgs(Me, Nothing))
+            End Set
+        End Property
+
+        Friend Overrides Sub ShowState(v As ToolStripItem)
+            MyBase.ShowState(v)
+            If TypeOf v Is ToolStripMenuItem Then DirectCast(v, ToolStripMenuItem).Checked = _checked
+            If TypeOf v Is ToolStripButton Then DirectCast(v, ToolStripButton).Checked = _checked
+        End Sub
+
+        Friend Overrides Sub OnClick(link As BarItemLink)
+            If Not Enabled Then Return
+            Checked = Not Checked
+            MyBase.OnClick(link)
+        End Sub
+    End Class
+
+    Public Class BarStaticItem
+        Inherits BarItem
+        Public Property AutoSize As BarStaticItemSize = BarStaticItemSize.Content
+        Public Property Width As Integer
+        Public Property TextAlignment As StringAlignment = StringAlignment.Near
+        Public Property LeftIndent As Integer
+        Public Property RightIndent As Integer
+        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v As ToolStripLabel = If(place = LinkPlace.Status, New ToolStripStatusLabel With {.Spring = AutoSize = BarStaticItemSize.Spring}, New ToolStripLabel)
+            If AutoSize = BarStaticItemSize.None AndAlso Width > 0 Then v.AutoSize = False : v.Width = Width
+            v.TextAlign = If(TextAlignment = StringAlignment.Far, ContentAlignment.MiddleRight, If(TextAlignment = StringAlignment.Center, ContentAlignment.MiddleCenter, ContentAlignment.MiddleLeft))
+            AddHandler v.Click, Sub(s, e) OnClick(link)
+            Return v
+        End Function
+    End Class
+
+    ''' <summary>An editor on a bar: a progress bar for RepositoryItemProgressBar, else a text box.</summary>
+    Public Class BarEditItem
+        Inherits BarItem
+        Private _value As Object
+        Public Event EditValueChanged As EventHandler
+        Public Property Edit As RepositoryItem
+        Public Property Width As Integer = 100
+
+        Public Property EditValue As Object
+            Get
+                Return _value
+            End Get
+            Set(value As Object)
+                _value = value
+                UpdateViews()
+                RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            If TypeOf Edit Is RepositoryItemMarqueeProgressBar Then
+                Return New ToolStripProgressBar With {.Style = ProgressBarStyle.Marquee, .AutoSize = False, .Width = Width}
+            End If
+            Dim pb = TryCast(Edit, RepositoryItemProgressBar)
+            If pb IsNot Nothing Then
+                Return New ToolStripProgressBar With {.Minimum = pb.Minimum, .Maximum = pb.Maximum, .AutoSize = False, .Width = Width}
+            End If
+            Dim tb As New ToolStripTextBox With {.AutoSize = False, .Width = Width}
+            Dim te = TryCast(Edit, RepositoryItemTextEdit)
+            If te IsNot Nothing Then tb.TextBox.PasswordChar = te.PasswordChar
+            AddHandler tb.TextChanged, Sub(s, e)
+                                           If Not Object.Equals(tb.Text, If(_value Is Nothing, "", _value.ToString())) Then
+                                               _value = tb.Text
+                                               UpdateViews()
+                                               RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+                                           End If
+                                       End Sub
+            Return tb
+        End Function
+
+        Friend Overrides Sub ShowState(v As ToolStripItem)
+            MyBase.ShowState(v)
+            Dim pb = TryCast(v, ToolStripProgressBar)
+            If pb IsNot Nothing AndAlso pb.Style <> ProgressBarStyle.Marquee Then
+                Dim n As Integer
+                If _value IsNot Nothing AndAlso Integer.TryParse(Convert.ToString(_value), n) Then pb.Value = Math.Max(pb.Minimum, Math.Min(pb.Maximum, n)) Else pb.Value = pb.Minimum
+            ElseIf TypeOf v Is ToolStripTextBox AndAlso Not DirectCast(v, ToolStripTextBox).Focused Then
+                Dim t = If(_value Is Nothing, "", _value.ToString())
+                If v.Text <> t Then v.Text = t
+            End If
+        End Sub
+    End Class
+
+    ''' <summary>A sub-menu: its links are listed afresh each time it opens.</summary>
+    Public Class BarSubItem
+        Inherits BarItem
+        Public Event Popup As EventHandler
+        Public Event CloseUp As EventHandler
+        Public ReadOnly Property ItemLinks As New BarItemLinkCollection
+        Public ReadOnly Property LinksPersistInfo As LinksInfo
+        Public Sub New()
+            LinksPersistInfo = New LinksInfo(ItemLinks)
+        End Sub
+
+        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v As ToolStripDropDownItem = If(place = LinkPlace.Menu, CType(New ToolStripMenuItem, ToolStripDropDownItem), New ToolStripDropDownButton)
+            BarManager.FillMenu(v.DropDownItems, ItemLinks)
+            AddHandler v.DropDownOpening, Sub(s, e)
+                                              RaiseEvent Popup(Me, EventArgs.Empty)
+                                              BarManager.FillMenu(v.DropDownItems, ItemLinks)
+                                          End Sub
+            AddHandler v.DropDownClosed, Sub(s, e) RaiseEvent CloseUp(Me, EventArgs.Empty)
+            Return v
+        End Function
+    End Class
+
+    ''' <summary>A list of strings shown as entries in the menu that holds it.</summary>
+    Public Class BarListItem
+        Inherits BarItem
+        Public Event ListItemClick As ListItemClickEventHandler
+        Public ReadOnly Property Strings As New System.Collections.ObjectModel.Collection(Of String)
+        Public Property ShowNumbers As Boolean
+        Public Property ShowChecks As Boolean
+        Public Property ItemIndex As Integer = -1
+
+        Friend Function CreateEntries() As List(Of ToolStripItem)
+            Dim list As New List(Of ToolStripItem)
+            For i = 0 To Strings.Count - 1
+                Dim index = i
+                Dim mi As New ToolStripMenuItem(If(ShowNumbers, "&" & (i + 1).ToString() & " ", "") & Strings(i)) With {.Enabled = Enabled, .Checked = ShowChecks AndAlso i = ItemIndex}
+                AddHandler mi.Click, Sub(s, e) PerformListItemClick(index)
+                list.Add(mi)
+            Next
+            Return list
+        End Function
+
+        Public Sub PerformListItemClick(index As Integer)
+            ItemIndex = index
+            RaiseEvent ListItemClick(If(CObj(Manager), Me), New ListItemClickEventArgs(index))
+        End Sub
+
+        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+            Dim v As ToolStripDropDownItem = If(place = LinkPlace.Menu, CType(New ToolStripMenuItem, ToolStripDropDownItem), New ToolStripDropDownButton)
+            v.DropDownItems.AddRange(CreateEntries().ToArray())
+            AddHandler v.DropDownOpening, Sub(s, e)
+                                              v.DropDownItems.Clear()
+                                              v.DropDownItems.AddRange(CreateEntries().ToArray())
+                                          End Sub
+            Return v
+        End Function
+    End Class
+
+    Public Class BarOptions
+        Public Property MultiLine As Boolean
+        Public Property UseWholeRow As Boolean
+        Public Property DrawDragBorder As Boolean = True
+        Public Property DrawSizeGrip As Boolean
+        Public Property AllowQuickCustomization As Boolean = True
+        Public Property AllowRename As Boolean
+    End Class
+
+    Public Class Bar
+        Private _manager As BarManager
+        Public Sub New()
+            LinksPersistInfo = New LinksInfo(ItemLinks)
+            AddHandler ItemLinks.Changed, Sub(s, e) _manager?.Rebuild()
+        End Sub
+        Public Sub New(manager As BarManager, name As String)
+            Me.New()
+            BarName = name : Text = name
+            manager?.Bars.Add(Me)
+        End Sub
+        Public Property Manager As BarManager
+            Get
+                Return _manager
+            End Get
+            Set(value As BarManager)
+                _manager = value
+            End Set
+        End Property
+        Public Property BarName As String = ""
+        Public Property Text As String = ""
+        Public Property DockStyle As BarDockStyle = BarDockStyle.Top
+        Public Property DockCol As Integer
+        Public Property DockRow As Integer
+        Public Property Offset As Integer
+        Public Property FloatLocation As Point
+        Public Property Visible As Boolean = True
+        Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
+        Public ReadOnly Property OptionsBar As New BarOptions
+        Public ReadOnly Property ItemLinks As New BarItemLinkCollection
+        Public ReadOnly Property LinksPersistInfo As LinksInfo
+        Friend Strip As ToolStrip
+    End Class
+
+    Public Class Bars
+        Inherits System.Collections.ObjectModel.Collection(Of Bar)
+        Private ReadOnly owner As BarManager
+        Friend Sub New(owner As BarManager)
+            Me.owner = owner
+        End Sub
+        Public Sub AddRange(bars As Bar())
+            For Each b In bars
+                Add(b)
+            Next
+        End Sub
+        Protected Overrides Sub InsertItem(index As Integer, item As Bar)
+            MyBase.InsertItem(index, item)
+            item.Manager = owner
+            owner.Rebuild()
+        End Sub
+    End Class
+
+    Public Class BarManagerItems
+        Inherits System.Collections.ObjectModel.Collection(Of BarItem)
+        Private ReadOnly owner As BarManager
+        Friend Sub New(owner As BarManager)
+            Me.owner = owner
+        End Sub
+        Public Sub AddRange(items As BarItem())
+            For Each i In items
+                Add(i)
+            Next
+        End Sub
+        Protected Overrides Sub InsertItem(index As Integer, item As BarItem)
+            MyBase.InsertItem(index, item)
+            item.Manager = owner
+        End Sub
+    End Class
+
+    Public Class AddRangeCollection(Of T)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+        Public Sub AddRange(items As T())
+            For Each i In items
+                Add(i)
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>The place on the form where bars are docked; the manager puts its strips in it.</summary>
+    Public Class BarDockControl
+        Inherits Control
+        Public Property Manager As BarManager
+        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            AddHandler e.Control.SizeChanged, Sub(s, a) FitContent()
+            FitContent()
+        End Sub
+        Protected Overrides Sub OnControlRemoved(e As ControlEventArgs)
+            MyBase.OnControlRemoved(e)
+            FitContent()
+        End Sub
+        Friend Sub FitContent()
+            Dim n = 0
+            For Each c As Control In Controls
+                n += If(Dock = DockStyle.Left OrElse Dock = DockStyle.Right, c.Width, c.Height)
+            Next
+            If Dock = DockStyle.Left OrElse Dock = DockStyle.Right Then Width = n Else Height = n
+        End Sub
+    End Class
+
+    Public Class BarManager
+        Inherits Component
+        Implements ISupportInitialize
+        Private _form As Control
+        Private initializing As Boolean
+        Private built As Boolean
+        Private ReadOnly popups As New Dictionary(Of Control, PopupMenu)
+        Public Event QueryShowPopupMenu As QueryShowPopupMenuEventHandler
+        Public Event ItemClick As ItemClickEventHandler
+
+        Public Sub New()
+            Bars = New Bars(Me)
+            Items = New BarManagerItems(Me)
+        End Sub
+        Public Sub New(container As IContainer)
+            Me.New()
+            container?.Add(Me)
+        End Sub
+
+        Public ReadOnly Property Bars As Bars
+        Public ReadOnly Property Items As BarManagerItems
+        Public ReadOnly Property DockControls As New AddRangeCollection(Of BarDockControl)
+        Public ReadOnly Property RepositoryItems As New AddRangeCollection(Of RepositoryItem)
+        Public ReadOnly Property Categories As New AddRangeCollection(Of BarManagerCategory)
+        Public Property MainMenu As Bar
+        Public Property StatusBar As Bar
+        Public Property Images As Object
+        Public Property LargeImages As Object
+        Public Property MaxItemId As Integer
+        Public Property AllowCustomization As Boolean = True
+        Public Property AllowQuickCustomization As Boolean = True
+        Public Property AllowShowToolbarsPopup As Boolean = True
+        Public Property ShowFullMenus As Boolean
+        Public Property ShowScreenTipsInToolbars As Boolean = True
+
+        Public Property Form As Control
+            Get
+                Return _form
+            End Get
+            Set(value As Control)
+                _form = value
+                If value IsNot Nothing Then AddHandler value.HandleCreated, Sub(s, e) If Not built Then Rebuild()
+                Rebuild()
+            End Set
+        End Property
+
+        Friend Sub OnItemClick(e As ItemClickEventArgs)
+            RaiseEvent ItemClick(Me, e)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            initializing = True
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            initializing = False
+            Rebuild()
+        End Sub
+
+        ''' <summary>Fills a menu's items with views of the links; a list item adds its strings in place.</summary>
+        Friend Shared Sub FillMenu(target As ToolStripItemCollection, links As BarItemLinkCollection)
+            ForgetViews(target)
+            target.Clear()
+            For Each l In links
+                If l.BeginGroup AndAlso target.Count > 0 Then target.Add(New ToolStripSeparator)
+                Dim li = TryCast(l.Item, BarListItem)
+                If li IsNot Nothing Then
+                    target.AddRange(li.CreateEntries().ToArray())
+                Else
+                    target.Add(l.Item.MakeView(LinkPlace.Menu, l))
+                End If
+            Next
+        End Sub
+
+        Private Shared Sub ForgetViews(items As ToolStripItemCollection)
+            For Each v As ToolStripItem In items
+                Dim bi = TryCast(v.Tag, BarItem)
+                If bi IsNot Nothing Then bi.Views.Remove(v)
+                If TypeOf v Is ToolStripDropDownItem Then ForgetViews(DirectCast(v, ToolStripDropDownItem).DropDownItems)
+            Next
+        End Sub
+
+        ''' <summary>Shows the bars: main menu as a MenuStrip, status bar as a StatusStrip, others as ToolStrips.</summary>
+        Friend Sub Rebuild()
+            If initializing OrElse _form Is Nothing Then Return
+            built = True
+            For Each b In Bars
+                If b.Strip IsNot Nothing Then
+                    ForgetViews(b.Strip.Items)
+                    b.Strip.Parent?.Controls.Remove(b.Strip)
+                    b.Strip.Dispose()
+                    b.Strip = Nothing
+                End If
+            Next
+            Dim ordered = Bars.Where(Function(b) b.Visible).OrderBy(Function(b) If(b Is MainMenu, -1, b.DockRow)).ThenBy(Function(b) b.DockCol).ToList()
+            ' Docked controls stack in reverse order of adding, so the last bar is added first.
+            ordered.Reverse()
+            For Each b In ordered
+                Dim strip As ToolStrip
+                Dim place = LinkPlace.Toolbar
+                If b Is MainMenu Then
+                    strip = New MenuStrip : place = LinkPlace.Menu
+                ElseIf b Is StatusBar Then
+                    strip = New StatusStrip : place = LinkPlace.Status
+                Else
+                    strip = New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden}
+                End If
+                strip.Text = b.Text
+                strip.Stretch = True
+                For Each l In b.ItemLinks
+                    If l.BeginGroup AndAlso strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)
+                    strip.Items.Add(l.Item.MakeView(place, l))
+                Next
+                b.Strip = strip
+                Dim dockStyle = If(b.DockStyle = BarDockStyle.Bottom OrElse b Is StatusBar, System.Windows.Forms.DockStyle.Bottom, If(b.DockStyle = BarDockStyle.Left, System.Windows.Forms.DockStyle.Left, If(b.DockStyle = BarDockStyle.Right, System.Windows.Forms.DockStyle.Right, System.Windows.Forms.DockStyle.Top)))
+                strip.Dock = dockStyle
+                If dockStyle = System.Windows.Forms.DockStyle.Left OrElse dockStyle = System.Windows.Forms.DockStyle.Right Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
+                Dim host As Control = DockControls.FirstOrDefault(Function(d) d.Dock = dockStyle)
+                If host Is Nothing Then host = _form
+                host.Controls.Add(strip)
+                If host Is _form Then strip.SendToBack()
+                If TypeOf strip Is MenuStrip AndAlso TypeOf _form Is Form Then DirectCast(_form, Form).MainMenuStrip = DirectCast(strip, MenuStrip)
+            Next
+            For Each d In DockControls
+                d.FitContent()
+            Next
+        End Sub
+
+        ''' <summary>Attaches a popup menu to a control (Nothing detaches); it opens on a right click.</summary>
+        Public Sub SetPopupContextMenu(control As Control, menu As PopupMenu)
+            If control Is Nothing Then Return
+            If Not popups.ContainsKey(control) Then HookRightClick(control, control)
+            popups(control) = menu
+        End Sub
+
+        Public Function GetPopupContextMenu(control As Control) As PopupMenu
+            Dim m As PopupMenu = Nothing
+            popups.TryGetValue(control, m)
+            Return m
+        End Function
+
+        Private Sub HookRightClick(target As Control, owner As Control)
+            AddHandler target.MouseUp, Sub(s, e) If e.Button = MouseButtons.Right Then ShowContextMenu(owner)
+            For Each c As Control In target.Controls
+                HookRightClick(c, owner)
+            Next
+        End Sub
+
+        Private Sub ShowContextMenu(owner As Control)
+            Dim menu = GetPopupContextMenu(owner)
+            If menu Is Nothing Then Return
+            Dim e As New QueryShowPopupMenuEventArgs(menu, owner, System.Windows.Forms.Control.MousePosition)
+            RaiseEvent QueryShowPopupMenu(Me, e)
+            If Not e.Cancel Then menu.ShowPopup(e.Position)
+        End Sub
+    End Class
+
+    Public Class PopupMenu
+        Inherits Component
+        Private strip As ContextMenuStrip
+        Public Event BeforePopup As CancelEventHandler
+        Public Event Popup As EventHandler
+        Public Event CloseUp As EventHandler
+
+        Public Sub New()
+            LinksPersistInfo = New LinksInfo(ItemLinks)
+        End Sub
+        Public Sub New(container As IContainer)
+            Me.New()
+            container?.Add(Me)
+        End Sub
+
+        Public Property Manager As BarManager
+        Public Property Name As String
+        Public ReadOnly Property ItemLinks As New BarItemLinkCollection
+        Public ReadOnly Property LinksPersistInfo As LinksInfo
+
+        ''' <summary>Opens the menu at a screen point unless a BeforePopup handler cancels it.</summary>
+        Public Sub ShowPopup(position As Point)
+            Dim e As New CancelEventArgs
+            RaiseEvent BeforePopup(Me, e)
+            If e.Cancel Then Return
+            If strip Is Nothing Then
+                strip = New ContextMenuStrip
+                AddHandler strip.Closed, Sub(s, a) RaiseEvent CloseUp(Me, EventArgs.Empty)
+            End If
+            BarManager.FillMenu(strip.Items, ItemLinks)
+            RaiseEvent Popup(Me, EventArgs.Empty)
+            strip.Show(position)
+        End Sub
+
+        Public Sub ShowPopup(manager As BarManager, position As Point)
+            ShowPopup(position)
+        End Sub
+
+        Public Sub HidePopup()
+            strip?.Close()
+        End Sub
+    End Class
+End Namespace

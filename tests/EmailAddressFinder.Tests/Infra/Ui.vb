@@ -1,0 +1,46 @@
+' Runs a test's body on its own STA thread with a WinForms message loop (pumped by Pump).
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+Public Module Ui
+    ''' <summary>Runs body on a new STA thread; closes the forms it left open; rethrows its exception.</summary>
+    Public Sub Run(body As Action, Optional timeoutSeconds As Integer = 120)
+        Modals.Start()
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim t As New Thread(
+            Sub()
+                Try
+                    body()
+                Catch ex As Exception
+                    failure = ExceptionDispatchInfo.Capture(ex)
+                Finally
+                    For Each f In Application.OpenForms.Cast(Of Form).ToArray()
+                        If Not f.InvokeRequired Then f.Dispose()
+                    Next
+                End Try
+            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Dim finished = t.Join(timeoutSeconds * 1000)
+        Modals.Reset()
+        If Not finished Then Throw New TimeoutException("UI thread still running after " & timeoutSeconds & " s")
+        failure?.Throw()
+    End Sub
+
+    ''' <summary>Processes window messages until done() is true; False when timeoutMs passed first.</summary>
+    Public Function Pump(done As Func(Of Boolean), Optional timeoutMs As Integer = 30000) As Boolean
+        Dim sw = Diagnostics.Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            If done() Then Return True
+            Thread.Sleep(10)
+        Loop While sw.ElapsedMilliseconds < timeoutMs
+        Return False
+    End Function
+
+    ''' <summary>Processes window messages for ms milliseconds.</summary>
+    Public Sub Pump(ms As Integer)
+        Pump(Function() False, ms)
+    End Sub
+End Module
