@@ -162,14 +162,14 @@ Partial Public Class frmMain
                         Try
                             ' A line is kept only if it has a dot, parses as a Uri and has a dot
                             ' in its host. Invalid text makes the Uri constructor throw, and the
-                            ' empty Catch drops the line. iNumber still advances for a dropped
-                            ' line, leaving an empty key that the main loop skips.
+                            ' empty Catch drops the line. Kept lines take the next free key, so
+                            ' the main loop, which runs up to the count, reaches every one.
                             If lstr.Contains(".") Then
 
                                 Dim u As New Uri(lstr)
 
                                 If u.Host.Contains(".") Then
-                                    searchLinks.Add(iNumber, lstr)
+                                    searchLinks.Add(searchLinks.Count, lstr)
                                 End If
                             End If
                         Catch

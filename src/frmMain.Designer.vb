@@ -131,8 +131,8 @@ Partial Public Class frmMain
         Me.label16 = New System.Windows.Forms.Label
         Me.textEdit1 = New DevExpress.XtraEditors.TextEdit
         Me.splitContainerControl1 = New DevExpress.XtraEditors.SplitContainerControl
-        Me.gridControlEmailList = New DevExpress.XtraGrid.GridControl
         Me.dataSetEmailList = New System.Data.DataSet
+        Me.gridControlEmailList = New DevExpress.XtraGrid.GridControl
         Me.dataTableEmailAddress = New System.Data.DataTable
         Me.dataColumn1 = New System.Data.DataColumn
         Me.dataColumn2 = New System.Data.DataColumn
@@ -165,9 +165,9 @@ Partial Public Class frmMain
         Me.xtraTabPageSearchEngine.SuspendLayout()
         Me.xtraTabPageStartURL.SuspendLayout()
         Me.splitContainerControl1.SuspendLayout()
-        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dataSetEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dataTableEmailAddress, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.gridViewEmailList, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupControl1.SuspendLayout()
         Me.panelControl1.SuspendLayout()
@@ -206,7 +206,7 @@ Partial Public Class frmMain
         Me.barTools.DockCol = 0
         Me.barTools.DockRow = 1
         Me.barTools.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.barTools.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.btnstart), New DevExpress.XtraBars.LinkPersistInfo(Me.btnPause), New DevExpress.XtraBars.LinkPersistInfo(Me.btnstop), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.ibtnImportCancel, True)})
+        Me.barTools.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.btnstart), New DevExpress.XtraBars.LinkPersistInfo(Me.btnPause), New DevExpress.XtraBars.LinkPersistInfo(Me.btnstop), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.ibtnImportCancel, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iBatchGroupName, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatch), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected)})
         Me.barTools.Text = "Tools"
         '
         'barStatus
@@ -249,7 +249,463 @@ Partial Public Class frmMain
         Me.barDockControlRight.Dock = System.Windows.Forms.DockStyle.Right
         Me.barDockControlRight.Location = New System.Drawing.Point(900, 52)
         Me.barDockControlRight.Size = New System.Drawing.Size(0, 584)
-
+        '
+        'iFileMenu
+        '
+        Me.iFileMenu.Caption = "&File"
+        Me.iFileMenu.Id = 0
+        Me.iFileMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iFileNew), New DevExpress.XtraBars.LinkPersistInfo(Me.iOpenFile), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfileAs), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileImportURL, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileRecentFiles, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileExit, True)})
+        Me.iFileMenu.Name = "iFileMenu"
+        '
+        'iSearchMenu
+        '
+        Me.iSearchMenu.Caption = "&Search"
+        Me.iSearchMenu.Id = 1
+        Me.iSearchMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iExtractURLsFromWebSite), New DevExpress.XtraBars.LinkPersistInfo(Me.iSearchSettings, True)})
+        Me.iSearchMenu.Name = "iSearchMenu"
+        '
+        'iToolsMenu
+        '
+        Me.iToolsMenu.Caption = "&Tools"
+        Me.iToolsMenu.Id = 2
+        Me.iToolsMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iUndo), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolEmailSelectAll, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsInverseSelection), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsSelectDuplicates, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsDeleteSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsClearEmailList), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsEnableTAbleEditing, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolFilterEditor), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolColumnChooser), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatch, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolExtractEmailsFromFile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolExtractEmailsFromDirectories), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsLanguageMenu, True)})
+        Me.iToolsMenu.Name = "iToolsMenu"
+        AddHandler Me.iToolsMenu.Popup, AddressOf Me.iToolsMenu_Popup
+        '
+        'iToolbarSaveResults
+        '
+        Me.iToolbarSaveResults.Caption = "Save &results"
+        Me.iToolbarSaveResults.Id = 3
+        Me.iToolbarSaveResults.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveAllAddressCSV), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveSelectedAddressCSV), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveXML, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveHTML), New DevExpress.XtraBars.LinkPersistInfo(Me.uSavePDF), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveRTF), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveXLS), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlyAll, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlySelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlyChecked)})
+        Me.iToolbarSaveResults.Name = "iToolbarSaveResults"
+        '
+        'iHelpMenu
+        '
+        Me.iHelpMenu.Caption = "&Help"
+        Me.iHelpMenu.Id = 4
+        Me.iHelpMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpTopics), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpSupportRequest), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpProductHomePage), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpBuyNow, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpRegister), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpTransferLicense), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpAboutUs, True)})
+        Me.iHelpMenu.Name = "iHelpMenu"
+        '
+        'iToolsLanguageMenu
+        '
+        Me.iToolsLanguageMenu.Caption = "&Language"
+        Me.iToolsLanguageMenu.Id = 5
+        Me.iToolsLanguageMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageEnglish), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageFrench), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageSpanish), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageDeutsch), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageMagyar), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguagePolski), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageChinese)})
+        Me.iToolsLanguageMenu.Name = "iToolsLanguageMenu"
+        '
+        'iFileRecentFiles
+        '
+        Me.iFileRecentFiles.Caption = "&Recent profiles"
+        Me.iFileRecentFiles.Id = 6
+        Me.iFileRecentFiles.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.liMostRecentFiles)})
+        Me.iFileRecentFiles.Name = "iFileRecentFiles"
+        '
+        'iFileNew
+        '
+        Me.iFileNew.Caption = "&New profile"
+        Me.iFileNew.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N))
+        Me.iFileNew.Id = 7
+        Me.iFileNew.Name = "iFileNew"
+        AddHandler Me.iFileNew.ItemClick, AddressOf Me.iFileNew_ItemClick
+        '
+        'iOpenFile
+        '
+        Me.iOpenFile.Caption = "&Open profile..."
+        Me.iOpenFile.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O))
+        Me.iOpenFile.Id = 8
+        Me.iOpenFile.Name = "iOpenFile"
+        AddHandler Me.iOpenFile.ItemClick, AddressOf Me.iOpenFile_ItemClick
+        '
+        'iSaveProfile
+        '
+        Me.iSaveProfile.Caption = "&Save profile"
+        Me.iSaveProfile.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S))
+        Me.iSaveProfile.Id = 9
+        Me.iSaveProfile.Name = "iSaveProfile"
+        AddHandler Me.iSaveProfile.ItemClick, AddressOf Me.iSaveProfileAs_ItemClick
+        '
+        'iSaveProfileAs
+        '
+        Me.iSaveProfileAs.Caption = "Save profile &as..."
+        Me.iSaveProfileAs.Id = 10
+        Me.iSaveProfileAs.Name = "iSaveProfileAs"
+        AddHandler Me.iSaveProfileAs.ItemClick, AddressOf Me.iSaveProfileAs_ItemClick
+        '
+        'iFileImportURL
+        '
+        Me.iFileImportURL.Caption = "&Import a URL list..."
+        Me.iFileImportURL.Id = 11
+        Me.iFileImportURL.Name = "iFileImportURL"
+        AddHandler Me.iFileImportURL.ItemClick, AddressOf Me.iFileImportURL_ItemClick
+        '
+        'liMostRecentFiles
+        '
+        Me.liMostRecentFiles.Caption = "Recent profiles"
+        Me.liMostRecentFiles.Id = 12
+        Me.liMostRecentFiles.Name = "liMostRecentFiles"
+        AddHandler Me.liMostRecentFiles.ListItemClick, AddressOf Me.liMostRecentFiles_ListItemClick
+        '
+        'iFileExit
+        '
+        Me.iFileExit.Caption = "E&xit"
+        Me.iFileExit.Id = 13
+        Me.iFileExit.Name = "iFileExit"
+        AddHandler Me.iFileExit.ItemClick, AddressOf Me.iFileExit_ItemClick
+        '
+        'iExtractURLsFromWebSite
+        '
+        Me.iExtractURLsFromWebSite.Caption = "&Read the links of a web site..."
+        Me.iExtractURLsFromWebSite.Id = 14
+        Me.iExtractURLsFromWebSite.Name = "iExtractURLsFromWebSite"
+        AddHandler Me.iExtractURLsFromWebSite.ItemClick, AddressOf Me.iExtractURLsFromWebSite_ItemClick
+        '
+        'iSearchSettings
+        '
+        Me.iSearchSettings.Caption = "&Settings..."
+        Me.iSearchSettings.Id = 15
+        Me.iSearchSettings.Name = "iSearchSettings"
+        AddHandler Me.iSearchSettings.ItemClick, AddressOf Me.iSearchSettings_ItemClick
+        '
+        'iUndo
+        '
+        Me.iUndo.Caption = "&Undo"
+        Me.iUndo.Id = 16
+        Me.iUndo.Name = "iUndo"
+        AddHandler Me.iUndo.ItemClick, AddressOf Me.iUndo_ItemClick
+        '
+        'iToolEmailSelectAll
+        '
+        Me.iToolEmailSelectAll.Caption = "Select &all"
+        Me.iToolEmailSelectAll.Id = 17
+        Me.iToolEmailSelectAll.Name = "iToolEmailSelectAll"
+        AddHandler Me.iToolEmailSelectAll.ItemClick, AddressOf Me.iToolEmailSelectAll_ItemClick
+        '
+        'iToolsInverseSelection
+        '
+        Me.iToolsInverseSelection.Caption = "&Inverse selection"
+        Me.iToolsInverseSelection.Id = 18
+        Me.iToolsInverseSelection.Name = "iToolsInverseSelection"
+        AddHandler Me.iToolsInverseSelection.ItemClick, AddressOf Me.iToolsInverseSelection_ItemClick
+        '
+        'iToolsSelectDuplicates
+        '
+        Me.iToolsSelectDuplicates.Caption = "Find d&uplicates"
+        Me.iToolsSelectDuplicates.Id = 19
+        Me.iToolsSelectDuplicates.Name = "iToolsSelectDuplicates"
+        AddHandler Me.iToolsSelectDuplicates.ItemClick, AddressOf Me.iToolsSelectDuplicates_ItemClick
+        '
+        'iToolsDeleteSelected
+        '
+        Me.iToolsDeleteSelected.Caption = "&Delete the selected addresses"
+        Me.iToolsDeleteSelected.Id = 20
+        Me.iToolsDeleteSelected.Name = "iToolsDeleteSelected"
+        AddHandler Me.iToolsDeleteSelected.ItemClick, AddressOf Me.iToolsDeleteSelected_ItemClick
+        '
+        'iToolsClearEmailList
+        '
+        Me.iToolsClearEmailList.Caption = "&Clear the list"
+        Me.iToolsClearEmailList.Id = 21
+        Me.iToolsClearEmailList.Name = "iToolsClearEmailList"
+        AddHandler Me.iToolsClearEmailList.ItemClick, AddressOf Me.iToolsClearEmailList_ItemClick
+        '
+        'iToolsEnableTAbleEditing
+        '
+        Me.iToolsEnableTAbleEditing.Caption = "Enable table &editing"
+        Me.iToolsEnableTAbleEditing.Id = 22
+        Me.iToolsEnableTAbleEditing.Name = "iToolsEnableTAbleEditing"
+        AddHandler Me.iToolsEnableTAbleEditing.ItemClick, AddressOf Me.iToolsEnableTAbleEditing_ItemClick
+        '
+        'iToolFilterEditor
+        '
+        Me.iToolFilterEditor.Caption = "&Filter editor..."
+        Me.iToolFilterEditor.Id = 23
+        Me.iToolFilterEditor.Name = "iToolFilterEditor"
+        AddHandler Me.iToolFilterEditor.ItemClick, AddressOf Me.iToolFilterEditor_ItemClick
+        '
+        'iToolColumnChooser
+        '
+        Me.iToolColumnChooser.Caption = "Column edi&tor"
+        Me.iToolColumnChooser.Id = 24
+        Me.iToolColumnChooser.Name = "iToolColumnChooser"
+        AddHandler Me.iToolColumnChooser.ItemClick, AddressOf Me.iToolColumnChooser_ItemClick
+        '
+        'iBatchGroupName
+        '
+        Me.iBatchGroupName.Caption = "Group:"
+        Me.iBatchGroupName.Edit = Me.repositoryItemTextEditGroup
+        Me.iBatchGroupName.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.Caption
+        Me.iBatchGroupName.Width = 120
+        Me.iBatchGroupName.Id = 25
+        Me.iBatchGroupName.Name = "iBatchGroupName"
+        '
+        'iToolAddGroupBatch
+        '
+        Me.iToolAddGroupBatch.Caption = "Group on &all rows"
+        Me.iToolAddGroupBatch.Id = 26
+        Me.iToolAddGroupBatch.Name = "iToolAddGroupBatch"
+        AddHandler Me.iToolAddGroupBatch.ItemClick, AddressOf Me.iToolAddGroupBatch_ItemClick
+        '
+        'iToolAddGroupBatchSelected
+        '
+        Me.iToolAddGroupBatchSelected.Caption = "Group on the &selected rows"
+        Me.iToolAddGroupBatchSelected.Id = 27
+        Me.iToolAddGroupBatchSelected.Name = "iToolAddGroupBatchSelected"
+        AddHandler Me.iToolAddGroupBatchSelected.ItemClick, AddressOf Me.iToolAddGroupBatch_ItemClick
+        '
+        'iToolExtractEmailsFromFile
+        '
+        Me.iToolExtractEmailsFromFile.Caption = "Extract addresses from &files..."
+        Me.iToolExtractEmailsFromFile.Id = 28
+        Me.iToolExtractEmailsFromFile.Name = "iToolExtractEmailsFromFile"
+        AddHandler Me.iToolExtractEmailsFromFile.ItemClick, AddressOf Me.iToolExtractEmailsFromFile_ItemClick
+        '
+        'iToolExtractEmailsFromDirectories
+        '
+        Me.iToolExtractEmailsFromDirectories.Caption = "Extract addresses from a f&older..."
+        Me.iToolExtractEmailsFromDirectories.Id = 29
+        Me.iToolExtractEmailsFromDirectories.Name = "iToolExtractEmailsFromDirectories"
+        AddHandler Me.iToolExtractEmailsFromDirectories.ItemClick, AddressOf Me.iToolExtractEmailsFromDirectories_ItemClick
+        '
+        'iToolLanguageEnglish
+        '
+        Me.iToolLanguageEnglish.Caption = "English"
+        Me.iToolLanguageEnglish.Id = 30
+        Me.iToolLanguageEnglish.Name = "iToolLanguageEnglish"
+        AddHandler Me.iToolLanguageEnglish.ItemClick, AddressOf Me.iToolLanguageEnglish_ItemClick
+        '
+        'iToolLanguageFrench
+        '
+        Me.iToolLanguageFrench.Caption = "Français"
+        Me.iToolLanguageFrench.Id = 31
+        Me.iToolLanguageFrench.Name = "iToolLanguageFrench"
+        AddHandler Me.iToolLanguageFrench.ItemClick, AddressOf Me.iToolLanguageFrench_ItemClick
+        '
+        'iToolLanguageSpanish
+        '
+        Me.iToolLanguageSpanish.Caption = "Español"
+        Me.iToolLanguageSpanish.Id = 32
+        Me.iToolLanguageSpanish.Name = "iToolLanguageSpanish"
+        AddHandler Me.iToolLanguageSpanish.ItemClick, AddressOf Me.iToolLanguageSpanish_ItemClick
+        '
+        'iToolLanguageDeutsch
+        '
+        Me.iToolLanguageDeutsch.Caption = "Deutsch"
+        Me.iToolLanguageDeutsch.Id = 33
+        Me.iToolLanguageDeutsch.Name = "iToolLanguageDeutsch"
+        AddHandler Me.iToolLanguageDeutsch.ItemClick, AddressOf Me.iToolLanguageDeutsch_ItemClick
+        '
+        'iToolLanguageMagyar
+        '
+        Me.iToolLanguageMagyar.Caption = "Magyar"
+        Me.iToolLanguageMagyar.Id = 34
+        Me.iToolLanguageMagyar.Name = "iToolLanguageMagyar"
+        AddHandler Me.iToolLanguageMagyar.ItemClick, AddressOf Me.iToolLanguageMagyar_ItemClick
+        '
+        'iToolLanguagePolski
+        '
+        Me.iToolLanguagePolski.Caption = "Polski"
+        Me.iToolLanguagePolski.Id = 35
+        Me.iToolLanguagePolski.Name = "iToolLanguagePolski"
+        AddHandler Me.iToolLanguagePolski.ItemClick, AddressOf Me.iToolLanguagePolski_ItemClick
+        '
+        'iToolLanguageChinese
+        '
+        Me.iToolLanguageChinese.Caption = "Chinese"
+        Me.iToolLanguageChinese.Id = 36
+        Me.iToolLanguageChinese.Name = "iToolLanguageChinese"
+        AddHandler Me.iToolLanguageChinese.ItemClick, AddressOf Me.iToolLanguageChinese_ItemClick
+        '
+        'iSaveAllAddressCSV
+        '
+        Me.iSaveAllAddressCSV.Caption = "All addresses as &CSV..."
+        Me.iSaveAllAddressCSV.Id = 37
+        Me.iSaveAllAddressCSV.Name = "iSaveAllAddressCSV"
+        AddHandler Me.iSaveAllAddressCSV.ItemClick, AddressOf Me.iSaveAllAddressCSV_ItemClick
+        '
+        'iSaveSelectedAddressCSV
+        '
+        Me.iSaveSelectedAddressCSV.Caption = "Selected addresses as C&SV..."
+        Me.iSaveSelectedAddressCSV.Id = 38
+        Me.iSaveSelectedAddressCSV.Name = "iSaveSelectedAddressCSV"
+        AddHandler Me.iSaveSelectedAddressCSV.ItemClick, AddressOf Me.iSaveSelectedAddressCSV_ItemClick
+        '
+        'iSaveXML
+        '
+        Me.iSaveXML.Caption = "&XML..."
+        Me.iSaveXML.Id = 39
+        Me.iSaveXML.Name = "iSaveXML"
+        AddHandler Me.iSaveXML.ItemClick, AddressOf Me.iSaveXML_ItemClick
+        '
+        'iSaveHTML
+        '
+        Me.iSaveHTML.Caption = "&HTML..."
+        Me.iSaveHTML.Id = 40
+        Me.iSaveHTML.Name = "iSaveHTML"
+        AddHandler Me.iSaveHTML.ItemClick, AddressOf Me.iSaveHTML_ItemClick
+        '
+        'uSavePDF
+        '
+        Me.uSavePDF.Caption = "&PDF..."
+        Me.uSavePDF.Id = 41
+        Me.uSavePDF.Name = "uSavePDF"
+        AddHandler Me.uSavePDF.ItemClick, AddressOf Me.uSavePDF_ItemClick
+        '
+        'iSaveRTF
+        '
+        Me.iSaveRTF.Caption = "&RTF..."
+        Me.iSaveRTF.Id = 42
+        Me.iSaveRTF.Name = "iSaveRTF"
+        AddHandler Me.iSaveRTF.ItemClick, AddressOf Me.iSaveRTF_ItemClick
+        '
+        'iSaveXLS
+        '
+        Me.iSaveXLS.Caption = "&Excel (XLS)..."
+        Me.iSaveXLS.Id = 43
+        Me.iSaveXLS.Name = "iSaveXLS"
+        AddHandler Me.iSaveXLS.ItemClick, AddressOf Me.iSaveXLS_ItemClick
+        '
+        'iSaveEmailAddreOnlyAll
+        '
+        Me.iSaveEmailAddreOnlyAll.Caption = "Addresses only, &all..."
+        Me.iSaveEmailAddreOnlyAll.Id = 44
+        Me.iSaveEmailAddreOnlyAll.Name = "iSaveEmailAddreOnlyAll"
+        AddHandler Me.iSaveEmailAddreOnlyAll.ItemClick, AddressOf Me.iSaveEmailAddreOnlyAll_ItemClick
+        '
+        'iSaveEmailAddreOnlySelected
+        '
+        Me.iSaveEmailAddreOnlySelected.Caption = "Addresses only, s&elected..."
+        Me.iSaveEmailAddreOnlySelected.Id = 45
+        Me.iSaveEmailAddreOnlySelected.Name = "iSaveEmailAddreOnlySelected"
+        AddHandler Me.iSaveEmailAddreOnlySelected.ItemClick, AddressOf Me.iSaveEmailAddreOnlySelected_ItemClick
+        '
+        'iSaveEmailAddreOnlyChecked
+        '
+        Me.iSaveEmailAddreOnlyChecked.Caption = "Addresses only, chec&ked..."
+        Me.iSaveEmailAddreOnlyChecked.Id = 46
+        Me.iSaveEmailAddreOnlyChecked.Name = "iSaveEmailAddreOnlyChecked"
+        AddHandler Me.iSaveEmailAddreOnlyChecked.ItemClick, AddressOf Me.iSaveEmailAddreOnlyChecked_ItemClick
+        '
+        'iHelpTopics
+        '
+        Me.iHelpTopics.Caption = "Help &topics"
+        Me.iHelpTopics.ItemShortcut = New DevExpress.XtraBars.BarShortcut(System.Windows.Forms.Keys.F1)
+        Me.iHelpTopics.Id = 47
+        Me.iHelpTopics.Name = "iHelpTopics"
+        AddHandler Me.iHelpTopics.ItemClick, AddressOf Me.iHelpTopics_ItemClick
+        '
+        'iHelpSupportRequest
+        '
+        Me.iHelpSupportRequest.Caption = "&Support request"
+        Me.iHelpSupportRequest.Id = 48
+        Me.iHelpSupportRequest.Name = "iHelpSupportRequest"
+        AddHandler Me.iHelpSupportRequest.ItemClick, AddressOf Me.iHelpSupportRequest_ItemClick
+        '
+        'iHelpProductHomePage
+        '
+        Me.iHelpProductHomePage.Caption = "&Home page"
+        Me.iHelpProductHomePage.Id = 49
+        Me.iHelpProductHomePage.Name = "iHelpProductHomePage"
+        AddHandler Me.iHelpProductHomePage.ItemClick, AddressOf Me.iHelpProductHomePage_ItemClick
+        '
+        'iHelpBuyNow
+        '
+        Me.iHelpBuyNow.Caption = "&Buy now"
+        Me.iHelpBuyNow.Id = 50
+        Me.iHelpBuyNow.Name = "iHelpBuyNow"
+        AddHandler Me.iHelpBuyNow.ItemClick, AddressOf Me.iHelpBuyNow_ItemClick
+        '
+        'iHelpRegister
+        '
+        Me.iHelpRegister.Caption = "&Register..."
+        Me.iHelpRegister.Id = 51
+        Me.iHelpRegister.Name = "iHelpRegister"
+        AddHandler Me.iHelpRegister.ItemClick, AddressOf Me.iHelpRegister_ItemClick
+        '
+        'iHelpTransferLicense
+        '
+        Me.iHelpTransferLicense.Caption = "&Transfer the licence..."
+        Me.iHelpTransferLicense.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.iHelpTransferLicense.Id = 52
+        Me.iHelpTransferLicense.Name = "iHelpTransferLicense"
+        AddHandler Me.iHelpTransferLicense.ItemClick, AddressOf Me.iHelpTransferLicense_ItemClick
+        '
+        'iHelpAboutUs
+        '
+        Me.iHelpAboutUs.Caption = "&About..."
+        Me.iHelpAboutUs.Id = 53
+        Me.iHelpAboutUs.Name = "iHelpAboutUs"
+        AddHandler Me.iHelpAboutUs.ItemClick, AddressOf Me.iHelpAboutUs_ItemClick
+        '
+        'btnstart
+        '
+        Me.btnstart.Caption = "Start"
+        Me.btnstart.Id = 54
+        Me.btnstart.Name = "btnstart"
+        AddHandler Me.btnstart.ItemClick, AddressOf Me.btnstart_ItemClick
+        '
+        'btnPause
+        '
+        Me.btnPause.Caption = "Pause"
+        Me.btnPause.Enabled = False
+        Me.btnPause.Id = 55
+        Me.btnPause.Name = "btnPause"
+        AddHandler Me.btnPause.ItemClick, AddressOf Me.btnPause_ItemClick
+        '
+        'btnstop
+        '
+        Me.btnstop.Caption = "Stop"
+        Me.btnstop.Enabled = False
+        Me.btnstop.Id = 56
+        Me.btnstop.Name = "btnstop"
+        AddHandler Me.btnstop.ItemClick, AddressOf Me.btnstop_ItemClick
+        '
+        'ibtnImportCancel
+        '
+        Me.ibtnImportCancel.Caption = "Cancel import"
+        Me.ibtnImportCancel.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.ibtnImportCancel.Id = 57
+        Me.ibtnImportCancel.Name = "ibtnImportCancel"
+        AddHandler Me.ibtnImportCancel.ItemClick, AddressOf Me.iImportCancel_ItemClick
+        '
+        'iStatusTotalURL
+        '
+        Me.iStatusTotalURL.Caption = "Ready"
+        Me.iStatusTotalURL.TextAlignment = System.Drawing.StringAlignment.Near
+        Me.iStatusTotalURL.Id = 58
+        Me.iStatusTotalURL.Name = "iStatusTotalURL"
+        '
+        'iStatusTotalURLDone
+        '
+        Me.iStatusTotalURLDone.Caption = "0 URLs done"
+        Me.iStatusTotalURLDone.TextAlignment = System.Drawing.StringAlignment.Near
+        Me.iStatusTotalURLDone.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.iStatusTotalURLDone.Id = 59
+        Me.iStatusTotalURLDone.Name = "iStatusTotalURLDone"
+        '
+        'iStatusTotalExtractedEmail
+        '
+        Me.iStatusTotalExtractedEmail.Caption = "0 addresses found"
+        Me.iStatusTotalExtractedEmail.TextAlignment = System.Drawing.StringAlignment.Near
+        Me.iStatusTotalExtractedEmail.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.iStatusTotalExtractedEmail.Id = 60
+        Me.iStatusTotalExtractedEmail.Name = "iStatusTotalExtractedEmail"
+        '
+        'pbar
+        '
+        Me.pbar.Edit = Me.repositoryItemMarqueeProgressBar1
+        Me.pbar.Width = 120
+        Me.pbar.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.pbar.Id = 61
+        Me.pbar.Name = "pbar"
+        '
+        'iStatusProgressBar
+        '
+        Me.iStatusProgressBar.Edit = Me.repositoryItemProgressBar1
+        Me.iStatusProgressBar.EditValue = 0
+        Me.iStatusProgressBar.Width = 160
+        Me.iStatusProgressBar.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.iStatusProgressBar.Id = 62
+        Me.iStatusProgressBar.Name = "iStatusProgressBar"
         '
         'repositoryItemMarqueeProgressBar1
         '
@@ -266,7 +722,7 @@ Partial Public Class frmMain
         '
         'popupMenu1
         '
-        Me.popupMenu1.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iToolEmailSelectAll), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsInverseSelection), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsSelectDuplicates, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsDeleteSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iBatchGroupName, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveSelectedAddressCSV, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlySelected)})
+        Me.popupMenu1.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iToolEmailSelectAll), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsInverseSelection), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsSelectDuplicates, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsDeleteSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveSelectedAddressCSV, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlySelected)})
         Me.popupMenu1.Manager = Me.barManager1
         Me.popupMenu1.Name = "popupMenu1"
         AddHandler Me.popupMenu1.BeforePopup, AddressOf Me.popupMenu1_BeforePopup
@@ -905,9 +1361,9 @@ Partial Public Class frmMain
         Me.xtraTabPageStartURL.ResumeLayout(False)
         Me.xtraTabPageStartURL.PerformLayout()
         Me.splitContainerControl1.ResumeLayout(False)
-        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dataSetEmailList, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dataTableEmailAddress, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.gridControlEmailList, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.gridViewEmailList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupControl1.ResumeLayout(False)
         Me.panelControl1.ResumeLayout(False)

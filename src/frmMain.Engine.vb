@@ -12,7 +12,7 @@ Partial Public Class frmMain
     ''' A telephone number: an optional "+" or area code in brackets, then groups of digits parted by
     ''' spaces, dots, dashes or slashes. exractmails keeps the ones with 7 to 15 digits.
     ''' </summary>
-    Private Shared ReadOnly phoneNumberRegex As New System.Text.RegularExpressions.Regex("(?<![\w+])(?:\+\d{1,3}[\s.\-]?)?(?:\(\d{1,5}\)[\s.\-]?)?\d{2,5}(?:[\s.\-/]\d{2,5}){1,4}(?!\w)", System.Text.RegularExpressions.RegexOptions.Compiled)
+    Private Shared ReadOnly phoneNumberRegex As New System.Text.RegularExpressions.Regex("(?<![\w+])(?:\+\d{1,3}[\s.\-]?)?(?:\(\d{1,5}\)[\s.\-]?)?\d{1,5}(?:[\s.\-/]\d{2,5}){1,4}(?!\w)", System.Text.RegularExpressions.RegexOptions.Compiled)
 
     Private Shared ReadOnly pageTitleRegex As New System.Text.RegularExpressions.Regex("<title[^>]*>(.*?)</title>", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Singleline Or System.Text.RegularExpressions.RegexOptions.Compiled)
 
@@ -122,7 +122,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Starts a getEmailsFromWebSitesSimpleMode_DoWork worker on "page;url" once a slot is free,
-    ''' and counts the link in linkcount and the found-links status text.
+    ''' and counts the link in linkcount (the batch's cap) and processedURLs (the status text).
     ''' </summary>
     Private Sub StartPageWorker(ByVal page As String, ByVal url As String, ByVal visited As List(Of String))
         WaitWhileSavingAndPaused()
@@ -130,8 +130,8 @@ Partial Public Class frmMain
 
         visited.Add(url)
         linkcount += 1
-        totalJobToDo += 1
-        Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Me.TotalNumberOfFoundLink, linkcount))
+        processedURLs += 1
+        Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Me.TotalNumberOfFoundLink, processedURLs))
 
         Dim bw As New System.ComponentModel.BackgroundWorker()
         AddHandler bw.DoWork, AddressOf Me.getEmailsFromWebSitesSimpleMode_DoWork

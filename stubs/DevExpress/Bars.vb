@@ -38,19 +38,6 @@ Namespace DevExpress.XtraBars
         CaptionGlyph
     End Enum
 
-    Public Enum BarStaticItemSize
-        None
-        Content
-        Spring
-    End Enum
-
-    Public Enum BarButtonStyle
-        [Default]
-        Check
-        DropDown
-        CheckDropDown
-    End Enum
-
     Public Class ItemClickEventArgs
         Inherits EventArgs
         Public Sub New(item As BarItem, link As BarItemLink)
@@ -87,14 +74,6 @@ Namespace DevExpress.XtraBars
             Me.Key = key
         End Sub
         Public ReadOnly Property Key As Keys
-    End Class
-
-    Public Class BarManagerCategory
-        Public Sub New(name As String, guid As Guid)
-            Me.Name = name : Me.Guid = guid
-        End Sub
-        Public Property Name As String
-        Public Property Guid As Guid
     End Class
 
     ''' <summary>Where a link is shown; the view made for it differs.</summary>
@@ -229,16 +208,10 @@ Namespace DevExpress.XtraBars
         End Property
 
         Public Property LargeGlyph As Image
-        Public Property ImageIndex As Integer = -1
-        Public Property LargeImageIndex As Integer = -1
-        Public Property Hint As String
-        Public Property Description As String
         Public Property Id As Integer
         Public Property Name As String
         Public Property ItemShortcut As BarShortcut
         Public Property PaintStyle As BarItemPaintStyle
-        Public Property CategoryGuid As Guid
-        Public Property Tag As Object
 
         Friend ReadOnly Property Shown As Boolean
             Get
@@ -246,19 +219,6 @@ Namespace DevExpress.XtraBars
             End Get
         End Property
 
-        Friend Function SmallImage() As Image
-            If _glyph IsNot Nothing Then Return _glyph
-            Dim il = TryCast(_manager?.Images, ImageList)
-            If il IsNot Nothing AndAlso ImageIndex >= 0 AndAlso ImageIndex < il.Images.Count Then Return il.Images(ImageIndex)
-            Return Nothing
-        End Function
-
-        Friend Overridable Function LargeImage() As Image
-            If LargeGlyph IsNot Nothing Then Return LargeGlyph
-            Dim il = TryCast(_manager?.LargeImages, ImageList)
-            If il IsNot Nothing AndAlso LargeImageIndex >= 0 AndAlso LargeImageIndex < il.Images.Count Then Return il.Images(LargeImageIndex)
-            Return SmallImage()
-        End Function
 
         ''' <summary>Makes the Windows Forms item that shows a link of this item.</summary>
         Friend Overridable Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
@@ -273,7 +233,15 @@ Namespace DevExpress.XtraBars
         End Function
 
         Friend Function MakeView(place As LinkPlace, link As BarItemLink) As ToolStripItem
-            Dim v = CreateView(place, link)
+            Return Register(CreateView(place, link))
+        End Function
+
+        ''' <summary>The views of one link; an editor with a caption gets a label before it.</summary>
+        Friend Overridable Function MakeViews(place As LinkPlace, link As BarItemLink) As ToolStripItem()
+            Return {MakeView(place, link)}
+        End Function
+
+        Friend Function Register(v As ToolStripItem) As ToolStripItem
             v.Tag = Me
             Views.Add(v)
             ShowState(v)
@@ -295,12 +263,13 @@ Namespace DevExpress.XtraBars
         ''' <summary>Puts caption, image, enabled and visible state onto one view.</summary>
         Friend Overridable Sub ShowState(v As ToolStripItem)
             If Not TypeOf v Is ToolStripControlHost Then v.Text = _caption
-            v.ToolTipText = If(Hint, "")
             v.Enabled = _enabled
             v.Available = Shown
-            If Not TypeOf v Is ToolStripControlHost Then v.Image = If(v.TextImageRelation = TextImageRelation.ImageAboveText, LargeImage(), SmallImage())
+            ' Mono keeps painting a hidden host's control unless the control is hidden too.
+            If TypeOf v Is ToolStripControlHost Then DirectCast(v, ToolStripControlHost).Control.Visible = Shown
+            If Not TypeOf v Is ToolStripControlHost Then v.Image = If(v.TextImageRelation = TextImageRelation.ImageAboveText AndAlso LargeGlyph IsNot Nothing, LargeGlyph, _glyph)
             Dim mi = TryCast(v, ToolStripMenuItem)
-            If mi IsNot Nothing AndAlso ItemShortcut IsNot Nothing AndAlso mi.OwnerItem IsNot Nothing Then
+            If mi IsNot Nothing AndAlso ItemShortcut IsNot Nothing Then
                 Try
                     mi.ShortcutKeys = ItemShortcut.Key
                 Catch
@@ -322,14 +291,10 @@ Namespace DevExpress.XtraBars
 
     Public Class BarButtonItem
         Inherits BarItem
-        Public Property ButtonStyle As BarButtonStyle
-        Public Property DropDownControl As PopupMenu
     End Class
 
     Public Class BarLargeButtonItem
         Inherits BarButtonItem
-        Public Property CaptionAlignment As BarItemCaptionAlignment = BarItemCaptionAlignment.Bottom
-        Public Property MinSize As Size
         Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
             Dim v = MyBase.CreateView(place, link)
             If place = LinkPlace.Toolbar Then
@@ -339,13 +304,6 @@ Namespace DevExpress.XtraBars
             Return v
         End Function
     End Class
-
-    Public Enum BarItemCaptionAlignment
-        Left
-        Top
-        Right
-        Bottom
-    End Enum
 
     Public Class BarCheckItem
         Inherits BarItem
@@ -379,14 +337,9 @@ Namespace DevExpress.XtraBars
 
     Public Class BarStaticItem
         Inherits BarItem
-        Public Property AutoSize As BarStaticItemSize = BarStaticItemSize.Content
-        Public Property Width As Integer
         Public Property TextAlignment As StringAlignment = StringAlignment.Near
-        Public Property LeftIndent As Integer
-        Public Property RightIndent As Integer
         Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
-            Dim v As ToolStripLabel = If(place = LinkPlace.Status, New ToolStripStatusLabel With {.Spring = AutoSize = BarStaticItemSize.Spring}, New ToolStripLabel)
-            If AutoSize = BarStaticItemSize.None AndAlso Width > 0 Then v.AutoSize = False : v.Width = Width
+            Dim v As ToolStripLabel = If(place = LinkPlace.Status, New ToolStripStatusLabel, New ToolStripLabel)
             v.TextAlign = If(TextAlignment = StringAlignment.Far, ContentAlignment.MiddleRight, If(TextAlignment = StringAlignment.Center, ContentAlignment.MiddleCenter, ContentAlignment.MiddleLeft))
             AddHandler v.Click, Sub(s, e) OnClick(link)
             Return v
@@ -412,26 +365,42 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
+        Friend Overrides Function MakeViews(place As LinkPlace, link As BarItemLink) As ToolStripItem()
+            If Caption = "" OrElse (PaintStyle <> BarItemPaintStyle.Caption AndAlso PaintStyle <> BarItemPaintStyle.CaptionGlyph AndAlso place <> LinkPlace.Menu) OrElse TypeOf Edit Is RepositoryItemProgressBar OrElse TypeOf Edit Is RepositoryItemMarqueeProgressBar Then Return MyBase.MakeViews(place, link)
+            Return {Register(New ToolStripLabel), MakeView(place, link)}
+        End Function
+
         Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
             If TypeOf Edit Is RepositoryItemMarqueeProgressBar Then
                 Return New ToolStripProgressBar With {.Style = ProgressBarStyle.Marquee, .AutoSize = False, .Width = Width}
             End If
             Dim pb = TryCast(Edit, RepositoryItemProgressBar)
             If pb IsNot Nothing Then
-                Return New ToolStripProgressBar With {.Minimum = pb.Minimum, .Maximum = pb.Maximum, .AutoSize = False, .Width = Width}
+                Return New ToolStripProgressBar With {.Minimum = 0, .Maximum = 100, .AutoSize = False, .Width = Width}
             End If
-            Dim tb As New ToolStripTextBox With {.AutoSize = False, .Width = Width}
+            Dim box As New TextBox
             Dim te = TryCast(Edit, RepositoryItemTextEdit)
-            If te IsNot Nothing Then tb.TextBox.PasswordChar = te.PasswordChar
-            AddHandler tb.TextChanged, Sub(s, e)
-                                           If Not Object.Equals(tb.Text, If(_value Is Nothing, "", _value.ToString())) Then
-                                               _value = tb.Text
-                                               UpdateViews()
-                                               RaiseEvent EditValueChanged(Me, EventArgs.Empty)
-                                           End If
-                                       End Sub
-            Return tb
+            If te IsNot Nothing Then box.PasswordChar = te.PasswordChar
+            AddHandler box.TextChanged, Sub(s, e)
+                                            If box.Text <> If(_value Is Nothing, "", _value.ToString()) Then
+                                                _value = box.Text
+                                                UpdateViews()
+                                                RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+                                            End If
+                                        End Sub
+            Return New EditHost(box) With {.AutoSize = False, .Size = New Size(Width, 21)}
         End Function
+
+        ''' <summary>Hosts the text box at the item's width (Mono's ToolStripTextBox takes no width).</summary>
+        Private Class EditHost
+            Inherits ToolStripControlHost
+            Public Sub New(c As Control)
+                MyBase.New(c)
+            End Sub
+            Public Overrides Function GetPreferredSize(constrainingSize As Size) As Size
+                Return Size
+            End Function
+        End Class
 
         Friend Overrides Sub ShowState(v As ToolStripItem)
             MyBase.ShowState(v)
@@ -439,7 +408,7 @@ Namespace DevExpress.XtraBars
             If pb IsNot Nothing AndAlso pb.Style <> ProgressBarStyle.Marquee Then
                 Dim n As Integer
                 If _value IsNot Nothing AndAlso Integer.TryParse(Convert.ToString(_value), n) Then pb.Value = Math.Max(pb.Minimum, Math.Min(pb.Maximum, n)) Else pb.Value = pb.Minimum
-            ElseIf TypeOf v Is ToolStripTextBox AndAlso Not DirectCast(v, ToolStripTextBox).Focused Then
+            ElseIf TypeOf v Is EditHost AndAlso Not DirectCast(v, EditHost).Focused Then
                 Dim t = If(_value Is Nothing, "", _value.ToString())
                 If v.Text <> t Then v.Text = t
             End If
@@ -474,15 +443,12 @@ Namespace DevExpress.XtraBars
         Inherits BarItem
         Public Event ListItemClick As ListItemClickEventHandler
         Public ReadOnly Property Strings As New System.Collections.ObjectModel.Collection(Of String)
-        Public Property ShowNumbers As Boolean
-        Public Property ShowChecks As Boolean
-        Public Property ItemIndex As Integer = -1
 
         Friend Function CreateEntries() As List(Of ToolStripItem)
             Dim list As New List(Of ToolStripItem)
             For i = 0 To Strings.Count - 1
                 Dim index = i
-                Dim mi As New ToolStripMenuItem(If(ShowNumbers, "&" & (i + 1).ToString() & " ", "") & Strings(i)) With {.Enabled = Enabled, .Checked = ShowChecks AndAlso i = ItemIndex}
+                Dim mi As New ToolStripMenuItem(Strings(i)) With {.Enabled = Enabled}
                 AddHandler mi.Click, Sub(s, e) PerformListItemClick(index)
                 list.Add(mi)
             Next
@@ -490,7 +456,6 @@ Namespace DevExpress.XtraBars
         End Function
 
         Public Sub PerformListItemClick(index As Integer)
-            ItemIndex = index
             RaiseEvent ListItemClick(If(CObj(Manager), Me), New ListItemClickEventArgs(index))
         End Sub
 
@@ -509,9 +474,7 @@ Namespace DevExpress.XtraBars
         Public Property MultiLine As Boolean
         Public Property UseWholeRow As Boolean
         Public Property DrawDragBorder As Boolean = True
-        Public Property DrawSizeGrip As Boolean
         Public Property AllowQuickCustomization As Boolean = True
-        Public Property AllowRename As Boolean
     End Class
 
     Public Class Bar
@@ -538,8 +501,6 @@ Namespace DevExpress.XtraBars
         Public Property DockStyle As BarDockStyle = BarDockStyle.Top
         Public Property DockCol As Integer
         Public Property DockRow As Integer
-        Public Property Offset As Integer
-        Public Property FloatLocation As Point
         Public Property Visible As Boolean = True
         Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
         Public ReadOnly Property OptionsBar As New BarOptions
@@ -637,17 +598,9 @@ Namespace DevExpress.XtraBars
         Public ReadOnly Property Items As BarManagerItems
         Public ReadOnly Property DockControls As New AddRangeCollection(Of BarDockControl)
         Public ReadOnly Property RepositoryItems As New AddRangeCollection(Of RepositoryItem)
-        Public ReadOnly Property Categories As New AddRangeCollection(Of BarManagerCategory)
         Public Property MainMenu As Bar
         Public Property StatusBar As Bar
-        Public Property Images As Object
-        Public Property LargeImages As Object
         Public Property MaxItemId As Integer
-        Public Property AllowCustomization As Boolean = True
-        Public Property AllowQuickCustomization As Boolean = True
-        Public Property AllowShowToolbarsPopup As Boolean = True
-        Public Property ShowFullMenus As Boolean
-        Public Property ShowScreenTipsInToolbars As Boolean = True
 
         Public Property Form As Control
             Get
@@ -683,7 +636,7 @@ Namespace DevExpress.XtraBars
                 If li IsNot Nothing Then
                     target.AddRange(li.CreateEntries().ToArray())
                 Else
-                    target.Add(l.Item.MakeView(LinkPlace.Menu, l))
+                    target.AddRange(l.Item.MakeViews(LinkPlace.Menu, l))
                 End If
             Next
         End Sub
@@ -725,7 +678,7 @@ Namespace DevExpress.XtraBars
                 strip.Stretch = True
                 For Each l In b.ItemLinks
                     If l.BeginGroup AndAlso strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)
-                    strip.Items.Add(l.Item.MakeView(place, l))
+                    strip.Items.AddRange(l.Item.MakeViews(place, l))
                 Next
                 b.Strip = strip
                 Dim dockStyle = If(b.DockStyle = BarDockStyle.Bottom OrElse b Is StatusBar, System.Windows.Forms.DockStyle.Bottom, If(b.DockStyle = BarDockStyle.Left, System.Windows.Forms.DockStyle.Left, If(b.DockStyle = BarDockStyle.Right, System.Windows.Forms.DockStyle.Right, System.Windows.Forms.DockStyle.Top)))

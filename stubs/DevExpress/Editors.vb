@@ -5,7 +5,7 @@ Imports XC = DevExpress.XtraEditors.Controls
 Namespace DevExpress.Utils
     Public Class AppearanceOptions
         Friend Owner As AppearanceObject
-        Private _f, _b, _fc As Boolean
+        Private _f, _b As Boolean
         Public Property UseFont As Boolean
             Get
                 Return _f
@@ -22,22 +22,11 @@ Namespace DevExpress.Utils
                 _b = value : Owner?.OnChanged()
             End Set
         End Property
-        Public Property UseForeColor As Boolean
-            Get
-                Return _fc
-            End Get
-            Set(value As Boolean)
-                _fc = value : Owner?.OnChanged()
-            End Set
-        End Property
-        Public Property UseTextOptions As Boolean
-        Public Property UseBorderColor As Boolean
-        Public Property UseImage As Boolean
     End Class
 
     Public Class AppearanceObject
         Private _font As Font
-        Private _back, _back2, _fore As Color
+        Private _back, _back2 As Color
         Private _mode As Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions With {.Owner = Me}
         Friend Event Changed As EventHandler
@@ -68,14 +57,6 @@ Namespace DevExpress.Utils
                 _back2 = value : OnChanged()
             End Set
         End Property
-        Public Property ForeColor As Color
-            Get
-                Return _fore
-            End Get
-            Set(value As Color)
-                _fore = value : OnChanged()
-            End Set
-        End Property
         Public Property GradientMode As Drawing2D.LinearGradientMode
             Get
                 Return _mode
@@ -84,31 +65,18 @@ Namespace DevExpress.Utils
                 _mode = value : OnChanged()
             End Set
         End Property
-        Public Property BorderColor As Color
 
         ''' <summary>Puts the colours and font that the options switch on onto a control.</summary>
         Friend Sub ApplyTo(c As Control)
             If Options.UseFont AndAlso _font IsNot Nothing Then c.Font = _font
             If Options.UseBackColor Then c.BackColor = _back
-            If Options.UseForeColor Then c.ForeColor = _fore
         End Sub
     End Class
 End Namespace
 
 Namespace DevExpress.LookAndFeel
-    Public Enum LookAndFeelStyle
-        Flat
-        UltraFlat
-        Style3D
-        Office2003
-        Skin
-    End Enum
-
     Public Class UserLookAndFeel
         Public Property SkinName As String = "Caramel"
-        Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
-        Public Property UseDefaultLookAndFeel As Boolean = True
-        Public Property UseWindowsXPTheme As Boolean
     End Class
 
     Public Class DefaultLookAndFeel
@@ -168,23 +136,10 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Enum ButtonPredefines
         Glyph
-        Close
-        Right
-        Left
-        Up
-        Down
-        Ok
-        Plus
-        Minus
-        Redo
-        Undo
-        Delete
         Ellipsis
         Combo
         SpinUp
         SpinDown
-        SpinRight
-        SpinLeft
         DropDown
     End Enum
 
@@ -226,9 +181,6 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Kind = kind
         End Sub
         Public Property Kind As ButtonPredefines
-        Public Property Caption As String = ""
-        Public Property Visible As Boolean = True
-        Public Property Enabled As Boolean = True
     End Class
 
     Public Class EditorButtonCollection
@@ -350,7 +302,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItem
         Private _pwd As Char
         Public ReadOnly Property Mask As New DevExpress.XtraEditors.Mask.MaskProperties
-        Public Property MaxLength As Integer
         Public Property PasswordChar As Char
             Get
                 Return _pwd
@@ -380,8 +331,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemHyperLinkEdit
         Inherits RepositoryItemButtonEdit
-        Public Property Caption As String
-        Public Property SingleClick As Boolean
     End Class
 
     Public Class RepositoryItemComboBox
@@ -390,7 +339,6 @@ Namespace DevExpress.XtraEditors.Repository
             AddHandler Items.Changed, AddressOf OnChanged
         End Sub
         Public ReadOnly Property Items As New XC.ComboBoxItemCollection
-        Public Property DropDownRows As Integer = 7
     End Class
 
     Public Class RepositoryItemImageComboBox
@@ -399,7 +347,6 @@ Namespace DevExpress.XtraEditors.Repository
             AddHandler Items.Changed, AddressOf OnChanged
         End Sub
         Public Shadows ReadOnly Property Items As New XC.ImageComboBoxItemCollection
-        Public Property SmallImages As Object
     End Class
 
     Public Class RepositoryItemSpinEdit
@@ -418,7 +365,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemMemoEdit
         Inherits RepositoryItemTextEdit
-        Public Property WordWrap As Boolean = True
     End Class
 
     Public Class RepositoryItemCheckEdit
@@ -436,32 +382,19 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemRadioGroup
         Inherits RepositoryItem
-        Private _columns As Integer
         Public Sub New()
             AddHandler Items.Changed, AddressOf OnChanged
         End Sub
         Public ReadOnly Property Items As New XC.RadioGroupItemCollection
-        Public Property Columns As Integer
-            Get
-                Return _columns
-            End Get
-            Set(value As Integer)
-                _columns = value : OnChanged()
-            End Set
-        End Property
     End Class
 
+    ''' <summary>A progress bar from 0 to 100.</summary>
     Public Class RepositoryItemProgressBar
         Inherits RepositoryItem
-        Public Property Minimum As Integer
-        Public Property Maximum As Integer = 100
-        Public Property ShowTitle As Boolean
-        Public Property PercentView As Boolean = True
     End Class
 
     Public Class RepositoryItemMarqueeProgressBar
         Inherits RepositoryItem
-        Public Property MarqueeAnimationSpeed As Integer = 100
     End Class
 End Namespace
 
@@ -473,12 +406,6 @@ Namespace DevExpress.XtraEditors
 
     Public Enum SplitPanelVisibility
         Both
-        Panel1
-        Panel2
-    End Enum
-
-    Public Enum SplitFixedPanel
-        None
         Panel1
         Panel2
     End Enum
@@ -618,7 +545,6 @@ Namespace DevExpress.XtraEditors
             Dim p = Properties
             box.PasswordChar = p.PasswordChar
             box.ReadOnly = p.ReadOnly
-            box.MaxLength = If(p.MaxLength > 0, p.MaxLength, 32767)
             box.BorderStyle = If(p.BorderStyle = XC.BorderStyles.NoBorder, BorderStyle.None, BorderStyle.Fixed3D)
             p.Appearance.ApplyTo(box)
         End Sub
@@ -636,15 +562,6 @@ Namespace DevExpress.XtraEditors
         Public Sub SelectAll()
             box.SelectAll()
         End Sub
-
-        Public Property SelectionStart As Integer
-            Get
-                Return box.SelectionStart
-            End Get
-            Set(value As Integer)
-                box.SelectionStart = value
-            End Set
-        End Property
     End Class
 
     Public Class MemoEdit
@@ -773,7 +690,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Protected Overrides Sub ShowValue()
-            link.Text = If(Properties.Caption, If(_value Is Nothing, "", _value.ToString()))
+            link.Text = If(_value Is Nothing, "", _value.ToString())
         End Sub
 
         Protected Overrides Sub ApplyProperties()
@@ -854,7 +771,6 @@ Namespace DevExpress.XtraEditors
                 For Each o In ListItems()
                     combo.Items.Add(o)
                 Next
-                combo.MaxDropDownItems = Math.Max(1, Properties.DropDownRows)
                 ShowValue()
             Finally
                 applying = False
@@ -907,15 +823,6 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As Integer)
                 combo.SelectedIndex = value
-            End Set
-        End Property
-
-        Public Property SelectedItem As Object
-            Get
-                Return combo.SelectedItem
-            End Get
-            Set(value As Object)
-                combo.SelectedItem = value
             End Set
         End Property
 
@@ -1099,15 +1006,13 @@ Namespace DevExpress.XtraEditors
             LayoutButtons()
         End Sub
 
-        ''' <summary>Items go in Columns columns (one when 0), rows sharing the height.</summary>
+        ''' <summary>Items go one below the other, sharing the height.</summary>
         Private Sub LayoutButtons()
             If buttons.Count = 0 Then Return
-            Dim cols = Math.Max(1, Math.Min(Properties.Columns, buttons.Count))
-            Dim rows = CInt(Math.Ceiling(buttons.Count / cols))
             Dim area = host.ClientRectangle
-            Dim w = Math.Max(1, (area.Width - 4) \ cols), h = Math.Max(1, (area.Height - 2) \ rows)
+            Dim h = Math.Max(1, (area.Height - 2) \ buttons.Count)
             For i = 0 To buttons.Count - 1
-                buttons(i).SetBounds(4 + (i Mod cols) * w, 1 + (i \ cols) * h, w, Math.Max(h, 1))
+                buttons(i).SetBounds(4, 1 + i * h, Math.Max(1, area.Width - 4), h)
             Next
         End Sub
 
@@ -1224,9 +1129,6 @@ Namespace DevExpress.XtraEditors
             If TypeOf value Is XC.ImageListBoxItem Then Return list.Add(value)
             Return list.Add(New XC.ImageListBoxItem(value, imageIndex))
         End Function
-        Public Sub Insert(index As Integer, value As Object, imageIndex As Integer)
-            list.Insert(index, New XC.ImageListBoxItem(value, imageIndex))
-        End Sub
         Public Sub RemoveAt(index As Integer)
             list.RemoveAt(index)
         End Sub
@@ -1247,37 +1149,10 @@ Namespace DevExpress.XtraEditors
 
     Public Class ImageListBoxControl
         Inherits ListBoxControl
-        Private _images As Object
         Public Sub New()
             Items = New ImageListBoxItemCollection(MyBase.Items)
         End Sub
         Public Shadows ReadOnly Property Items As ImageListBoxItemCollection
-
-        ''' <summary>An ImageList; when set, each entry is drawn with its image.</summary>
-        Public Property ImageList As Object
-            Get
-                Return _images
-            End Get
-            Set(value As Object)
-                _images = value
-                DrawMode = If(TypeOf value Is ImageList, DrawMode.OwnerDrawFixed, DrawMode.Normal)
-                If TypeOf value Is ImageList Then ItemHeight = Math.Max(Font.Height, DirectCast(value, ImageList).ImageSize.Height) + 2
-            End Set
-        End Property
-
-        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
-            e.DrawBackground()
-            If e.Index < 0 OrElse e.Index >= Items.Count Then Return
-            Dim it = Items(e.Index)
-            Dim il = TryCast(_images, ImageList)
-            Dim x = e.Bounds.X + 1
-            If il IsNot Nothing Then
-                If it.ImageIndex >= 0 AndAlso it.ImageIndex < il.Images.Count Then e.Graphics.DrawImage(il.Images(it.ImageIndex), x, e.Bounds.Y + 1)
-                x += il.ImageSize.Width + 3
-            End If
-            TextRenderer.DrawText(e.Graphics, it.ToString(), e.Font, New Point(x, e.Bounds.Y + 1), e.ForeColor)
-            e.DrawFocusRectangle()
-        End Sub
     End Class
 
     Public Class SimpleButton
@@ -1379,15 +1254,6 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        Public Shadows Property FixedPanel As SplitFixedPanel
-            Get
-                Return CType(CInt(MyBase.FixedPanel), SplitFixedPanel)
-            End Get
-            Set(value As SplitFixedPanel)
-                MyBase.FixedPanel = CType(CInt(value), System.Windows.Forms.FixedPanel)
-            End Set
-        End Property
-
         Public Property PanelVisibility As SplitPanelVisibility
             Get
                 Return _visibility
@@ -1431,7 +1297,6 @@ End Namespace
 Namespace DevExpress.XtraTab
     Public Class PageAppearance
         Public ReadOnly Property PageClient As New DevExpress.Utils.AppearanceObject
-        Public ReadOnly Property Header As New DevExpress.Utils.AppearanceObject
     End Class
 
     Public Class XtraTabPage
@@ -1440,26 +1305,12 @@ Namespace DevExpress.XtraTab
             AddHandler Appearance.PageClient.Changed, Sub(s, e) Appearance.PageClient.ApplyTo(Me)
         End Sub
         Public ReadOnly Property Appearance As New PageAppearance
-        Public Property Image As Image
     End Class
-
-    Public Class TabPageChangedEventArgs
-        Inherits EventArgs
-        Public Sub New(prevPage As XtraTabPage, page As XtraTabPage)
-            Me.PrevPage = prevPage : Me.Page = page
-        End Sub
-        Public ReadOnly Property PrevPage As XtraTabPage
-        Public ReadOnly Property Page As XtraTabPage
-    End Class
-
-    Public Delegate Sub TabPageChangedEventHandler(sender As Object, e As TabPageChangedEventArgs)
 
     Public Class XtraTabControl
         Inherits TabControl
         Implements System.ComponentModel.ISupportInitialize
         Private _images As Object
-        Private _prev As XtraTabPage
-        Public Event SelectedPageChanged As TabPageChangedEventHandler
 
         Public Property Images As Object
             Get
@@ -1488,13 +1339,6 @@ Namespace DevExpress.XtraTab
                 SelectedIndex = value
             End Set
         End Property
-
-        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
-            MyBase.OnSelectedIndexChanged(e)
-            Dim page = SelectedTabPage
-            RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(_prev, page))
-            _prev = page
-        End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub

@@ -177,7 +177,6 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class OptionsColumn
         Friend Owner As GridColumn
         Private _allowEdit As Boolean = True
-        Private _readOnly As Boolean
         Public Property AllowEdit As Boolean
             Get
                 Return _allowEdit
@@ -186,16 +185,6 @@ Namespace DevExpress.XtraGrid.Columns
                 _allowEdit = value : Owner?.Changed()
             End Set
         End Property
-        Public Property [ReadOnly] As Boolean
-            Get
-                Return _readOnly
-            End Get
-            Set(value As Boolean)
-                _readOnly = value : Owner?.Changed()
-            End Set
-        End Property
-        Public Property AllowFocus As Boolean = True
-        Public Property AllowSort As Boolean = True
     End Class
 
     Public Class GridColumn
@@ -326,8 +315,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 _editable = value : Owner?.RefreshColumns()
             End Set
         End Property
-        Public Property [ReadOnly] As Boolean
-        Public Property AllowIncrementalSearch As Boolean
     End Class
 
     Public Class ColumnView
@@ -382,11 +369,6 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
                 Return HitTest = GridHitTest.GroupPanel
             End Get
         End Property
-        Public ReadOnly Property IsValid As Boolean
-            Get
-                Return HitTest <> GridHitTest.None
-            End Get
-        End Property
     End Class
 End Namespace
 
@@ -403,35 +385,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If Owner?.Grid IsNot Nothing Then Owner.Grid.MultiSelect = value
             End Set
         End Property
-        Public Property EnableAppearanceFocusedCell As Boolean = True
-        Public Property EnableAppearanceFocusedRow As Boolean = True
     End Class
 
     Public Class GridOptionsView
-        Friend Owner As GridView
-        Private _indicator As Boolean = True
-        Private _auto As Boolean = True
         Public Property ShowGroupPanel As Boolean = True
-        Public Property ShowAutoFilterRow As Boolean
-        Public Property EnableAppearanceEvenRow As Boolean
-        Public Property ShowIndicator As Boolean
-            Get
-                Return _indicator
-            End Get
-            Set(value As Boolean)
-                _indicator = value
-                If Owner?.Grid IsNot Nothing Then Owner.Grid.RowHeadersVisible = value
-            End Set
-        End Property
-        Public Property ColumnAutoWidth As Boolean
-            Get
-                Return _auto
-            End Get
-            Set(value As Boolean)
-                _auto = value
-                If Owner?.Grid IsNot Nothing Then Owner.Grid.AutoSizeColumnsMode = If(value, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
-            End Set
-        End Property
     End Class
 
     Partial Public Class GridView
@@ -440,16 +397,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private _table As DataTable
         Friend DataView As DataView
         Public Event KeyDown As KeyEventHandler
-        Public Event KeyUp As KeyEventHandler
         Public Event MouseDown As MouseEventHandler
         Public Event MouseUp As MouseEventHandler
-        Public Event Click As EventHandler
-        Public Event DoubleClick As EventHandler
 
         Public Sub New()
             OptionsBehavior = New ColumnViewOptionsBehavior With {.Owner = Me}
             OptionsSelection = New GridOptionsSelection With {.Owner = Me}
-            OptionsView = New GridOptionsView With {.Owner = Me}
+            OptionsView = New GridOptionsView
         End Sub
 
         Public Sub New(grid As GridControl)
@@ -478,14 +432,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If value Is Nothing Then Return
                 Dim g = value.Grid
                 g.MultiSelect = OptionsSelection.MultiSelect
-                g.RowHeadersVisible = OptionsView.ShowIndicator
-                g.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+                g.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 AddHandler g.KeyDown, Sub(s, e) RaiseEvent KeyDown(Me, e)
-                AddHandler g.KeyUp, Sub(s, e) RaiseEvent KeyUp(Me, e)
                 AddHandler g.MouseDown, Sub(s, e) RaiseEvent MouseDown(Me, e)
                 AddHandler g.MouseUp, Sub(s, e) RaiseEvent MouseUp(Me, e)
-                AddHandler g.Click, Sub(s, e) RaiseEvent Click(Me, e)
-                AddHandler g.DoubleClick, Sub(s, e) RaiseEvent DoubleClick(Me, e)
                 If value.MainView Is Nothing Then value.MainView = Me
             End Set
         End Property
@@ -525,7 +475,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             g.Columns.Clear()
             For Each c In VisibleColumns()
                 Dim dc As New DataGridViewTextBoxColumn With {.Name = If(c.Name, c.FieldName), .DataPropertyName = c.FieldName, .HeaderText = c.GetCaption(), .Width = c.Width, .Tag = c}
-                dc.ReadOnly = Not (OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly)
+                dc.ReadOnly = Not (OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit)
                 dc.SortMode = DataGridViewColumnSortMode.Automatic
                 g.Columns.Add(dc)
             Next
@@ -544,10 +494,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
-        End Function
-
-        Public Function GetDataRow(rowHandle As Integer) As DataRow
-            Return If(IsValidRowHandle(rowHandle), DataView(rowHandle).Row, Nothing)
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
@@ -598,17 +544,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If r IsNot Nothing Then r.Selected = Not r.Selected
         End Sub
 
-        Public Function IsRowSelected(rowHandle As Integer) As Boolean
-            Dim r = RowOf(rowHandle)
-            Return r IsNot Nothing AndAlso r.Selected
-        End Function
-
         Public Sub SelectAll()
             Grid?.SelectAll()
-        End Sub
-
-        Public Sub ClearSelection()
-            Grid?.ClearSelection()
         End Sub
 
         Public Function GetSelectedRows() As Integer()
@@ -673,10 +610,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub ShowEditor()
             Grid?.BeginEdit(True)
-        End Sub
-
-        Public Sub CloseEditor()
-            Grid?.EndEdit()
         End Sub
 
         Public Sub Focus()

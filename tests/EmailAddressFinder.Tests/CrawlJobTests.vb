@@ -1,0 +1,108 @@
+' Jobs 3, 4, 5 and 9: the start page crawl, the URL list, numbered pages and reading one web site's links.
+Public Class CrawlJobTests
+    <Fact>
+    Public Sub StartPageIsReadAloneThenCrawledWithPhonesUpToTheMaximumURLs()
+        Dim first As String() = Nothing, rows As String() = Nothing, seen As String() = Nothing, msgs As String() = Nothing
+        Using web As New Web()
+            web.Page("http://www.start.example/index.html", Page("Start", "a@start.example +1 415 555 2671 <a href=""one.html"">1</a><a href=""/two.html"">2</a><a href=""http://www.start.example/three.html"">3</a>"))
+            For Each n In {"one", "two", "three"}
+                web.Page("http://www.start.example/" & n & ".html", Page(n, n & "@start.example 030 1234 5678"))
+            Next
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s) s.MaxThreads = 1)
+                       Ctl(main, "xtraTabControlSearchOption").SelectedTabPageIndex = 1
+                       Ctl(main, "cbStartURLSpecificPage").Text = "http://www.start.example/index.html"
+                       PressKey(Ctl(main, "cbStartURLSpecificPage"), Keys.Enter)
+                       Assert.True(WaitForJobEnd(main))
+                       first = GridRows(main)
+                       Ctl(main, "checkEditFollowFoundURLsSpecificPage").Checked = True
+                       Ctl(main, "checkEditPhone2").Checked = True
+                       Ctl(main, "comboBoxEditMaxURLStart").Text = "2"
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridRows(main) : seen = Modals.Seen.ToArray()
+                       msgs = {Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSG"), Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax")}
+                   End Sub)
+        End Using
+        Dim start = "http://www.start.example/index.html"
+        Assert.Equal({"a@start.example|" & start & "|Start|start.example|SpecificWebPage|" & start & "|"}, first)
+        Assert.Equal({first(0),
+                      "one@start.example|http://www.start.example/one.html|one|start.example|SpecificWebPage|" & start & "|030 1234 5678",
+                      "two@start.example|http://www.start.example/two.html|two|start.example|SpecificWebPage|" & start & "|030 1234 5678"}, rows)
+        Assert.Equal(msgs, seen)
+    End Sub
+
+    <Fact>
+    Public Sub UrlListReadsEachAddress()
+        Dim rows As String() = Nothing
+        Using web As New Web()
+            web.Page("http://list1.example/a.html", Page("A", "a@list1.example"))
+            web.Page("http://list2.example/b/", Page("B", "b@list2.example"))
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main)
+                       Ctl(main, "xtraTabControlSearchOption").SelectedTabPageIndex = 1
+                       Ctl(main, "radioGroupSearchOptions").SelectedIndex = 1
+                       Ctl(main, "memoEditURLList").Text = "http://list1.example/a.html" & vbCrLf & "nowhere" & vbCrLf & "http://list2.example/b/"
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridRows(main)
+                   End Sub)
+        End Using
+        Assert.Equal({"a@list1.example|http://list1.example/a.html|A|list1.example|URLList|http://list1.example/a.html|",
+                      "b@list2.example|http://list2.example/b/|B|list2.example|URLList|http://list2.example/b/|"}, rows)
+    End Sub
+
+    <Fact>
+    Public Sub NumberedPagesFollowFirstNumberStepTotalAndLeadingZerosAsThePreviewShows()
+        Dim rows As String() = Nothing, preview = ""
+        Using web As New Web()
+            For n = 2 To 8
+                web.Page("http://num.example/page0" & n & ".html", Page("P" & n, "p" & n & "@num.example"))
+            Next
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main)
+                       Ctl(main, "xtraTabControlSearchOption").SelectedTabPageIndex = 1
+                       Ctl(main, "cbStartURLSpecificPage").Text = "http://num.example/page<N>.html"
+                       Ctl(main, "radioGroupUrlType").SelectedIndex = 1
+                       Ctl(main, "cbLeadingZeros").SelectedIndex = 1
+                       Ctl(main, "txtTotalPages").Text = "3"
+                       Ctl(main, "txtStepSize").Text = "2"
+                       Ctl(main, "txtFirstNumber").Text = "3"
+                       preview = Ctl(main, "textEdit1").Text
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridRows(main)
+                   End Sub)
+        End Using
+        Assert.Equal("http://num.example/page03.html", preview)
+        Assert.Equal({3, 5, 7}.Select(Function(n) "p" & n & "@num.example|http://num.example/page0" & n & ".html|P" & n & "|num.example|NumberedURL|http://num.example/page0" & n & ".html|").ToArray(), rows)
+    End Sub
+
+    <Fact>
+    Public Sub ReadingOneWebSiteCountsItsNewLinksInTheStatusBar()
+        Dim links = "", expected = ""
+        Using web As New Web()
+            web.Page("http://site.example/dir/index.html", Page("Site", "<a href=""/a.html"">a</a><a href=""b.html"">b</a><a href=""/dir/b.html"">b</a>" &
+                     "<a href=""http://other.example/c.html"">c</a><a href=""mailto:x@site.example"">x</a>"))
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main)
+                       Modals.Handler = Function(f)
+                                            If f.GetType().Name <> "dlgURLAddress" Then Return False
+                                            GetMember(f, "txtURL").Text = "http://site.example/dir/index.html"
+                                            CType(GetMember(f, "btnButton"), Button).PerformClick()
+                                            Return True
+                                        End Function
+                       Click(main, "iExtractURLsFromWebSite")
+                       expected = String.Format(CStr(Ctl(main, "TotalNumberOfFoundLink")), 3)
+                       Pump(Function() Caption(main, "iStatusTotalURL") = expected, 20000)
+                       Pump(1000)
+                       links = Caption(main, "iStatusTotalURL")
+                   End Sub)
+        End Using
+        Assert.Equal(expected, links)
+    End Sub
+End Class

@@ -1,0 +1,135 @@
+' Jobs 1 and 2: the search engine search with one keyword and its advanced boxes, and with the keyword list.
+Public Class SearchJobTests
+    <Fact>
+    Public Sub OneKeywordSearchFillsTheGridFromTheSitesOfTheResultPages()
+        Dim rows As String() = Nothing, found = "", done = "", links = "", seen As String() = Nothing, maxMsg = ""
+        Using web As New Web()
+            web.Page("http://www.pipes.example/team.html", Page("Pipes", "plumber paris contact us team@pipes.example <a href=""/staff.html"">staff</a>"))
+            web.Page("http://www.pipes.example/staff.html", Page("Staff", "boss@pipes.example call +33 1 45 67 89 10"))
+            web.Page("http://www.plumbers.example/contact.html", Page("Plumbers", "plumber london contact us info@plumbers.example Tel +44 20 7946 0958"))
+            web.Page("http://www.jobs.example/ads.html", Page("Jobs", "plumber london contact us jobs hr@jobs.example"))
+            web.Page("http://www.berlin.example/x.html", Page("Berlin", "plumber berlin hello@berlin.example"))
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s) s.MaxThreads = 2)
+                       Ctl(main, "comboBoxEditLanguageList").SelectedIndex = 1
+                       Ctl(main, "txtKeywordWithAtLeast").Text = "london paris"
+                       Ctl(main, "txtKeywordExactPhrase").Text = "contact us"
+                       Ctl(main, "txtKeywordWithoutWords").Text = "jobs"
+                       Ctl(main, "checkEditSearchEngineFollowFoundURLs").Checked = True
+                       Ctl(main, "cmbmaxnooflinks").Text = "3"
+                       Ctl(main, "txtkeyword").Text = "plumber"
+                       PressKey(Ctl(main, "txtkeyword"), Keys.Enter)
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridRows(main) : seen = Modals.Seen.ToArray() : maxMsg = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax")
+                       found = Caption(main, "iStatusTotalExtractedEmail") : links = Caption(main, "iStatusTotalURL") : done = Caption(main, "iStatusTotalURLDone")
+                   End Sub)
+        End Using
+        Dim result = "http://www.google.com/search?q=plumber+london+OR+paris+OR+%22contact+us%22+-jobs&hl=fr&num=100&start=0"
+        Assert.Equal(String.Join(vbLf, {"boss@pipes.example|http://www.pipes.example/staff.html|Staff|pipes.example|SearchEngine|http://www.pipes.example/team.html|+33 1 45 67 89 10",
+                      "info@plumbers.example|http://www.plumbers.example/contact.html|Plumbers|plumbers.example|SearchEngine|" & result & "|+44 20 7946 0958",
+                      "team@pipes.example|http://www.pipes.example/team.html|Pipes|pipes.example|SearchEngine|" & result & "|"}), String.Join(vbLf, rows))
+        Assert.Equal({"3 e-mail addresses found", "3 URLs found", "3 URLs done"}, {found, links, done})
+        Assert.Equal({maxMsg}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub KeywordListSearchesEachLine()
+        Dim rows As String() = Nothing, memoOn As Boolean, keywordOff As Boolean
+        Using web As New Web()
+            web.Page("http://roof.example/a.html", Page("Roof", "roofer a@roof.example"))
+            web.Page("http://bake.example/b.html", Page("Bake", "baker b@bake.example"))
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main)
+                       Ctl(main, "SearchEngineList").SelectedIndex = 3
+                       Ctl(main, "checkEditSearchUsingKeywordList").Checked = True
+                       memoOn = Ctl(main, "memoKeywordList").Enabled : keywordOff = Not Ctl(main, "txtkeyword").Enabled
+                       Ctl(main, "memoKeywordList").Text = "roofer" & vbCrLf & "baker"
+                       Ctl(main, "cmbmaxnooflinks").Text = "1"
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridRows(main)
+                   End Sub)
+        End Using
+        Dim result = "http://www.altavista.com/web/results?itag=ody&q={0}&FORM=QBRE&count=1000&b=0"
+        Assert.True(memoOn And keywordOff)
+        Assert.Equal({"a@roof.example|http://roof.example/a.html|Roof|roof.example|SearchEngine|" & String.Format(result, "roofer") & "|",
+                      "b@bake.example|http://bake.example/b.html|Bake|bake.example|SearchEngine|" & String.Format(result, "baker") & "|"}, rows)
+    End Sub
+
+    ''' <summary>Twenty sites with a "widget" page each, one address per site.</summary>
+    Private Shared Sub Widgets(web As Web)
+        For i = 10 To 29
+            web.Page("http://site" & i & ".example/p.html", Page("W", "widget w" & i & "@site" & i & ".example"))
+        Next
+    End Sub
+
+    Private Shared Function Count(main As Form) As Integer
+        Return CType(Ctl(main, "dataSetEmailList"), Data.DataSet).Tables(0).Rows.Count
+    End Function
+
+    <Fact>
+    Public Sub PauseHoldsTheJobResumeGoesOnStopEndsIt()
+        Dim paused, held, resumed, stopped As Integer, caption = "", seen As String() = Nothing
+        Using web As New Web()
+            Widgets(web)
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s) s.MaxThreads = 1)
+                       Ctl(main, "txtkeyword").Text = "widget"
+                       Click(main, "btnstart")
+                       Assert.True(Pump(Function() Count(main) >= 2))
+                       Console.WriteLine("D1 " & Count(main))
+                       Click(main, "btnPause")
+                       Console.WriteLine("D2 " & Count(main))
+                       caption = Ctl(main, "btnstart").Caption
+                       Pump(Function() CInt(Ctl(main, "runningJobTotal")) = 0, 5000)
+                       paused = Count(main) : Pump(1500) : held = Count(main)
+                       Click(main, "btnstart")
+                       Assert.True(Pump(Function() Count(main) > held + 1))
+                       Console.WriteLine("D3 " & Count(main))
+                       Click(main, "btnstop")
+                       Console.WriteLine("D4 " & Count(main))
+                       Assert.True(WaitForJobEnd(main))
+                       resumed = held + 2 : stopped = Count(main) : seen = Modals.Seen.ToArray()
+                       Pump(1000)
+                       Assert.Equal(stopped, Count(main))
+                   End Sub)
+        End Using
+        Assert.Equal(Res("Resume"), caption)
+        Assert.Equal(paused, held)
+        Assert.InRange(stopped, resumed, 19)
+        Assert.Equal({Res("JobStopedTile") & ": " & Res("JobCancelled")}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheWindowWhileAJobRunsAsksThenStopsIt()
+        Dim keptOpen, closed As Boolean, before, after As Integer, seen As String() = Nothing
+        Using web As New Web()
+            Widgets(web)
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s) s.MaxThreads = 1)
+                       Ctl(main, "txtkeyword").Text = "widget"
+                       Click(main, "btnstart")
+                       Assert.True(Pump(Function() Count(main) >= 1))
+                       Modals.Answers.Enqueue(DialogResult.No)
+                       main.Close()
+                       Dim n = Count(main)
+                       keptOpen = main.Visible AndAlso Pump(Function() Count(main) > n)
+                       Modals.Answers.Enqueue(DialogResult.Yes) : Modals.Answers.Enqueue(DialogResult.No)
+                       main.Close()
+                       closed = main.IsDisposed
+                       Pump(1000) : before = web.Requests.Length : Pump(1500) : after = web.Requests.Length
+                       seen = Modals.Seen.ToArray()
+                   End Sub)
+        End Using
+        Dim ask = Res("StopAllJobTitle") & ": " & String.Format(Res("BeforeCloseStopSending"), Application.ProductName)
+        Assert.True(keptOpen)
+        Assert.True(closed)
+        Assert.Equal(before, after)
+        Console.WriteLine(String.Join(vbLf, seen)) : Console.WriteLine(ask)
+        Assert.Equal({ask, ask, Res("FeatureNotAvailalbeTitle") & ": " & Res("UnsaveDataWillBeLost")}, seen)
+    End Sub
+End Class
