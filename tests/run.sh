@@ -2,7 +2,6 @@
 # Builds EmailAddressFinder.sln and runs every test with the xunit console runner under Mono
 # (under Xvfb when there is no $DISPLAY). Closes with "N passed, N failed"; exits non-zero on any failure.
 # Extra arguments go to the xunit console (e.g. -class EmailAddressFinder.Tests.SomeTests).
-# SRC_MAY_FAIL=1: while src/ does not build yet, run the tests that build without it (Interim.vb).
 set -u
 cd "$(dirname "$0")/.."
 ART="$PWD/artifacts"
@@ -12,13 +11,7 @@ build() { dotnet build "$@" --artifacts-path "$ART" -nologo -v q >>"$ART/build.l
 errors() { grep -E ': error ' "$ART/build.log" | sed -E "s|$PWD/||g" | sort -u; }
 
 if ! build EmailAddressFinder.sln; then
-  if [ "${SRC_MAY_FAIL:-}" = 1 ] && errors | grep -q 'src/EmailAddressFinder.vbproj\]$' \
-     && ! errors | grep -v 'src/EmailAddressFinder.vbproj\]$' | grep -q .; then
-    echo "src/ does not build yet ($(errors | wc -l) errors, see artifacts/build.log): running only the tests that build without it"
-    build tests/EmailAddressFinder.Tests/EmailAddressFinder.Tests.vbproj -p:NoSrc=true || { errors | head -30; echo "build failed"; exit 1; }
-  else
-    errors | head -40; echo "build failed ($(errors | wc -l) errors, see artifacts/build.log)"; exit 1
-  fi
+  errors | head -40; echo "build failed ($(errors | wc -l) errors, see artifacts/build.log)"; exit 1
 fi
 
 XUNIT="$NUGET/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe"
