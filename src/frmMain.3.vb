@@ -233,6 +233,7 @@ Partial Public Class frmMain
 
         Dim debug As Integer = 0
         jobInProgress = True
+        CancelJob = False
 
         foundEmail = New List(Of String)
         ' Integer.Parse throws if the max URL box holds text that is not a whole number.
@@ -259,6 +260,8 @@ Partial Public Class frmMain
 
         ' The page source is fetched through Invoke on the UI thread. The result is needed before
         ' any links can be parsed.
+        ' A site address without a path ("http://host") gets its "/", so base and host can be taken.
+        Dim startUri As Uri = Nothing : If Uri.TryCreate(strUrlsAdded, UriKind.Absolute, startUri) Then strUrlsAdded = startUri.AbsoluteUri
         currentPageSourceCode = DirectCast(Invoke(UpdateUI, strUrlsAdded), String)
         strBase = strStartBase
 
@@ -439,9 +442,8 @@ Partial Public Class frmMain
             jobTimeOut = True
         End If
 
-        ' Within this method, jobInProgress is cleared only in the CancelJob branch. Until a stop
-        ' or the time limit sets CancelJob, the loop keeps honouring pauses and checking the clock
-        ' every 2 seconds.
+        ' The loop keeps honouring pauses and checking the clock every 2 seconds until no worker is
+        ' counted as running, a stop or the time limit sets CancelJob.
         Do While jobInProgress
             Invoke(New SingleTaskDelegate(AddressOf PauseJob))
 
@@ -451,6 +453,7 @@ Partial Public Class frmMain
                 jobInProgress = False
                 Threading.Thread.Sleep(2000)
             End If
+            If runningJobTotal = 0 Then jobInProgress = False
             Dim jobIsOverTimeAgain As DateTime = DateTime.Now
             Dim OverTimeAgain As TimeSpan = jobIsOverTimeAgain - jobStartTime
             If OverTimeAgain.Minutes >= mySetting.MaximunMinutes Then

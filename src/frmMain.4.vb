@@ -212,6 +212,9 @@ Partial Public Class frmMain
         End Select
 
         complitingJob = False
+        ' The pages given by the user (keys below this one) are read for addresses themselves when
+        ' their links are followed; the pages found later get a worker when found.
+        Dim startPages As Integer = If(searchLinks.Count = 0, 0, searchLinks.Keys.Max() + 1)
         Dim html As String = ""
         Dim urlToscan As String = ""
         ' All time-limit checks measure from this moment, so list building above does not count
@@ -351,6 +354,9 @@ Partial Public Class frmMain
                         ' html. Only a host with a dot has its source fetched, through getsource
                         ' on the UI thread.
                         Dim u As New Uri(urlToscan)
+                        ' A site address without a path ("http://host") gets its "/", so the base and
+                        ' host below can be taken from it.
+                        urlToscan = u.AbsoluteUri : strStartBase = urlToscan
 
                         If Not u.Host.Contains(".") Then
                             html = ""
@@ -374,6 +380,8 @@ Partial Public Class frmMain
                             Exit Do
 
                         End If
+
+                        If iNumber < startPages Then exractmails(GetTheCleanHtmlSource(html), urlToscan, CurrentSearchType(), urlToscan)
 
                         'stop here if required
                         While savingIsInProgress = True

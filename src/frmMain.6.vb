@@ -217,6 +217,7 @@ Partial Public Class frmMain
             Me.txtkeyword.Text = results.SearchEngineKeyword
             Me.checkEditSearchEngineFollowFoundURLs.Checked = results.GetPhoneNumber
             Me.checkEditPhone2.Checked = results.GetPhoneNumberSpecificWebPage
+            Me.checkEditFollowFoundURLsSpecificPage.Checked = results.FollowFoundURLsStartURL
 
             '4) Turn of Grid Binding to the database
             Me.gridControlEmailList.DataSource = Nothing : beginLoading = DateTime.Now : iStatusProgressBar.EditValue = 0 : Cursor.Current = Cursors.WaitCursor : Dim totalRecord As Integer = 0 : numberOfContact = results.Addresses.Length

@@ -879,7 +879,7 @@ Partial Public Class frmMain
         '
         'cmbmaxnooflinks
         '
-        Me.cmbmaxnooflinks.EditValue = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.cmbmaxnooflinks.EditValue = 100
         Me.cmbmaxnooflinks.Location = New System.Drawing.Point(570, 94)
         Me.cmbmaxnooflinks.Name = "cmbmaxnooflinks"
         Me.cmbmaxnooflinks.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})
@@ -1017,7 +1017,7 @@ Partial Public Class frmMain
         '
         'comboBoxEditMaxURLStart
         '
-        Me.comboBoxEditMaxURLStart.EditValue = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.comboBoxEditMaxURLStart.EditValue = 100
         Me.comboBoxEditMaxURLStart.Location = New System.Drawing.Point(700, 82)
         Me.comboBoxEditMaxURLStart.Name = "comboBoxEditMaxURLStart"
         Me.comboBoxEditMaxURLStart.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})

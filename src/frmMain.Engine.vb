@@ -30,8 +30,8 @@ Partial Public Class frmMain
     ''' they hold, leaving out the engine's own host and what canAddTheURL refuses. With the follow
     ''' box of the search tab checked, the links of each found page are taken too, one level deep.
     ''' It stops once linkcount reaches totalLinks, on a cancel or when the time limit passes, and
-    ''' returns when its workers are done. keyword only names the search; each page worker gets the
-    ''' page it was found on as its reference.
+    ''' returns when its workers are done. searchEngine and keyword only name the search; each page
+    ''' worker gets the page it was found on as its reference.
     ''' </summary>
     Private Sub link(ByVal searchEngine As String, ByVal totalLinks As Integer, ByVal keyword As String)
 
@@ -221,13 +221,21 @@ Partial Public Class frmMain
             End If
         Finally
             Threading.Interlocked.Decrement(runningJobTotal)
-            Dim done As Integer = Threading.Interlocked.Increment(procount)
+            Threading.Interlocked.Increment(procount)
             Try
-                Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURLDone, String.Format(Me.TotalURLsDone, done))
+                Invoke(New SingleTaskDelegate(AddressOf ShowTheURLsDone))
             Catch
                 ' The form may be closing.
             End Try
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The count of pages done in the status bar, read on the form's thread so the last one shown is
+    ''' the highest.
+    ''' </summary>
+    Private Sub ShowTheURLsDone()
+        iStatusTotalURLDone.Caption = String.Format(Me.TotalURLsDone, procount)
     End Sub
 
     ''' <summary>
@@ -345,18 +353,15 @@ Partial Public Class frmMain
 
             If mySetting.UseEmailAddressPhrases AndAlso HoldsAPhraseToExclude(key) Then Continue For
 
-            Dim total As Integer
             SyncLock engineLock
                 If foundEmail.Contains(key) Then Continue For
                 foundEmail.Add(key)
                 idcount += 1
-                total = idcount
                 If searchType = ENUMSEARCHTYPE.ExtractFromFiles Then totalImportItems += 1
             End SyncLock
 
             Try
                 Invoke(New AddNewEmailDelegaite(AddressOf AddNewEmail), address, URL, pageTitle, source, group, phone, referenceKeywordOrURL)
-                Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalExtractedEmail, String.Format(Me.ContactFound1, total))
                 Invoke(New WriteLogLineDelagate(AddressOf WriteLogLine), address & " - " & URL)
             Catch
                 ' The form may be closing.
@@ -389,7 +394,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Target of AddNewEmailDelegaite: a new row of EmailAddressTable (0 email, 1 URL, 2 page
-    ''' title, 3 date added, 4 source, 5 group, 6 reference, 7 phone). Runs on the form's thread.
+    ''' title, 3 date added, 4 source, 5 group, 6 reference, 7 phone), the count of addresses in the
+    ''' status bar, and the profile marked changed. Runs on the form's thread.
     ''' </summary>
     Private Sub AddNewEmail(ByVal emailAddress As String, ByVal URL As String, ByVal pageTitle As String, ByVal source As String, ByVal group As String, ByVal telephoneNumber As String, ByVal referenceKeywordOrURL As String)
         Dim newRow As DataRow = dataSetEmailList.Tables("EmailAddressTable").NewRow()
@@ -402,6 +408,7 @@ Partial Public Class frmMain
         newRow(6) = referenceKeywordOrURL
         newRow(7) = telephoneNumber
         dataSetEmailList.Tables("EmailAddressTable").Rows.Add(newRow)
+        iStatusTotalExtractedEmail.Caption = String.Format(Me.ContactFound1, idcount)
         IfDirty = True
     End Sub
 
@@ -431,8 +438,8 @@ Partial Public Class frmMain
     ''' Ends the running job: CancelJob makes every job loop leave, and a paused job is released.
     ''' waitForRunningPages: wait (the window still answering) until the page workers have given
     ''' their slots back. restoreToolbar: Stop and Pause off, the Start caption back, no progress bar
-    ''' or wait cursor; Start itself comes back at once only when no job is in progress, otherwise the
-    ''' job's own end (jobIsDone) gives it back. tellTheUser: say that the job was stopped.
+    ''' or wait cursor; Start itself comes back with the job's own end (jobIsDone), so no new job
+    ''' starts before the stopped one has left. tellTheUser: say that the job was stopped.
     ''' </summary>
     Private Sub StopJobs(ByVal waitForRunningPages As Boolean, ByVal restoreToolbar As Boolean, ByVal tellTheUser As Boolean)
         CancelJob = True
@@ -449,7 +456,6 @@ Partial Public Class frmMain
             btnstop.Enabled = False
             btnPause.Enabled = False
             btnstart.Caption = Start1
-            btnstart.Enabled = Not jobInProgress
             pbar.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
             Me.Cursor = Cursors.Default
         End If

@@ -625,7 +625,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Function TextToValue(t As String) As Object
             Dim d As Decimal
-            If Decimal.TryParse(t, d) Then Return d
+            If Decimal.TryParse(t, d) Then Return If(Properties.IsFloatValue, CObj(d), CObj(CInt(d)))
             Return _value
         End Function
 
@@ -637,7 +637,7 @@ Namespace DevExpress.XtraEditors
             Set(v As Object)
                 Dim n = NumberOf(v)
                 Dim c = Properties.Clamp(n)
-                If c <> n OrElse v Is Nothing Then v = c
+                If c <> n OrElse v Is Nothing Then v = If(Properties.IsFloatValue, CObj(c), CObj(CInt(c)))
                 MyBase.EditValue = v
             End Set
         End Property

@@ -27,9 +27,9 @@ Public Class CrawlJobTests
         End Using
         Dim start = "http://www.start.example/index.html"
         Assert.Equal({"a@start.example|" & start & "|Start|start.example|SpecificWebPage|" & start & "|"}, first)
-        Assert.Equal({first(0),
+        Assert.Equal(String.Join(vbLf, {first(0), first(0) & "+1 415 555 2671",
                       "one@start.example|http://www.start.example/one.html|one|start.example|SpecificWebPage|" & start & "|030 1234 5678",
-                      "two@start.example|http://www.start.example/two.html|two|start.example|SpecificWebPage|" & start & "|030 1234 5678"}, rows)
+                      "two@start.example|http://www.start.example/two.html|two|start.example|SpecificWebPage|" & start & "|030 1234 5678"}), String.Join(vbLf, rows))
         Assert.Equal(msgs, seen)
     End Sub
 
@@ -90,13 +90,7 @@ Public Class CrawlJobTests
             Ui.Run(Sub()
                        Dim main = OpenMain()
                        web.Use(main)
-                       Modals.Handler = Function(f)
-                                            If f.GetType().Name <> "dlgURLAddress" Then Return False
-                                            GetMember(f, "txtURL").Text = "http://site.example/dir/index.html"
-                                            CType(GetMember(f, "btnButton"), Button).PerformClick()
-                                            Return True
-                                        End Function
-                       Click(main, "iExtractURLsFromWebSite")
+                       ReadLinksOf(main, "http://site.example/dir/index.html")
                        expected = String.Format(CStr(Ctl(main, "TotalNumberOfFoundLink")), 3)
                        Pump(Function() Caption(main, "iStatusTotalURL") = expected, 20000)
                        Pump(1000)

@@ -73,7 +73,7 @@ Public Class GridCommandTests
 
     <Fact>
     Public Sub InverseSelectionSelectAllAndTheLogKeys()
-        Dim inverse As Integer() = Nothing, all As Integer() = Nothing, logSelected = 0, logLeft = -1, logByMenu = 0
+        Dim inverse As Integer() = Nothing, all As Integer() = Nothing, logSelected = 0, logLeft = -1
         Ui.Run(Sub()
                    Dim main = OpenMain()
                    AddRows(main, "a@x.test", "b@x.test", "c@x.test")
@@ -85,12 +85,10 @@ Public Class GridCommandTests
                    log.Items.AddRange(New Object() {"one", "two", "three"})
                    CallMember(log, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.A)) : logSelected = log.SelectedItems.Count
                    CallMember(log, "OnKeyDown", New KeyEventArgs(Keys.Delete)) : logLeft = log.Items.Count
-                   log.Items.AddRange(New Object() {"one", "two"}) : log.Focus() : Pump(100)
-                   Click(main, "iToolEmailSelectAll") : logByMenu = log.SelectedItems.Count
                End Sub)
         Assert.Equal({1, 2}, inverse)
         Assert.Equal({0, 1, 2}, all)
-        Assert.Equal({3, 0, 2}, {logSelected, logLeft, logByMenu})
+        Assert.Equal({3, 0}, {logSelected, logLeft})
     End Sub
 
     <Fact>

@@ -37,13 +37,34 @@ Public Module Results
         Return Path.Combine(dir, name)
     End Function
 
+    ''' <summary>Clicks a button as the mouse does, also on a tab page not shown.</summary>
+    Public Sub Press(button As Control)
+        CallMember(button, "OnClick", EventArgs.Empty)
+    End Sub
+
     ''' <summary>A Modals.Handler that answers the dialog of type typeName by act(dialog), then closes it with result.</summary>
     Public Function Answer(typeName As String, act As Action(Of Form), Optional result As DialogResult = DialogResult.OK) As Func(Of Form, Boolean)
         Return Function(f)
                    If f.GetType().Name <> typeName Then Return False
-                   act(f)
-                   If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = result
+                   Try
+                       act(f)
+                   Finally
+                       If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = result
+                   End Try
                    Return True
                End Function
     End Function
+End Module
+
+Public Module SettingsFiles
+    ''' <summary>The settings file that the program's SaveSettings and the settings dialog write.</summary>
+    Public Function SettingsFile() As String
+        Return Path.GetFullPath(Path.Combine(Application.UserAppDataPath, "..", "EmailAddressFinderSettings.xml"))
+    End Function
+
+    ''' <summary>Removes the settings a test saved, and the interface language it chose, so later tests start with the defaults.</summary>
+    Public Sub ForgetSettings()
+        IO.File.Delete(SettingsFile())
+        SetMember(Type.GetType("EmailAddressFinder.Properties.Resources, EmailAddressFinder", True), "Culture", Nothing)
+    End Sub
 End Module

@@ -1,4 +1,4 @@
-' Jobs 1 and 2: the search engine search with one keyword and its advanced boxes, and with the keyword list.
+' Jobs 1, 2 and 6: the search engine search (one keyword with the advanced boxes; the keyword list); pause, resume, stop and closing the window while it runs.
 Public Class SearchJobTests
     <Fact>
     Public Sub OneKeywordSearchFillsTheGridFromTheSitesOfTheResultPages()
@@ -65,10 +65,6 @@ Public Class SearchJobTests
         Next
     End Sub
 
-    Private Shared Function Count(main As Form) As Integer
-        Return CType(Ctl(main, "dataSetEmailList"), Data.DataSet).Tables(0).Rows.Count
-    End Function
-
     <Fact>
     Public Sub PauseHoldsTheJobResumeGoesOnStopEndsIt()
         Dim paused, held, resumed, stopped As Integer, caption = "", seen As String() = Nothing
@@ -79,22 +75,20 @@ Public Class SearchJobTests
                        web.Use(main, Sub(s) s.MaxThreads = 1)
                        Ctl(main, "txtkeyword").Text = "widget"
                        Click(main, "btnstart")
-                       Assert.True(Pump(Function() Count(main) >= 2))
-                       Console.WriteLine("D1 " & Count(main))
+                       Assert.True(Pump(Function() GridColumn(main, 0).Length >= 2))
                        Click(main, "btnPause")
-                       Console.WriteLine("D2 " & Count(main))
                        caption = Ctl(main, "btnstart").Caption
-                       Pump(Function() CInt(Ctl(main, "runningJobTotal")) = 0, 5000)
-                       paused = Count(main) : Pump(1500) : held = Count(main)
-                       Click(main, "btnstart")
-                       Assert.True(Pump(Function() Count(main) > held + 1))
-                       Console.WriteLine("D3 " & Count(main))
+                       Later(1000, Sub() paused = GridColumn(main, 0).Length)
+                       Later(2500, Sub()
+                                       held = GridColumn(main, 0).Length
+                                       Click(main, "btnstart")
+                                   End Sub)
+                       Assert.True(Pump(Function() held > 0 AndAlso GridColumn(main, 0).Length > held + 1))
                        Click(main, "btnstop")
-                       Console.WriteLine("D4 " & Count(main))
                        Assert.True(WaitForJobEnd(main))
-                       resumed = held + 2 : stopped = Count(main) : seen = Modals.Seen.ToArray()
+                       resumed = held + 2 : stopped = GridColumn(main, 0).Length : seen = Modals.Seen.ToArray()
                        Pump(1000)
-                       Assert.Equal(stopped, Count(main))
+                       Assert.Equal(stopped, GridColumn(main, 0).Length)
                    End Sub)
         End Using
         Assert.Equal(Res("Resume"), caption)
@@ -113,11 +107,11 @@ Public Class SearchJobTests
                        web.Use(main, Sub(s) s.MaxThreads = 1)
                        Ctl(main, "txtkeyword").Text = "widget"
                        Click(main, "btnstart")
-                       Assert.True(Pump(Function() Count(main) >= 1))
+                       Assert.True(Pump(Function() GridColumn(main, 0).Length >= 1))
                        Modals.Answers.Enqueue(DialogResult.No)
                        main.Close()
-                       Dim n = Count(main)
-                       keptOpen = main.Visible AndAlso Pump(Function() Count(main) > n)
+                       Dim n = GridColumn(main, 0).Length
+                       keptOpen = main.Visible AndAlso Pump(Function() GridColumn(main, 0).Length > n)
                        Modals.Answers.Enqueue(DialogResult.Yes) : Modals.Answers.Enqueue(DialogResult.No)
                        main.Close()
                        closed = main.IsDisposed
@@ -125,11 +119,10 @@ Public Class SearchJobTests
                        seen = Modals.Seen.ToArray()
                    End Sub)
         End Using
-        Dim ask = Res("StopAllJobTitle") & ": " & String.Format(Res("BeforeCloseStopSending"), Application.ProductName)
+        Dim ask = Res("StopAllJobTitle") & ": " & String.Format(Res("BeforeCloseStopSending"), "EmailAddressFinder")
         Assert.True(keptOpen)
         Assert.True(closed)
         Assert.Equal(before, after)
-        Console.WriteLine(String.Join(vbLf, seen)) : Console.WriteLine(ask)
         Assert.Equal({ask, ask, Res("FeatureNotAvailalbeTitle") & ": " & Res("UnsaveDataWillBeLost")}, seen)
     End Sub
 End Class

@@ -35,9 +35,35 @@ Public Module Jobs
         Return t.Rows.Cast(Of Data.DataRow).Select(Function(r) String.Join("|", {r(0), r(1), r(2), r(4), r(5), r(6), r(7)}.Select(Function(v) If(IsDBNull(v), "", CStr(v))))).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray()
     End Function
 
+    ''' <summary>One column of the grid rows, in the rows' order.</summary>
+    Public Function GridColumn(main As Form, i As Integer) As String()
+        Return CType(Ctl(main, "dataSetEmailList"), Data.DataSet).Tables(0).Rows.Cast(Of Data.DataRow).Select(Function(r) CStr(r(i))).ToArray()
+    End Function
+
     Public Function Caption(main As Form, item As String) As String
         Return CStr(Ctl(main, item).Caption)
     End Function
+
+    ''' <summary>Search > Read the links of a web site: the address typed into dlgURLAddress, then OK.</summary>
+    Public Sub ReadLinksOf(main As Form, url As String)
+        Modals.Handler = Function(f)
+                             If f.GetType().Name <> "dlgURLAddress" Then Return False
+                             GetMember(f, "txtURL").Text = url
+                             CType(GetMember(f, "btnButton"), Button).PerformClick()
+                             Return True
+                         End Function
+        Click(main, "iExtractURLsFromWebSite")
+    End Sub
+
+    ''' <summary>Runs action on this thread after ms, from whatever message loop runs then (a paused job's too).</summary>
+    Public Sub Later(ms As Integer, action As Action)
+        Dim t As New Timer With {.Interval = ms}
+        AddHandler t.Tick, Sub()
+                               t.Dispose()
+                               action()
+                           End Sub
+        t.Start()
+    End Sub
 
     ''' <summary>A text of the program's resources (current interface language).</summary>
     Public Function Res(name As String) As String

@@ -41,6 +41,7 @@ Public Class Modals
             For Each f In open
                 If Done.Contains(f) OrElse Not f.Modal OrElse Not f.Visible OrElse f.IsDisposed Then Continue For
                 Done.Add(f)
+                AddHandler f.VisibleChanged, AddressOf Hidden ' a form shown again (one DialogForm per FileDialog) is answered again
                 Dim r = If(Answers.Count > 0, Answers.Dequeue(), Answer)
                 Try
                     f.BeginInvoke(New Action(Sub() Close(f, r)))
@@ -48,6 +49,15 @@ Public Class Modals
                     Done.Remove(f)
                 End Try
             Next
+        End SyncLock
+    End Sub
+
+    Private Shared Sub Hidden(sender As Object, e As EventArgs)
+        Dim f = CType(sender, Form)
+        If f.Visible Then Return
+        RemoveHandler f.VisibleChanged, AddressOf Hidden
+        SyncLock Seen
+            Done.Remove(f)
         End SyncLock
     End Sub
 

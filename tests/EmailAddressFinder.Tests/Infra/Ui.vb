@@ -10,6 +10,11 @@ Public Module Ui
         Dim t As New Thread(
             Sub()
                 Try
+                    ' Mono posts every WindowsFormsSynchronizationContext (BackgroundWorker completions) to one
+                    ' control made on the first UI thread: give it one of this thread.
+                    Dim marshal As New Control
+                    marshal.CreateControl()
+                    GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)?.SetValue(Nothing, marshal)
                     body()
                 Catch ex As Exception
                     failure = ExceptionDispatchInfo.Capture(ex)
