@@ -7,44 +7,28 @@ Namespace DevExpress.XtraBars
     Public Enum BarItemVisibility
         Always
         Never
-        OnlyInCustomizing
-        OnlyInRuntime
     End Enum
 
     Public Enum BarDockStyle
-        None
-        Left
         Top
-        Right
         Bottom
-        Standalone
     End Enum
 
-    <Flags>
     Public Enum BarCanDockStyle
-        Floating = 1
-        Left = 2
-        Top = 4
-        Right = 8
         Bottom = 16
-        Standalone = 32
-        All = 63
     End Enum
 
     Public Enum BarItemPaintStyle
         Standard
         Caption
-        CaptionInMenu
-        CaptionGlyph
     End Enum
 
     Public Class ItemClickEventArgs
         Inherits EventArgs
-        Public Sub New(item As BarItem, link As BarItemLink)
-            Me.Item = item : Me.Link = link
+        Public Sub New(item As BarItem)
+            Me.Item = item
         End Sub
         Public ReadOnly Property Item As BarItem
-        Public ReadOnly Property Link As BarItemLink
     End Class
     Public Delegate Sub ItemClickEventHandler(sender As Object, e As ItemClickEventArgs)
 
@@ -59,10 +43,9 @@ Namespace DevExpress.XtraBars
 
     Public Class QueryShowPopupMenuEventArgs
         Inherits CancelEventArgs
-        Public Sub New(menu As PopupMenu, control As Control, position As Point)
-            Me.Menu = menu : Me.Control = control : Me.Position = position
+        Public Sub New(control As Control, position As Point)
+            Me.Control = control : Me.Position = position
         End Sub
-        Public ReadOnly Property Menu As PopupMenu
         Public ReadOnly Property Control As Control
         ''' <summary>Where the menu is asked for, in screen coordinates.</summary>
         Public ReadOnly Property Position As Point
@@ -89,16 +72,10 @@ Namespace DevExpress.XtraBars
         End Sub
         Public ReadOnly Property Item As BarItem
         Public Property BeginGroup As Boolean
-        Public ReadOnly Property Caption As String
-            Get
-                Return Item.Caption
-            End Get
-        End Property
     End Class
 
     Public Class BarItemLinkCollection
-        Inherits System.Collections.ObjectModel.Collection(Of BarItemLink)
-        Friend Event Changed As EventHandler
+        Inherits DevExpress.XtraEditors.Controls.NotifyingCollection(Of BarItemLink)
         Public Overloads Function Add(item As BarItem) As BarItemLink
             Return Add(item, False)
         End Function
@@ -111,15 +88,6 @@ Namespace DevExpress.XtraBars
             For i = Count - 1 To 0 Step -1
                 If Me(i).Item Is item Then RemoveAt(i)
             Next
-        End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As BarItemLink)
-            MyBase.InsertItem(index, item) : RaiseEvent Changed(Me, EventArgs.Empty)
-        End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index) : RaiseEvent Changed(Me, EventArgs.Empty)
-        End Sub
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems() : RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
     End Class
 
@@ -136,15 +104,10 @@ Namespace DevExpress.XtraBars
 
     ''' <summary>The designer's list of links; each one added becomes a link of the owner.</summary>
     Public Class LinksInfo
-        Inherits System.Collections.ObjectModel.Collection(Of LinkPersistInfo)
+        Inherits AddRangeCollection(Of LinkPersistInfo)
         Private ReadOnly links As BarItemLinkCollection
         Friend Sub New(links As BarItemLinkCollection)
             Me.links = links
-        End Sub
-        Public Sub AddRange(infos As LinkPersistInfo())
-            For Each i In infos
-                Add(i)
-            Next
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As LinkPersistInfo)
             MyBase.InsertItem(index, item)
@@ -207,7 +170,6 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
-        Public Property LargeGlyph As Image
         Public Property Id As Integer
         Public Property Name As String
         Public Property ItemShortcut As BarShortcut
@@ -215,30 +177,30 @@ Namespace DevExpress.XtraBars
 
         Friend ReadOnly Property Shown As Boolean
             Get
-                Return _visibility = BarItemVisibility.Always OrElse _visibility = BarItemVisibility.OnlyInRuntime
+                Return _visibility = BarItemVisibility.Always
             End Get
         End Property
 
 
         ''' <summary>Makes the Windows Forms item that shows a link of this item.</summary>
-        Friend Overridable Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+        Friend Overridable Function CreateView(place As LinkPlace) As ToolStripItem
             Dim v As ToolStripItem
             If place = LinkPlace.Menu Then
                 v = New ToolStripMenuItem
             Else
                 v = New ToolStripButton With {.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText}
             End If
-            AddHandler v.Click, Sub(s, e) OnClick(link)
+            AddHandler v.Click, Sub(s, e) OnClick()
             Return v
         End Function
 
-        Friend Function MakeView(place As LinkPlace, link As BarItemLink) As ToolStripItem
-            Return Register(CreateView(place, link))
+        Friend Function MakeView(place As LinkPlace) As ToolStripItem
+            Return Register(CreateView(place))
         End Function
 
         ''' <summary>The views of one link; an editor with a caption gets a label before it.</summary>
-        Friend Overridable Function MakeViews(place As LinkPlace, link As BarItemLink) As ToolStripItem()
-            Return {MakeView(place, link)}
+        Friend Overridable Function MakeViews(place As LinkPlace) As ToolStripItem()
+            Return {MakeView(place)}
         End Function
 
         Friend Function Register(v As ToolStripItem) As ToolStripItem
@@ -267,7 +229,7 @@ Namespace DevExpress.XtraBars
             v.Available = Shown
             ' Mono keeps painting a hidden host's control unless the control is hidden too.
             If TypeOf v Is ToolStripControlHost Then DirectCast(v, ToolStripControlHost).Control.Visible = Shown
-            If Not TypeOf v Is ToolStripControlHost Then v.Image = If(v.TextImageRelation = TextImageRelation.ImageAboveText AndAlso LargeGlyph IsNot Nothing, LargeGlyph, _glyph)
+            If Not TypeOf v Is ToolStripControlHost Then v.Image = _glyph
             Dim mi = TryCast(v, ToolStripMenuItem)
             If mi IsNot Nothing AndAlso ItemShortcut IsNot Nothing Then
                 Try
@@ -277,15 +239,13 @@ Namespace DevExpress.XtraBars
             End If
         End Sub
 
-        Friend Overridable Sub OnClick(link As BarItemLink)
+        Friend Overridable Sub OnClick()
             If Not _enabled Then Return
-            Dim e As New ItemClickEventArgs(Me, link)
-            RaiseEvent ItemClick(If(CObj(_manager), Me), e)
-            _manager?.OnItemClick(e)
+            RaiseEvent ItemClick(If(CObj(_manager), Me), New ItemClickEventArgs(Me))
         End Sub
 
         Public Sub PerformClick()
-            OnClick(Nothing)
+            OnClick()
         End Sub
     End Class
 
@@ -295,8 +255,8 @@ Namespace DevExpress.XtraBars
 
     Public Class BarLargeButtonItem
         Inherits BarButtonItem
-        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
-            Dim v = MyBase.CreateView(place, link)
+        Friend Overrides Function CreateView(place As LinkPlace) As ToolStripItem
+            Dim v = MyBase.CreateView(place)
             If place = LinkPlace.Toolbar Then
                 v.TextImageRelation = TextImageRelation.ImageAboveText
                 v.ImageScaling = ToolStripItemImageScaling.None
@@ -318,7 +278,7 @@ Namespace DevExpress.XtraBars
                 If value = _checked Then Return
                 _checked = value
                 UpdateViews()
-                RaiseEvent CheckedChanged(If(CObj(Manager), Me), New ItemClickEventArgs(Me, Nothing))
+                RaiseEvent CheckedChanged(If(CObj(Manager), Me), New ItemClickEventArgs(Me))
             End Set
         End Property
 
@@ -328,20 +288,20 @@ Namespace DevExpress.XtraBars
             If TypeOf v Is ToolStripButton Then DirectCast(v, ToolStripButton).Checked = _checked
         End Sub
 
-        Friend Overrides Sub OnClick(link As BarItemLink)
+        Friend Overrides Sub OnClick()
             If Not Enabled Then Return
             Checked = Not Checked
-            MyBase.OnClick(link)
+            MyBase.OnClick()
         End Sub
     End Class
 
     Public Class BarStaticItem
         Inherits BarItem
         Public Property TextAlignment As StringAlignment = StringAlignment.Near
-        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+        Friend Overrides Function CreateView(place As LinkPlace) As ToolStripItem
             Dim v As ToolStripLabel = If(place = LinkPlace.Status, New ToolStripStatusLabel, New ToolStripLabel)
             v.TextAlign = If(TextAlignment = StringAlignment.Far, ContentAlignment.MiddleRight, If(TextAlignment = StringAlignment.Center, ContentAlignment.MiddleCenter, ContentAlignment.MiddleLeft))
-            AddHandler v.Click, Sub(s, e) OnClick(link)
+            AddHandler v.Click, Sub(s, e) OnClick()
             Return v
         End Function
     End Class
@@ -365,12 +325,12 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
-        Friend Overrides Function MakeViews(place As LinkPlace, link As BarItemLink) As ToolStripItem()
-            If Caption = "" OrElse (PaintStyle <> BarItemPaintStyle.Caption AndAlso PaintStyle <> BarItemPaintStyle.CaptionGlyph AndAlso place <> LinkPlace.Menu) OrElse TypeOf Edit Is RepositoryItemProgressBar OrElse TypeOf Edit Is RepositoryItemMarqueeProgressBar Then Return MyBase.MakeViews(place, link)
-            Return {Register(New ToolStripLabel), MakeView(place, link)}
+        Friend Overrides Function MakeViews(place As LinkPlace) As ToolStripItem()
+            If Caption = "" OrElse (PaintStyle <> BarItemPaintStyle.Caption AndAlso place <> LinkPlace.Menu) OrElse TypeOf Edit Is RepositoryItemProgressBar OrElse TypeOf Edit Is RepositoryItemMarqueeProgressBar Then Return MyBase.MakeViews(place)
+            Return {Register(New ToolStripLabel), MakeView(place)}
         End Function
 
-        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+        Friend Overrides Function CreateView(place As LinkPlace) As ToolStripItem
             If TypeOf Edit Is RepositoryItemMarqueeProgressBar Then
                 Return New ToolStripProgressBar With {.Style = ProgressBarStyle.Marquee, .AutoSize = False, .Width = Width}
             End If
@@ -419,21 +379,19 @@ Namespace DevExpress.XtraBars
     Public Class BarSubItem
         Inherits BarItem
         Public Event Popup As EventHandler
-        Public Event CloseUp As EventHandler
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection
         Public ReadOnly Property LinksPersistInfo As LinksInfo
         Public Sub New()
             LinksPersistInfo = New LinksInfo(ItemLinks)
         End Sub
 
-        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+        Friend Overrides Function CreateView(place As LinkPlace) As ToolStripItem
             Dim v As ToolStripDropDownItem = If(place = LinkPlace.Menu, CType(New ToolStripMenuItem, ToolStripDropDownItem), New ToolStripDropDownButton)
             BarManager.FillMenu(v.DropDownItems, ItemLinks)
             AddHandler v.DropDownOpening, Sub(s, e)
                                               RaiseEvent Popup(Me, EventArgs.Empty)
                                               BarManager.FillMenu(v.DropDownItems, ItemLinks)
                                           End Sub
-            AddHandler v.DropDownClosed, Sub(s, e) RaiseEvent CloseUp(Me, EventArgs.Empty)
             Return v
         End Function
     End Class
@@ -459,7 +417,7 @@ Namespace DevExpress.XtraBars
             RaiseEvent ListItemClick(If(CObj(Manager), Me), New ListItemClickEventArgs(index))
         End Sub
 
-        Friend Overrides Function CreateView(place As LinkPlace, link As BarItemLink) As ToolStripItem
+        Friend Overrides Function CreateView(place As LinkPlace) As ToolStripItem
             Dim v As ToolStripDropDownItem = If(place = LinkPlace.Menu, CType(New ToolStripMenuItem, ToolStripDropDownItem), New ToolStripDropDownButton)
             v.DropDownItems.AddRange(CreateEntries().ToArray())
             AddHandler v.DropDownOpening, Sub(s, e)
@@ -483,11 +441,6 @@ Namespace DevExpress.XtraBars
             LinksPersistInfo = New LinksInfo(ItemLinks)
             AddHandler ItemLinks.Changed, Sub(s, e) _manager?.Rebuild()
         End Sub
-        Public Sub New(manager As BarManager, name As String)
-            Me.New()
-            BarName = name : Text = name
-            manager?.Bars.Add(Me)
-        End Sub
         Public Property Manager As BarManager
             Get
                 Return _manager
@@ -502,7 +455,7 @@ Namespace DevExpress.XtraBars
         Public Property DockCol As Integer
         Public Property DockRow As Integer
         Public Property Visible As Boolean = True
-        Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
+        Public Property CanDockStyle As BarCanDockStyle
         Public ReadOnly Property OptionsBar As New BarOptions
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection
         Public ReadOnly Property LinksPersistInfo As LinksInfo
@@ -510,15 +463,10 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Class Bars
-        Inherits System.Collections.ObjectModel.Collection(Of Bar)
+        Inherits AddRangeCollection(Of Bar)
         Private ReadOnly owner As BarManager
         Friend Sub New(owner As BarManager)
             Me.owner = owner
-        End Sub
-        Public Sub AddRange(bars As Bar())
-            For Each b In bars
-                Add(b)
-            Next
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As Bar)
             MyBase.InsertItem(index, item)
@@ -528,15 +476,10 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Class BarManagerItems
-        Inherits System.Collections.ObjectModel.Collection(Of BarItem)
+        Inherits AddRangeCollection(Of BarItem)
         Private ReadOnly owner As BarManager
         Friend Sub New(owner As BarManager)
             Me.owner = owner
-        End Sub
-        Public Sub AddRange(items As BarItem())
-            For Each i In items
-                Add(i)
-            Next
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As BarItem)
             MyBase.InsertItem(index, item)
@@ -583,7 +526,6 @@ Namespace DevExpress.XtraBars
         Private built As Boolean
         Private ReadOnly popups As New Dictionary(Of Control, PopupMenu)
         Public Event QueryShowPopupMenu As QueryShowPopupMenuEventHandler
-        Public Event ItemClick As ItemClickEventHandler
 
         Public Sub New()
             Bars = New Bars(Me)
@@ -613,10 +555,6 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
-        Friend Sub OnItemClick(e As ItemClickEventArgs)
-            RaiseEvent ItemClick(Me, e)
-        End Sub
-
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             initializing = True
         End Sub
@@ -636,7 +574,7 @@ Namespace DevExpress.XtraBars
                 If li IsNot Nothing Then
                     target.AddRange(li.CreateEntries().ToArray())
                 Else
-                    target.AddRange(l.Item.MakeViews(LinkPlace.Menu, l))
+                    target.AddRange(l.Item.MakeViews(LinkPlace.Menu))
                 End If
             Next
         End Sub
@@ -678,12 +616,11 @@ Namespace DevExpress.XtraBars
                 strip.Stretch = True
                 For Each l In b.ItemLinks
                     If l.BeginGroup AndAlso strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)
-                    strip.Items.AddRange(l.Item.MakeViews(place, l))
+                    strip.Items.AddRange(l.Item.MakeViews(place))
                 Next
                 b.Strip = strip
-                Dim dockStyle = If(b.DockStyle = BarDockStyle.Bottom OrElse b Is StatusBar, System.Windows.Forms.DockStyle.Bottom, If(b.DockStyle = BarDockStyle.Left, System.Windows.Forms.DockStyle.Left, If(b.DockStyle = BarDockStyle.Right, System.Windows.Forms.DockStyle.Right, System.Windows.Forms.DockStyle.Top)))
+                Dim dockStyle = If(b.DockStyle = BarDockStyle.Bottom OrElse b Is StatusBar, System.Windows.Forms.DockStyle.Bottom, System.Windows.Forms.DockStyle.Top)
                 strip.Dock = dockStyle
-                If dockStyle = System.Windows.Forms.DockStyle.Left OrElse dockStyle = System.Windows.Forms.DockStyle.Right Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
                 Dim host As Control = DockControls.FirstOrDefault(Function(d) d.Dock = dockStyle)
                 If host Is Nothing Then host = _form
                 host.Controls.Add(strip)
@@ -702,12 +639,6 @@ Namespace DevExpress.XtraBars
             popups(control) = menu
         End Sub
 
-        Public Function GetPopupContextMenu(control As Control) As PopupMenu
-            Dim m As PopupMenu = Nothing
-            popups.TryGetValue(control, m)
-            Return m
-        End Function
-
         Private Sub HookRightClick(target As Control, owner As Control)
             AddHandler target.MouseUp, Sub(s, e) If e.Button = MouseButtons.Right Then ShowContextMenu(owner)
             For Each c As Control In target.Controls
@@ -716,9 +647,9 @@ Namespace DevExpress.XtraBars
         End Sub
 
         Private Sub ShowContextMenu(owner As Control)
-            Dim menu = GetPopupContextMenu(owner)
-            If menu Is Nothing Then Return
-            Dim e As New QueryShowPopupMenuEventArgs(menu, owner, System.Windows.Forms.Control.MousePosition)
+            Dim menu As PopupMenu = Nothing
+            If Not popups.TryGetValue(owner, menu) OrElse menu Is Nothing Then Return
+            Dim e As New QueryShowPopupMenuEventArgs(owner, System.Windows.Forms.Control.MousePosition)
             RaiseEvent QueryShowPopupMenu(Me, e)
             If Not e.Cancel Then menu.ShowPopup(e.Position)
         End Sub
@@ -728,8 +659,6 @@ Namespace DevExpress.XtraBars
         Inherits Component
         Private strip As ContextMenuStrip
         Public Event BeforePopup As CancelEventHandler
-        Public Event Popup As EventHandler
-        Public Event CloseUp As EventHandler
 
         Public Sub New()
             LinksPersistInfo = New LinksInfo(ItemLinks)
@@ -749,21 +678,9 @@ Namespace DevExpress.XtraBars
             Dim e As New CancelEventArgs
             RaiseEvent BeforePopup(Me, e)
             If e.Cancel Then Return
-            If strip Is Nothing Then
-                strip = New ContextMenuStrip
-                AddHandler strip.Closed, Sub(s, a) RaiseEvent CloseUp(Me, EventArgs.Empty)
-            End If
+            If strip Is Nothing Then strip = New ContextMenuStrip
             BarManager.FillMenu(strip.Items, ItemLinks)
-            RaiseEvent Popup(Me, EventArgs.Empty)
             strip.Show(position)
-        End Sub
-
-        Public Sub ShowPopup(manager As BarManager, position As Point)
-            ShowPopup(position)
-        End Sub
-
-        Public Sub HidePopup()
-            strip?.Close()
         End Sub
     End Class
 End Namespace

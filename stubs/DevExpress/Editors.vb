@@ -93,20 +93,10 @@ End Namespace
 Namespace DevExpress.XtraEditors.Mask
     Public Enum MaskType
         None
-        DateTime
-        DateTimeAdvancingCaret
-        Numeric
-        RegEx
-        Regular
-        Simple
-        Custom
     End Enum
 
     Public Enum AutoCompleteType
         [Default]
-        None
-        Strong
-        Optimistic
     End Enum
 
     Public Class MaskProperties
@@ -126,26 +116,14 @@ Namespace DevExpress.XtraEditors.Controls
     Public Enum BorderStyles
         [Default]
         NoBorder
-        Simple
-        Flat
-        HotFlat
-        UltraFlat
-        Style3D
-        Office2003
     End Enum
 
     Public Enum ButtonPredefines
-        Glyph
-        Ellipsis
         Combo
-        SpinUp
-        SpinDown
-        DropDown
     End Enum
 
     Public Enum TextEditStyles
         Standard
-        HideTextEditor
         DisableTextEditor
     End Enum
 
@@ -173,14 +151,10 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
     End Class
 
+    ''' <summary>A button of an editor; the hosted combo box draws its own.</summary>
     Public Class EditorButton
-        Public Sub New()
-            Me.New(ButtonPredefines.Ellipsis)
+        Public Sub New(Optional kind As ButtonPredefines = ButtonPredefines.Combo)
         End Sub
-        Public Sub New(kind As ButtonPredefines)
-            Me.Kind = kind
-        End Sub
-        Public Property Kind As ButtonPredefines
     End Class
 
     Public Class EditorButtonCollection
@@ -194,18 +168,12 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class ImageComboBoxItem
         Public Sub New()
         End Sub
+        ''' <summary>The stand-in shows no images: the image index is not kept.</summary>
         Public Sub New(description As String, value As Object, imageIndex As Integer)
-            Me.Description = description : Me.Value = value : Me.ImageIndex = imageIndex
-        End Sub
-        Public Sub New(description As String, value As Object)
-            Me.New(description, value, -1)
-        End Sub
-        Public Sub New(description As String, imageIndex As Integer)
-            Me.New(description, description, imageIndex)
+            Me.Description = description : Me.Value = value
         End Sub
         Public Property Description As String
         Public Property Value As Object
-        Public Property ImageIndex As Integer = -1
         Public Overrides Function ToString() As String
             Return If(Description, If(Value Is Nothing, "", Value.ToString()))
         End Function
@@ -223,7 +191,6 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
         Public Property Value As Object
         Public Property Description As String
-        Public Property Enabled As Boolean = True
     End Class
 
     Public Class RadioGroupItemCollection
@@ -231,11 +198,10 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class ImageListBoxItem
-        Public Sub New(value As Object, imageIndex As Integer)
-            Me.Value = value : Me.ImageIndex = imageIndex
+        Public Sub New(value As Object)
+            Me.Value = value
         End Sub
         Public Property Value As Object
-        Public Property ImageIndex As Integer
         Public Overrides Function ToString() As String
             Return If(Value Is Nothing, "", Value.ToString())
         End Function
@@ -243,11 +209,6 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Class OpenLinkEventArgs
         Inherits EventArgs
-        Public Sub New(editValue As Object)
-            Me.EditValue = editValue
-        End Sub
-        Public Property EditValue As Object
-        Public Property Handled As Boolean
     End Class
 
     Public Delegate Sub OpenLinkEventHandler(sender As Object, e As OpenLinkEventArgs)
@@ -401,7 +362,6 @@ End Namespace
 Namespace DevExpress.XtraEditors
     Public Class XtraForm
         Inherits System.Windows.Forms.Form
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
     End Class
 
     Public Enum SplitPanelVisibility
@@ -436,17 +396,22 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As Object)
                 _value = value
-                applying = True
-                Try
-                    ShowValue()
-                Finally
-                    applying = False
-                End Try
+                ShowValueQuietly()
                 OnEditValueChanged()
             End Set
         End Property
 
         Protected Overridable Sub ShowValue()
+        End Sub
+
+        ''' <summary>Shows the value without taking the hosted control's change events for the user's.</summary>
+        Protected Sub ShowValueQuietly()
+            applying = True
+            Try
+                ShowValue()
+            Finally
+                applying = False
+            End Try
         End Sub
 
         Protected Overridable Sub OnEditValueChanged()
@@ -608,15 +573,6 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
-        Public Property Value As Decimal
-            Get
-                Return NumberOf(_value)
-            End Get
-            Set(v As Decimal)
-                EditValue = v
-            End Set
-        End Property
-
         Private Shared Function NumberOf(o As Object) As Decimal
             Dim d As Decimal
             If o IsNot Nothing AndAlso Decimal.TryParse(Convert.ToString(o), d) Then Return d
@@ -707,13 +663,12 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        ''' <summary>Raises OpenLink; unless a handler took it, the shell opens the value.</summary>
+        ''' <summary>Raises OpenLink; then the shell opens the value.</summary>
         Public Sub PerformOpenLink()
-            Dim e As New XC.OpenLinkEventArgs(_value)
-            RaiseEvent OpenLink(Me, e)
-            If Not e.Handled AndAlso e.EditValue IsNot Nothing Then
+            RaiseEvent OpenLink(Me, New XC.OpenLinkEventArgs)
+            If _value IsNot Nothing Then
                 Try
-                    Process.Start(e.EditValue.ToString())
+                    Process.Start(_value.ToString())
                 Catch
                 End Try
             End If
@@ -977,7 +932,7 @@ Namespace DevExpress.XtraEditors
             host.Controls.Clear()
             buttons.Clear()
             For Each it In Properties.Items
-                Dim rb As New RadioButton With {.Text = it.Description, .Enabled = it.Enabled, .AutoSize = False, .BackColor = Color.Transparent}
+                Dim rb As New RadioButton With {.Text = it.Description, .AutoSize = False, .BackColor = Color.Transparent}
                 Hook(rb)
                 AddHandler rb.CheckedChanged, AddressOf ButtonChecked
                 buttons.Add(rb)
@@ -985,12 +940,7 @@ Namespace DevExpress.XtraEditors
             Next
             If _index >= buttons.Count Then _index = -1
             If _index < 0 Then _index = FindIndex(_value)
-            applying = True
-            Try
-                ShowValue()
-            Finally
-                applying = False
-            End Try
+            ShowValueQuietly()
             LayoutButtons()
         End Sub
 
@@ -1065,12 +1015,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As Object)
                 _value = value
-                applying = True
-                Try
-                    ShowValue()
-                Finally
-                    applying = False
-                End Try
+                ShowValueQuietly()
                 RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
                 OnEditValueChanged()
             End Set
@@ -1123,11 +1068,7 @@ Namespace DevExpress.XtraEditors
             list = l
         End Sub
         Public Function Add(value As Object) As Integer
-            Return Add(value, -1)
-        End Function
-        Public Function Add(value As Object, imageIndex As Integer) As Integer
-            If TypeOf value Is XC.ImageListBoxItem Then Return list.Add(value)
-            Return list.Add(New XC.ImageListBoxItem(value, imageIndex))
+            Return list.Add(New XC.ImageListBoxItem(value))
         End Function
         Public Sub RemoveAt(index As Integer)
             list.RemoveAt(index)
@@ -1138,11 +1079,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Count As Integer
             Get
                 Return list.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(index As Integer) As XC.ImageListBoxItem
-            Get
-                Return DirectCast(list(index), XC.ImageListBoxItem)
             End Get
         End Property
     End Class

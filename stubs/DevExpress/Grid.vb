@@ -269,14 +269,6 @@ Namespace DevExpress.XtraGrid.Columns
             Next
             Changed()
         End Sub
-        Public Function ColumnByFieldName(fieldName As String) As GridColumn
-            Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
-        End Function
-        Default Public Overloads ReadOnly Property Item(fieldName As String) As GridColumn
-            Get
-                Return ColumnByFieldName(fieldName)
-            End Get
-        End Property
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
             MyBase.InsertItem(index, item) : item.View = owner : Changed()
         End Sub
@@ -329,7 +321,6 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     Public Enum GridHitTest
         None
-        Row
         RowCell
         RowIndicator
         Column
@@ -341,22 +332,9 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
 
     Public Class GridHitInfo
         Public Property HitTest As GridHitTest
-        Public Property RowHandle As Integer = Global.DevExpress.XtraGrid.GridControl.InvalidRowHandle
-        Public Property Column As GridColumn
-        Public Property HitPoint As Point
-        Public ReadOnly Property InRow As Boolean
-            Get
-                Return HitTest = GridHitTest.Row OrElse HitTest = GridHitTest.RowCell OrElse HitTest = GridHitTest.RowIndicator
-            End Get
-        End Property
         Public ReadOnly Property InRowCell As Boolean
             Get
                 Return HitTest = GridHitTest.RowCell
-            End Get
-        End Property
-        Public ReadOnly Property InColumn As Boolean
-            Get
-                Return HitTest = GridHitTest.Column
             End Get
         End Property
         Public ReadOnly Property InColumnPanel As Boolean
@@ -387,10 +365,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
     End Class
 
-    Public Class GridOptionsView
-        Public Property ShowGroupPanel As Boolean = True
-    End Class
-
     Partial Public Class GridView
         Inherits ColumnView
         Private _control As GridControl
@@ -403,17 +377,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub New()
             OptionsBehavior = New ColumnViewOptionsBehavior With {.Owner = Me}
             OptionsSelection = New GridOptionsSelection With {.Owner = Me}
-            OptionsView = New GridOptionsView
-        End Sub
-
-        Public Sub New(grid As GridControl)
-            Me.New()
-            GridControl = grid
         End Sub
 
         Public ReadOnly Property OptionsBehavior As ColumnViewOptionsBehavior
         Public ReadOnly Property OptionsSelection As GridOptionsSelection
-        Public ReadOnly Property OptionsView As GridOptionsView
 
         Friend ReadOnly Property Grid As DataGridView
             Get
@@ -481,11 +448,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Next
         End Sub
 
-        Private Function FieldOf(column As Object) As String
-            If TypeOf column Is GridColumn Then Return DirectCast(column, GridColumn).FieldName
-            Return CStr(column)
-        End Function
-
         Public ReadOnly Property RowCount As Integer
             Get
                 Return If(DataView Is Nothing, 0, DataView.Count)
@@ -494,10 +456,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
-        End Function
-
-        Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
-            Return GetRowCellValue(rowHandle, column.FieldName)
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
@@ -516,12 +474,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
-            SetRowCellValue(rowHandle, column.FieldName, value)
-        End Sub
-
-        Public Sub SetRowCellValue(rowHandle As Integer, fieldName As String, value As Object)
             If Not IsValidRowHandle(rowHandle) Then Return
-            DataView(rowHandle).Row(fieldName) = If(value, DBNull.Value)
+            DataView(rowHandle).Row(column.FieldName) = If(value, DBNull.Value)
         End Sub
 
         Private Function RowOf(rowHandle As Integer) As DataGridViewRow
@@ -618,13 +572,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         ''' <summary>What lies under a point given in the grid control's client coordinates.</summary>
         Public Function CalcHitInfo(pt As Point) As GridHitInfo
-            Dim info As New GridHitInfo With {.HitPoint = pt}
+            Dim info As New GridHitInfo
             Dim g = Grid
             If g Is Nothing Then Return info
             Dim p = g.PointToClient(_control.PointToScreen(pt))
             Dim h = g.HitTest(p.X, p.Y)
-            If h.ColumnIndex >= 0 Then info.Column = TryCast(g.Columns(h.ColumnIndex).Tag, GridColumn)
-            If h.RowIndex >= 0 Then info.RowHandle = h.RowIndex
             Select Case h.Type
                 Case DataGridViewHitTestType.Cell : info.HitTest = GridHitTest.RowCell
                 Case DataGridViewHitTestType.RowHeader : info.HitTest = GridHitTest.RowIndicator

@@ -4,34 +4,24 @@ Imports System.IO
 Imports System.Text
 
 Namespace DevExpress.XtraPrinting
+    ''' <summary>The exports always write the cells' display texts.</summary>
     Public Enum TextExportMode
-        Value
         Text
     End Enum
 
     Public Class HtmlExportOptions
-        Public Sub New()
-            Me.New("UTF-8", "")
-        End Sub
-        Public Sub New(characterSet As String)
-            Me.New(characterSet, "")
-        End Sub
         Public Sub New(characterSet As String, title As String)
             Me.CharacterSet = characterSet : Me.Title = title
         End Sub
-        Public Property CharacterSet As String
-        Public Property Title As String
+        Public ReadOnly Property CharacterSet As String
+        Public ReadOnly Property Title As String
     End Class
 
     Public Class XlsExportOptions
-        Public Sub New()
-            Me.New(TextExportMode.Value, True)
-        End Sub
         Public Sub New(textExportMode As TextExportMode, showGridLines As Boolean)
-            Me.TextExportMode = textExportMode : Me.ShowGridLines = showGridLines
+            Me.ShowGridLines = showGridLines
         End Sub
-        Public Property TextExportMode As TextExportMode
-        Public Property ShowGridLines As Boolean
+        Public ReadOnly Property ShowGridLines As Boolean
         Public Property SheetName As String = "Sheet"
     End Class
 
@@ -116,20 +106,12 @@ End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Grid
     Partial Public Class GridView
-        Public Sub ExportToHtml(path As String)
-            ExportToHtml(path, New DevExpress.XtraPrinting.HtmlExportOptions)
-        End Sub
-
         Public Sub ExportToHtml(path As String, options As DevExpress.XtraPrinting.HtmlExportOptions)
             Call New DevExpress.XtraPrinting.ExportTable(Me).WriteHtml(path, options)
         End Sub
 
         Public Sub ExportToRtf(path As String)
             Call New DevExpress.XtraPrinting.ExportTable(Me).WriteRtf(path)
-        End Sub
-
-        Public Sub ExportToXls(path As String)
-            ExportToXls(path, New DevExpress.XtraPrinting.XlsExportOptions)
         End Sub
 
         Public Sub ExportToXls(path As String, options As DevExpress.XtraPrinting.XlsExportOptions)

@@ -107,20 +107,10 @@ Namespace QUARITIXActivationServerService
 
     <System.Diagnostics.DebuggerStepThroughAttribute(), System.ComponentModel.DesignerCategoryAttribute("code")> _
     Partial Public Class QUARITIXSoftwareUnActivationCompletedEventArgs
-        Inherits System.ComponentModel.AsyncCompletedEventArgs
-
-        Private results() As Object
+        Inherits QUARITIXSoftwareActivationCompletedEventArgs
 
         Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
-            MyBase.New(exception, cancelled, userState)
-            Me.results = results
+            MyBase.New(results, exception, cancelled, userState)
         End Sub
-
-        Public ReadOnly Property Result() As String
-            Get
-                Me.RaiseExceptionIfNecessary()
-                Return CType(Me.results(0), String)
-            End Get
-        End Property
     End Class
 End Namespace
