@@ -1,6 +1,5 @@
 ' Stands in for DevExpress (XtraBars): the bar manager, its items, menus and popup menu, shown as a
 ' MenuStrip, ToolStrips and a StatusStrip of System.Windows.Forms. Only the members the program uses.
-Imports System.ComponentModel
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraBars

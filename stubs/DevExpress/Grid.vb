@@ -1,7 +1,6 @@
 ' Stands in for DevExpress (XtraGrid): GridControl with a GridView, shown by a DataGridView bound to a
 ' DataView of the data source's table. Row handles are the rows' places in that DataView.
 ' Only the members the program uses; call them from the UI thread.
-Imports System.ComponentModel
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid

@@ -1,7 +1,5 @@
 ' Stands in for DevExpress (XtraPrinting and the grid's exports): writes the grid's visible columns and
 ' rows as HTML, RTF, XLS and PDF files. Only the members the program uses.
-Imports System.IO
-Imports System.Text
 
 Namespace DevExpress.XtraPrinting
     ''' <summary>The exports always write the cells' display texts.</summary>

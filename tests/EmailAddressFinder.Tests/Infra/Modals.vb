@@ -1,7 +1,5 @@
 ' Closes the modal windows (message boxes, dialogs) that the program opens during a test, so no test hangs.
 ' Under Mono's WinForms a message box is a Form (MessageBox+MessageBoxForm) listed in Application.OpenForms.
-Imports System.Reflection
-Imports System.Threading
 
 Public Class Modals
     ''' <summary>Answers for the next modal windows, in order; when empty, Answer is used.</summary>
@@ -16,10 +14,10 @@ Public Class Modals
 
     Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly Done As New List(Of Form)
-    Private Shared Ticker As Timer
+    Private Shared Ticker As Threading.Timer
 
     Public Shared Sub Start()
-        If Ticker Is Nothing Then Ticker = New Timer(AddressOf Tick, Nothing, 200, 200)
+        If Ticker Is Nothing Then Ticker = New Threading.Timer(AddressOf Tick, Nothing, 200, 200)
     End Sub
 
     Public Shared Sub Reset()

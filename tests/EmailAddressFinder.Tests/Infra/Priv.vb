@@ -1,5 +1,4 @@
 ' Reaches private members (fields, properties, methods) of the program's forms by reflection.
-Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 
 Public Module Priv

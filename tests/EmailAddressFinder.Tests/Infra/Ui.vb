@@ -1,13 +1,12 @@
 ' Runs a test's body on its own STA thread with a WinForms message loop (pumped by Pump).
 Imports System.Runtime.ExceptionServices
-Imports System.Threading
 
 Public Module Ui
     ''' <summary>Runs body on a new STA thread; closes the forms it left open; rethrows its exception.</summary>
     Public Sub Run(body As Action, Optional timeoutSeconds As Integer = 120)
         Modals.Start()
         Dim failure As ExceptionDispatchInfo = Nothing
-        Dim t As New Thread(
+        Dim t As New Threading.Thread(
             Sub()
                 Try
                     ' Mono posts every WindowsFormsSynchronizationContext (BackgroundWorker completions) to one
@@ -24,7 +23,7 @@ Public Module Ui
                     Next
                 End Try
             End Sub)
-        t.SetApartmentState(ApartmentState.STA)
+        t.SetApartmentState(Threading.ApartmentState.STA)
         t.IsBackground = True
         t.Start()
         Dim finished = t.Join(timeoutSeconds * 1000)
@@ -39,7 +38,7 @@ Public Module Ui
         Do
             Application.DoEvents()
             If done() Then Return True
-            Thread.Sleep(10)
+            Threading.Thread.Sleep(10)
         Loop While sw.ElapsedMilliseconds < timeoutMs
         Return False
     End Function

@@ -1,7 +1,5 @@
 ' Starts the web stand-in (stubs/WebStandIn, a mono process) on loopback over a temp folder of pages
 ' that the test writes, and points the program's settings at it as its proxy.
-Imports System.Diagnostics
-Imports System.Net
 Imports System.Net.Sockets
 
 Public Class Web
