@@ -70,7 +70,7 @@ Partial Public Class frmMain
 
             For Each foundURL As String In GetLinksOfPage(resultPage, html)
                 If CancelJob OrElse linkcount >= totalLinks Then Exit For
-                If HostWithoutWWW(foundURL) = engineHost OrElse visited.Contains(foundURL) OrElse Not canAddTheURL(foundURL) Then Continue For
+                If Not IsNewLinkToRead(foundURL, engineHost, visited) Then Continue For
 
                 StartPageWorker(resultPage, foundURL, visited)
 
@@ -80,7 +80,7 @@ Partial Public Class frmMain
                     If Not String.IsNullOrEmpty(foundPageHtml) Then
                         For Each nextURL As String In GetLinksOfPage(foundURL, foundPageHtml)
                             If CancelJob OrElse linkcount >= totalLinks Then Exit For
-                            If HostWithoutWWW(nextURL) = engineHost OrElse visited.Contains(nextURL) OrElse Not canAddTheURL(nextURL) Then Continue For
+                            If Not IsNewLinkToRead(nextURL, engineHost, visited) Then Continue For
                             StartPageWorker(foundURL, nextURL, visited)
                             If JobTimeIsOver(startTime) Then Exit For
                         Next
@@ -105,6 +105,14 @@ Partial Public Class frmMain
         Loop
 
     End Sub
+
+    ''' <summary>
+    ''' A link that link hands to a worker: not of the engine's own host, not read yet in this call,
+    ''' and let through by the URL filter.
+    ''' </summary>
+    Private Function IsNewLinkToRead(ByVal url As String, ByVal engineHost As String, ByVal visited As List(Of String)) As Boolean
+        Return HostWithoutWWW(url) <> engineHost AndAlso Not visited.Contains(url) AndAlso canAddTheURL(url)
+    End Function
 
     ''' <summary>
     ''' Waits while a profile is being saved, then runs PauseJob on the form's thread, then waits for a

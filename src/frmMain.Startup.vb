@@ -52,16 +52,14 @@ Partial Public Class frmMain
         InitMostRecentFiles(liMostRecentFiles)
 
         ' Without a valid licence the program is the trial edition (0).
-        SetLicenseInfo()
         Dim licenseString As String = ReadLicenseFile(True)
-        If licenseString <> "" Then APP_CURRENT_EDITION = LicensedEdition(licenseString) Else APP_CURRENT_EDITION = EnumAppEdition.DEMO_EDITION
+        APP_CURRENT_EDITION = If(licenseString = "", EnumAppEdition.DEMO_EDITION, LicensedEdition(licenseString))
         Select Case APP_CURRENT_EDITION
             Case EnumAppEdition.STANDARD_EDITION
                 mOldFormTitle = Properties.Resources.ProductEditionStandard
             Case EnumAppEdition.PROFESSIONAL_EDITION
                 mOldFormTitle = Properties.Resources.ProductEditionProfesional
             Case Else
-                APP_CURRENT_EDITION = EnumAppEdition.DEMO_EDITION
                 mOldFormTitle = Properties.Resources.ProductEditionTrial
         End Select
         If APP_CURRENT_EDITION = EnumAppEdition.DEMO_EDITION Then

@@ -148,9 +148,7 @@ Public Class EngineRuleTests
             Next
             Ui.Run(Sub()
                        Dim main = OpenMain()
-                       web.Use(main, Sub(s) s.MaxThreads = 1)
-                       Ctl(main, "txtkeyword").Text = "kettle"
-                       Click(main, "btnstart")
+                       StartSearchOnePageAtATime(main, web, "kettle")
                        Assert.True(Pump(Function() GridColumn(main, 0).Length >= 1))
                        Click(main, "btnPause")
                        Later(500, Sub() Click(main, "btnstop"))

@@ -72,9 +72,7 @@ Public Class SearchJobTests
             Widgets(web)
             Ui.Run(Sub()
                        Dim main = OpenMain()
-                       web.Use(main, Sub(s) s.MaxThreads = 1)
-                       Ctl(main, "txtkeyword").Text = "widget"
-                       Click(main, "btnstart")
+                       StartSearchOnePageAtATime(main, web, "widget")
                        Assert.True(Pump(Function() GridColumn(main, 0).Length >= 2))
                        Click(main, "btnPause")
                        caption = Ctl(main, "btnstart").Caption
@@ -104,9 +102,7 @@ Public Class SearchJobTests
             Widgets(web)
             Ui.Run(Sub()
                        Dim main = OpenMain()
-                       web.Use(main, Sub(s) s.MaxThreads = 1)
-                       Ctl(main, "txtkeyword").Text = "widget"
-                       Click(main, "btnstart")
+                       StartSearchOnePageAtATime(main, web, "widget")
                        Assert.True(Pump(Function() GridColumn(main, 0).Length >= 1))
                        Modals.Answers.Enqueue(DialogResult.No)
                        main.Close()

@@ -23,6 +23,13 @@ Public Module Jobs
         CallMember(GetMember(editor, "Inner"), "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
+    ''' <summary>Starts a search-engine job for keyword through the web stand-in, reading one page at a time.</summary>
+    Public Sub StartSearchOnePageAtATime(main As Form, web As Web, keyword As String)
+        web.Use(main, Sub(s) s.MaxThreads = 1)
+        Ctl(main, "txtkeyword").Text = keyword
+        Click(main, "btnstart")
+    End Sub
+
     ''' <summary>Waits until the running job has ended (Start enabled again, no job in progress).</summary>
     Public Function WaitForJobEnd(main As Form, Optional ms As Integer = 60000) As Boolean
         Pump(300)
