@@ -71,7 +71,11 @@ Public Class dlgRegistration
     End Sub
 
     Private Sub linkBuyNow_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkBuyNow.LinkClicked
-        System.Diagnostics.Process.Start(Global.EmailAddressFinder.Properties.Resources.ProductOnlineBuyPage)
+        Try
+            System.Diagnostics.Process.Start(Global.EmailAddressFinder.Properties.Resources.ProductOnlineBuyPage)
+        Catch Ex As Exception
+
+        End Try
     End Sub
 
     Private Sub CheckEditAcceptContract_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckEditAcceptContract.CheckedChanged

@@ -446,7 +446,11 @@ Partial Public Class frmMain
     ''' Opens the external keyword page in the default browser through the shell.
     ''' </summary>
     Private Sub hyperLinkEditKeywordIdeas_OpenLink(sender As System.Object, e As OpenLinkEventArgs)
-        System.Diagnostics.Process.Start("https://adwords.google.com/select/KeywordToolExternal")
+        Try
+            System.Diagnostics.Process.Start("https://adwords.google.com/select/KeywordToolExternal")
+        Catch Ex As Exception
+
+        End Try
     End Sub
 
     ''' <summary>

@@ -57,7 +57,11 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub buyNowWebPageNavigate()
         Application.DoEvents()
-        System.Diagnostics.Process.Start(My.Resources.ApplicationBuyNow)
+        Try
+            System.Diagnostics.Process.Start(My.Resources.ApplicationBuyNow)
+        Catch Ex As Exception
+
+        End Try
     End Sub
 
     Private Sub iHelpAboutUs_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
