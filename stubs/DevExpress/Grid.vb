@@ -49,7 +49,7 @@ Namespace DevExpress.XtraGrid
         Inherits Control
         Implements ISupportInitialize
         Public Const InvalidRowHandle As Integer = Integer.MinValue
-        Friend ReadOnly Grid As New DataGridView
+        Friend ReadOnly Grid As DataGridView = New GridBox
         Private ReadOnly nav As New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden, .Visible = False}
         Private _source As Object
         Private _member As String = ""
@@ -169,6 +169,28 @@ Namespace DevExpress.XtraGrid
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             Rebind()
         End Sub
+
+        ''' <summary>A DataGridView that clicks as XtraGrid: any click takes the focus (also after a dialog), a right
+        ''' click keeps the selection over a selected row and sorts no column, Ctrl+click on a cell toggles its row.</summary>
+        Private Class GridBox
+            Inherits DataGridView
+            Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+                Focus()
+                Dim h = HitTest(e.X, e.Y)
+                Dim ctrl = h.Type = DataGridViewHitTestType.Cell AndAlso ModifierKeys = Keys.Control
+                Dim keep = MultiSelect AndAlso h.RowIndex >= 0 AndAlso (ctrl OrElse e.Button = MouseButtons.Right AndAlso Rows(h.RowIndex).Selected)
+                Dim was = SelectedRows.Cast(Of DataGridViewRow)().ToList()
+                MyBase.OnMouseDown(e)
+                If Not keep Then Return
+                For Each r In was
+                    r.Selected = True
+                Next
+                If ctrl Then Rows(h.RowIndex).Selected = Not was.Contains(Rows(h.RowIndex))
+            End Sub
+            Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+                If e.Button = MouseButtons.Left Then MyBase.OnColumnHeaderMouseClick(e)
+            End Sub
+        End Class
     End Class
 End Namespace
 
