@@ -129,9 +129,9 @@ Partial Public Class frmMain
         searchLinks = New Dictionary(Of Int32, String)()
 
         ' Int32.Parse throws FormatException if the spin box holds anything other than digits and
-        ' commas.
+        ' commas. The settings' maximum of URLs to visit bounds it.
         Dim totalSearchesRequired As Integer
-        totalSearchesRequired = Int32.Parse(cmbmaxnooflinks.Text.Replace(",", ""))
+        totalSearchesRequired = Math.Min(Int32.Parse(cmbmaxnooflinks.Text.Replace(",", "")), mySetting.MaxinumURLToFound)
 
 
         ' Stays 1 unless a keyword-list branch overwrites it with the number of lines. Only the

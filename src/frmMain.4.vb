@@ -68,10 +68,10 @@ Partial Public Class frmMain
         ' this one.
         foundEmail = New List(Of String)
 
-        ' Reads the page cap through the UI thread. Integer.Parse throws if the text is not a
-        ' number. Once linkcount reaches this value, maximunSetExtractionReached is set and
-        ' crawling stops.
-        Dim totalSteps As Integer = Integer.Parse(Me.Invoke(New GetTextdelegate(AddressOf GetMaxLink)).ToString())
+        ' Reads the page cap through the UI thread, bounded by the settings' maximum of URLs to
+        ' visit. Integer.Parse throws if the text is not a number. Once linkcount reaches this
+        ' value, maximunSetExtractionReached is set and crawling stops.
+        Dim totalSteps As Integer = Math.Min(Integer.Parse(Me.Invoke(New GetTextdelegate(AddressOf GetMaxLink)).ToString()), mySetting.MaxinumURLToFound)
         Dim iNumber As Integer = 0
         Dim linkCounter As Integer = 0
 

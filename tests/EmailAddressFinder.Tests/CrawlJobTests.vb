@@ -34,6 +34,32 @@ Public Class CrawlJobTests
     End Sub
 
     <Fact>
+    Public Sub TheSettingsMaximumOfURLsEndsACrawlBelowTheMaximumURLsBox()
+        Dim rows As String() = Nothing, seen As String() = Nothing, expected = ""
+        Using web As New Web()
+            web.Page("http://www.cap.example/index.html", Page("Start", "<a href=""one.html"">1</a><a href=""two.html"">2</a><a href=""three.html"">3</a>"))
+            For Each n In {"one", "two", "three"}
+                web.Page("http://www.cap.example/" & n & ".html", Page(n, n & "@cap.example"))
+            Next
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s)
+                                         s.MaxThreads = 1 : s.MaxinumURLToFound = 2
+                                     End Sub)
+                       Ctl(main, "xtraTabControlSearchOption").SelectedTabPageIndex = 1
+                       Ctl(main, "cbStartURLSpecificPage").Text = "http://www.cap.example/index.html"
+                       Ctl(main, "checkEditFollowFoundURLsSpecificPage").Checked = True
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       rows = GridColumn(main, 0) : seen = Modals.Seen.ToArray()
+                       expected = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax")
+                   End Sub)
+        End Using
+        Assert.Equal({"one@cap.example", "two@cap.example"}, rows)
+        Assert.Equal({expected}, seen)
+    End Sub
+
+    <Fact>
     Public Sub UrlListReadsEachAddress()
         Dim rows As String() = Nothing
         Using web As New Web()
