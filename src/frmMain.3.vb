@@ -153,14 +153,17 @@ Partial Public Class frmMain
 #Region "Search Options"
 
     ''' <summary>
-    ''' ReadUrls runs through Invoke on the form's thread with fixed arguments. The empty Catch
-    ''' swallows any exception it throws, so a failed crawl ends without a message.
+    ''' ReadUrls runs through Invoke on the form's thread with fixed arguments. The Catch swallows
+    ''' any exception it throws, so a failed crawl ends without a message. A window closed during
+    ''' the crawl was closed inside ReadUrls' message loops, which took the quit message that ends
+    ''' the program, so the program is ended here.
     ''' </summary>
     Private Sub WebCrawler()
         Try
             Dim UpdateUI As New ReadURLsDeletage(AddressOf ReadUrls)
             Invoke(UpdateUI, iMaxDepth, 0, 5, 1)
         Catch
+            If IsDisposed Then Application.Exit()
         End Try
 
     End Sub

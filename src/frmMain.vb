@@ -540,7 +540,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub bgSearchFromSearchEngine_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        operation()
+        Try
+            operation()
+        Finally
+            ' A window closed while the search was paused was closed inside PauseJob's message
+            ' loop, which took the quit message that ends the program, so it is ended here.
+            If IsDisposed Then Application.Exit()
+        End Try
     End Sub
     Private Function GetSelectedLanguage() As String
 
