@@ -19,6 +19,7 @@ Partial Class dldSelectDirectoryToExtractEmails
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dldSelectDirectoryToExtractEmails))
         Me.label1 = New System.Windows.Forms.Label
         Me.txtDirectory = New DevExpress.XtraEditors.TextEdit
         Me.btnBrowse = New DevExpress.XtraEditors.SimpleButton
@@ -37,7 +38,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.label1.AutoSize = True
         Me.label1.Location = New System.Drawing.Point(12, 15)
         Me.label1.Name = "label1"
-        Me.label1.Text = "Folder:"
+        resources.ApplyResources(Me.label1, "label1")
         '
         'txtDirectory
         '
@@ -52,7 +53,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.btnBrowse.Name = "btnBrowse"
         Me.btnBrowse.Size = New System.Drawing.Size(30, 23)
         Me.btnBrowse.TabIndex = 1
-        Me.btnBrowse.Text = "..."
+        resources.ApplyResources(Me.btnBrowse, "btnBrowse")
         AddHandler Me.btnBrowse.Click, AddressOf Me.btnBrowse_Click
         '
         'label2
@@ -60,7 +61,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.label2.AutoSize = True
         Me.label2.Location = New System.Drawing.Point(12, 63)
         Me.label2.Name = "label2"
-        Me.label2.Text = "File types (extensions separated by commas):"
+        resources.ApplyResources(Me.label2, "label2")
         '
         'txtFileType
         '
@@ -74,7 +75,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         '
         Me.checkEditSubDirectories.Location = New System.Drawing.Point(10, 111)
         Me.checkEditSubDirectories.Name = "checkEditSubDirectories"
-        Me.checkEditSubDirectories.Properties.Caption = "Search the sub-folders too"
+        Me.checkEditSubDirectories.Properties.Caption = resources.GetString("checkEditSubDirectories.Properties.Caption")
         Me.checkEditSubDirectories.Checked = True
         Me.checkEditSubDirectories.Size = New System.Drawing.Size(366, 19)
         Me.checkEditSubDirectories.TabIndex = 3
@@ -85,7 +86,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 4
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         AddHandler Me.btnOK.Click, AddressOf Me.btnOK_Click
         '
         'btnCancel
@@ -95,7 +96,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 5
-        Me.btnCancel.Text = "Cancel"
+        resources.ApplyResources(Me.btnCancel, "btnCancel")
         '
         'dldSelectDirectoryToExtractEmails
         '
@@ -117,7 +118,7 @@ Partial Class dldSelectDirectoryToExtractEmails
         Me.Name = "dldSelectDirectoryToExtractEmails"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Extract e-mail addresses from a folder"
+        resources.ApplyResources(Me, "$this")
         CType(Me.txtDirectory.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtFileType.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.checkEditSubDirectories.Properties, System.ComponentModel.ISupportInitialize).EndInit()

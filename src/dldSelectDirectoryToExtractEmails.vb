@@ -46,7 +46,7 @@ Public Class dldSelectDirectoryToExtractEmails
         If System.IO.Directory.Exists(GetDirectoryPath) Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
-            MessageBox.Show(Me, "Choose an existing folder.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Me, Global.EmailAddressFinder.Properties.Resources.FolderNotFound, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
 

@@ -19,6 +19,7 @@ Partial Class dlgManualActivation
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dlgManualActivation))
         Me.label1 = New System.Windows.Forms.Label
         Me.txtComputerID = New DevExpress.XtraEditors.TextEdit
         Me.label2 = New System.Windows.Forms.Label
@@ -35,7 +36,7 @@ Partial Class dlgManualActivation
         Me.label1.Location = New System.Drawing.Point(12, 12)
         Me.label1.Name = "label1"
         Me.label1.Size = New System.Drawing.Size(366, 30)
-        Me.label1.Text = "Send this computer ID with your serial number to get your registration file:"
+        resources.ApplyResources(Me.label1, "label1")
         '
         'txtComputerID
         '
@@ -50,7 +51,7 @@ Partial Class dlgManualActivation
         Me.label2.AutoSize = True
         Me.label2.Location = New System.Drawing.Point(12, 77)
         Me.label2.Name = "label2"
-        Me.label2.Text = "Registration file:"
+        resources.ApplyResources(Me.label2, "label2")
         '
         'txtRegistrationFile
         '
@@ -65,7 +66,7 @@ Partial Class dlgManualActivation
         Me.btnBrowse.Name = "btnBrowse"
         Me.btnBrowse.Size = New System.Drawing.Size(30, 23)
         Me.btnBrowse.TabIndex = 2
-        Me.btnBrowse.Text = "..."
+        resources.ApplyResources(Me.btnBrowse, "btnBrowse")
         AddHandler Me.btnBrowse.Click, AddressOf Me.btnBrowse_Click
         '
         'btnOK
@@ -75,7 +76,7 @@ Partial Class dlgManualActivation
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 3
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         '
         'btnCancel
         '
@@ -84,7 +85,7 @@ Partial Class dlgManualActivation
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 4
-        Me.btnCancel.Text = "Cancel"
+        resources.ApplyResources(Me.btnCancel, "btnCancel")
         '
         'dlgManualActivation
         '
@@ -105,7 +106,7 @@ Partial Class dlgManualActivation
         Me.Name = "dlgManualActivation"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Manual activation"
+        resources.ApplyResources(Me, "$this")
         CType(Me.txtComputerID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtRegistrationFile.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -19,6 +19,7 @@ Partial Class frmAboutUS
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAboutUS))
         Me.lblProductName = New System.Windows.Forms.Label
         Me.lblVersion = New System.Windows.Forms.Label
         Me.lblDescription = New System.Windows.Forms.Label
@@ -31,21 +32,21 @@ Partial Class frmAboutUS
         Me.lblProductName.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold)
         Me.lblProductName.Location = New System.Drawing.Point(16, 16)
         Me.lblProductName.Name = "lblProductName"
-        Me.lblProductName.Text = "Email Address Finder"
+        resources.ApplyResources(Me.lblProductName, "lblProductName")
         '
         'lblVersion
         '
         Me.lblVersion.AutoSize = True
         Me.lblVersion.Location = New System.Drawing.Point(18, 48)
         Me.lblVersion.Name = "lblVersion"
-        Me.lblVersion.Text = "Version"
+        resources.ApplyResources(Me.lblVersion, "lblVersion")
         '
         'lblDescription
         '
         Me.lblDescription.Location = New System.Drawing.Point(18, 76)
         Me.lblDescription.Name = "lblDescription"
         Me.lblDescription.Size = New System.Drawing.Size(330, 48)
-        Me.lblDescription.Text = "Finds e-mail addresses, with their pages and phone numbers, on web pages, in files and in folders, and exports them."
+        resources.ApplyResources(Me.lblDescription, "lblDescription")
         '
         'btnOK
         '
@@ -54,7 +55,7 @@ Partial Class frmAboutUS
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 0
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         '
         'frmAboutUS
         '
@@ -73,7 +74,7 @@ Partial Class frmAboutUS
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "About Email Address Finder"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

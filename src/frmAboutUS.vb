@@ -9,7 +9,7 @@ Public Class frmAboutUS
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Me.lblVersion.Text = "Version " & Application.ProductVersion
+        Me.lblVersion.Text &= " " & Application.ProductVersion
 
     End Sub
 

@@ -3,6 +3,7 @@ Partial Public Class frmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     Public Sub New()
+        LoadSettingsAndUILanguage()
         InitializeComponent()
     End Sub
 
@@ -11,6 +12,7 @@ Partial Public Class frmMain
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.components = New System.ComponentModel.Container
         Me.barManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.barMainMenu = New DevExpress.XtraBars.Bar
@@ -198,7 +200,7 @@ Partial Public Class frmMain
         Me.barMainMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iFileMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iSearchMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsMenu), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolbarSaveResults), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpMenu)})
         Me.barMainMenu.OptionsBar.MultiLine = True
         Me.barMainMenu.OptionsBar.UseWholeRow = True
-        Me.barMainMenu.Text = "Main menu"
+        resources.ApplyResources(Me.barMainMenu, "barMainMenu")
         '
         'barTools
         '
@@ -207,7 +209,7 @@ Partial Public Class frmMain
         Me.barTools.DockRow = 1
         Me.barTools.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
         Me.barTools.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.btnstart), New DevExpress.XtraBars.LinkPersistInfo(Me.btnPause), New DevExpress.XtraBars.LinkPersistInfo(Me.btnstop), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.ibtnImportCancel, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iBatchGroupName, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatch), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected)})
-        Me.barTools.Text = "Tools"
+        resources.ApplyResources(Me.barTools, "barTools")
         '
         'barStatus
         '
@@ -220,7 +222,7 @@ Partial Public Class frmMain
         Me.barStatus.OptionsBar.AllowQuickCustomization = False
         Me.barStatus.OptionsBar.DrawDragBorder = False
         Me.barStatus.OptionsBar.UseWholeRow = True
-        Me.barStatus.Text = "Status bar"
+        resources.ApplyResources(Me.barStatus, "barStatus")
         '
         'barDockControlTop
         '
@@ -252,21 +254,21 @@ Partial Public Class frmMain
         '
         'iFileMenu
         '
-        Me.iFileMenu.Caption = "&File"
+        resources.ApplyResources(Me.iFileMenu, "iFileMenu")
         Me.iFileMenu.Id = 0
         Me.iFileMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iFileNew), New DevExpress.XtraBars.LinkPersistInfo(Me.iOpenFile), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveProfileAs), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileImportURL, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileRecentFiles, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iFileExit, True)})
         Me.iFileMenu.Name = "iFileMenu"
         '
         'iSearchMenu
         '
-        Me.iSearchMenu.Caption = "&Search"
+        resources.ApplyResources(Me.iSearchMenu, "iSearchMenu")
         Me.iSearchMenu.Id = 1
         Me.iSearchMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iExtractURLsFromWebSite), New DevExpress.XtraBars.LinkPersistInfo(Me.iSearchSettings, True)})
         Me.iSearchMenu.Name = "iSearchMenu"
         '
         'iToolsMenu
         '
-        Me.iToolsMenu.Caption = "&Tools"
+        resources.ApplyResources(Me.iToolsMenu, "iToolsMenu")
         Me.iToolsMenu.Id = 2
         Me.iToolsMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iUndo), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolEmailSelectAll, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsInverseSelection), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsSelectDuplicates, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsDeleteSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsClearEmailList), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsEnableTAbleEditing, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolFilterEditor), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolColumnChooser), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatch, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolAddGroupBatchSelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolExtractEmailsFromFile, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolExtractEmailsFromDirectories), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolsLanguageMenu, True)})
         Me.iToolsMenu.Name = "iToolsMenu"
@@ -274,35 +276,35 @@ Partial Public Class frmMain
         '
         'iToolbarSaveResults
         '
-        Me.iToolbarSaveResults.Caption = "Save &results"
+        resources.ApplyResources(Me.iToolbarSaveResults, "iToolbarSaveResults")
         Me.iToolbarSaveResults.Id = 3
         Me.iToolbarSaveResults.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveAllAddressCSV), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveSelectedAddressCSV), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveXML, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveHTML), New DevExpress.XtraBars.LinkPersistInfo(Me.uSavePDF), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveRTF), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveXLS), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlyAll, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlySelected), New DevExpress.XtraBars.LinkPersistInfo(Me.iSaveEmailAddreOnlyChecked)})
         Me.iToolbarSaveResults.Name = "iToolbarSaveResults"
         '
         'iHelpMenu
         '
-        Me.iHelpMenu.Caption = "&Help"
+        resources.ApplyResources(Me.iHelpMenu, "iHelpMenu")
         Me.iHelpMenu.Id = 4
         Me.iHelpMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpTopics), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpSupportRequest), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpProductHomePage), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpBuyNow, True), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpRegister), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpTransferLicense), New DevExpress.XtraBars.LinkPersistInfo(Me.iHelpAboutUs, True)})
         Me.iHelpMenu.Name = "iHelpMenu"
         '
         'iToolsLanguageMenu
         '
-        Me.iToolsLanguageMenu.Caption = "&Language"
+        resources.ApplyResources(Me.iToolsLanguageMenu, "iToolsLanguageMenu")
         Me.iToolsLanguageMenu.Id = 5
         Me.iToolsLanguageMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageEnglish), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageFrench), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageSpanish), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageDeutsch), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageMagyar), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguagePolski), New DevExpress.XtraBars.LinkPersistInfo(Me.iToolLanguageChinese)})
         Me.iToolsLanguageMenu.Name = "iToolsLanguageMenu"
         '
         'iFileRecentFiles
         '
-        Me.iFileRecentFiles.Caption = "&Recent profiles"
+        resources.ApplyResources(Me.iFileRecentFiles, "iFileRecentFiles")
         Me.iFileRecentFiles.Id = 6
         Me.iFileRecentFiles.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.liMostRecentFiles)})
         Me.iFileRecentFiles.Name = "iFileRecentFiles"
         '
         'iFileNew
         '
-        Me.iFileNew.Caption = "&New profile"
+        resources.ApplyResources(Me.iFileNew, "iFileNew")
         Me.iFileNew.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N))
         Me.iFileNew.Id = 7
         Me.iFileNew.Name = "iFileNew"
@@ -310,7 +312,7 @@ Partial Public Class frmMain
         '
         'iOpenFile
         '
-        Me.iOpenFile.Caption = "&Open profile..."
+        resources.ApplyResources(Me.iOpenFile, "iOpenFile")
         Me.iOpenFile.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O))
         Me.iOpenFile.Id = 8
         Me.iOpenFile.Name = "iOpenFile"
@@ -318,7 +320,7 @@ Partial Public Class frmMain
         '
         'iSaveProfile
         '
-        Me.iSaveProfile.Caption = "&Save profile"
+        resources.ApplyResources(Me.iSaveProfile, "iSaveProfile")
         Me.iSaveProfile.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S))
         Me.iSaveProfile.Id = 9
         Me.iSaveProfile.Name = "iSaveProfile"
@@ -326,112 +328,112 @@ Partial Public Class frmMain
         '
         'iSaveProfileAs
         '
-        Me.iSaveProfileAs.Caption = "Save profile &as..."
+        resources.ApplyResources(Me.iSaveProfileAs, "iSaveProfileAs")
         Me.iSaveProfileAs.Id = 10
         Me.iSaveProfileAs.Name = "iSaveProfileAs"
         AddHandler Me.iSaveProfileAs.ItemClick, AddressOf Me.iSaveProfileAs_ItemClick
         '
         'iFileImportURL
         '
-        Me.iFileImportURL.Caption = "&Import a URL list..."
+        resources.ApplyResources(Me.iFileImportURL, "iFileImportURL")
         Me.iFileImportURL.Id = 11
         Me.iFileImportURL.Name = "iFileImportURL"
         AddHandler Me.iFileImportURL.ItemClick, AddressOf Me.iFileImportURL_ItemClick
         '
         'liMostRecentFiles
         '
-        Me.liMostRecentFiles.Caption = "Recent profiles"
+        resources.ApplyResources(Me.liMostRecentFiles, "liMostRecentFiles")
         Me.liMostRecentFiles.Id = 12
         Me.liMostRecentFiles.Name = "liMostRecentFiles"
         AddHandler Me.liMostRecentFiles.ListItemClick, AddressOf Me.liMostRecentFiles_ListItemClick
         '
         'iFileExit
         '
-        Me.iFileExit.Caption = "E&xit"
+        resources.ApplyResources(Me.iFileExit, "iFileExit")
         Me.iFileExit.Id = 13
         Me.iFileExit.Name = "iFileExit"
         AddHandler Me.iFileExit.ItemClick, AddressOf Me.iFileExit_ItemClick
         '
         'iExtractURLsFromWebSite
         '
-        Me.iExtractURLsFromWebSite.Caption = "&Read the links of a web site..."
+        resources.ApplyResources(Me.iExtractURLsFromWebSite, "iExtractURLsFromWebSite")
         Me.iExtractURLsFromWebSite.Id = 14
         Me.iExtractURLsFromWebSite.Name = "iExtractURLsFromWebSite"
         AddHandler Me.iExtractURLsFromWebSite.ItemClick, AddressOf Me.iExtractURLsFromWebSite_ItemClick
         '
         'iSearchSettings
         '
-        Me.iSearchSettings.Caption = "&Settings..."
+        resources.ApplyResources(Me.iSearchSettings, "iSearchSettings")
         Me.iSearchSettings.Id = 15
         Me.iSearchSettings.Name = "iSearchSettings"
         AddHandler Me.iSearchSettings.ItemClick, AddressOf Me.iSearchSettings_ItemClick
         '
         'iUndo
         '
-        Me.iUndo.Caption = "&Undo"
+        resources.ApplyResources(Me.iUndo, "iUndo")
         Me.iUndo.Id = 16
         Me.iUndo.Name = "iUndo"
         AddHandler Me.iUndo.ItemClick, AddressOf Me.iUndo_ItemClick
         '
         'iToolEmailSelectAll
         '
-        Me.iToolEmailSelectAll.Caption = "Select &all"
+        resources.ApplyResources(Me.iToolEmailSelectAll, "iToolEmailSelectAll")
         Me.iToolEmailSelectAll.Id = 17
         Me.iToolEmailSelectAll.Name = "iToolEmailSelectAll"
         AddHandler Me.iToolEmailSelectAll.ItemClick, AddressOf Me.iToolEmailSelectAll_ItemClick
         '
         'iToolsInverseSelection
         '
-        Me.iToolsInverseSelection.Caption = "&Inverse selection"
+        resources.ApplyResources(Me.iToolsInverseSelection, "iToolsInverseSelection")
         Me.iToolsInverseSelection.Id = 18
         Me.iToolsInverseSelection.Name = "iToolsInverseSelection"
         AddHandler Me.iToolsInverseSelection.ItemClick, AddressOf Me.iToolsInverseSelection_ItemClick
         '
         'iToolsSelectDuplicates
         '
-        Me.iToolsSelectDuplicates.Caption = "Find d&uplicates"
+        resources.ApplyResources(Me.iToolsSelectDuplicates, "iToolsSelectDuplicates")
         Me.iToolsSelectDuplicates.Id = 19
         Me.iToolsSelectDuplicates.Name = "iToolsSelectDuplicates"
         AddHandler Me.iToolsSelectDuplicates.ItemClick, AddressOf Me.iToolsSelectDuplicates_ItemClick
         '
         'iToolsDeleteSelected
         '
-        Me.iToolsDeleteSelected.Caption = "&Delete the selected addresses"
+        resources.ApplyResources(Me.iToolsDeleteSelected, "iToolsDeleteSelected")
         Me.iToolsDeleteSelected.Id = 20
         Me.iToolsDeleteSelected.Name = "iToolsDeleteSelected"
         AddHandler Me.iToolsDeleteSelected.ItemClick, AddressOf Me.iToolsDeleteSelected_ItemClick
         '
         'iToolsClearEmailList
         '
-        Me.iToolsClearEmailList.Caption = "&Clear the list"
+        resources.ApplyResources(Me.iToolsClearEmailList, "iToolsClearEmailList")
         Me.iToolsClearEmailList.Id = 21
         Me.iToolsClearEmailList.Name = "iToolsClearEmailList"
         AddHandler Me.iToolsClearEmailList.ItemClick, AddressOf Me.iToolsClearEmailList_ItemClick
         '
         'iToolsEnableTAbleEditing
         '
-        Me.iToolsEnableTAbleEditing.Caption = "Enable table &editing"
+        resources.ApplyResources(Me.iToolsEnableTAbleEditing, "iToolsEnableTAbleEditing")
         Me.iToolsEnableTAbleEditing.Id = 22
         Me.iToolsEnableTAbleEditing.Name = "iToolsEnableTAbleEditing"
         AddHandler Me.iToolsEnableTAbleEditing.ItemClick, AddressOf Me.iToolsEnableTAbleEditing_ItemClick
         '
         'iToolFilterEditor
         '
-        Me.iToolFilterEditor.Caption = "&Filter editor..."
+        resources.ApplyResources(Me.iToolFilterEditor, "iToolFilterEditor")
         Me.iToolFilterEditor.Id = 23
         Me.iToolFilterEditor.Name = "iToolFilterEditor"
         AddHandler Me.iToolFilterEditor.ItemClick, AddressOf Me.iToolFilterEditor_ItemClick
         '
         'iToolColumnChooser
         '
-        Me.iToolColumnChooser.Caption = "Column edi&tor"
+        resources.ApplyResources(Me.iToolColumnChooser, "iToolColumnChooser")
         Me.iToolColumnChooser.Id = 24
         Me.iToolColumnChooser.Name = "iToolColumnChooser"
         AddHandler Me.iToolColumnChooser.ItemClick, AddressOf Me.iToolColumnChooser_ItemClick
         '
         'iBatchGroupName
         '
-        Me.iBatchGroupName.Caption = "Group:"
+        resources.ApplyResources(Me.iBatchGroupName, "iBatchGroupName")
         Me.iBatchGroupName.Edit = Me.repositoryItemTextEditGroup
         Me.iBatchGroupName.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.Caption
         Me.iBatchGroupName.Width = 120
@@ -440,28 +442,28 @@ Partial Public Class frmMain
         '
         'iToolAddGroupBatch
         '
-        Me.iToolAddGroupBatch.Caption = "Group on &all rows"
+        resources.ApplyResources(Me.iToolAddGroupBatch, "iToolAddGroupBatch")
         Me.iToolAddGroupBatch.Id = 26
         Me.iToolAddGroupBatch.Name = "iToolAddGroupBatch"
         AddHandler Me.iToolAddGroupBatch.ItemClick, AddressOf Me.iToolAddGroupBatch_ItemClick
         '
         'iToolAddGroupBatchSelected
         '
-        Me.iToolAddGroupBatchSelected.Caption = "Group on the &selected rows"
+        resources.ApplyResources(Me.iToolAddGroupBatchSelected, "iToolAddGroupBatchSelected")
         Me.iToolAddGroupBatchSelected.Id = 27
         Me.iToolAddGroupBatchSelected.Name = "iToolAddGroupBatchSelected"
         AddHandler Me.iToolAddGroupBatchSelected.ItemClick, AddressOf Me.iToolAddGroupBatch_ItemClick
         '
         'iToolExtractEmailsFromFile
         '
-        Me.iToolExtractEmailsFromFile.Caption = "Extract addresses from &files..."
+        resources.ApplyResources(Me.iToolExtractEmailsFromFile, "iToolExtractEmailsFromFile")
         Me.iToolExtractEmailsFromFile.Id = 28
         Me.iToolExtractEmailsFromFile.Name = "iToolExtractEmailsFromFile"
         AddHandler Me.iToolExtractEmailsFromFile.ItemClick, AddressOf Me.iToolExtractEmailsFromFile_ItemClick
         '
         'iToolExtractEmailsFromDirectories
         '
-        Me.iToolExtractEmailsFromDirectories.Caption = "Extract addresses from a f&older..."
+        resources.ApplyResources(Me.iToolExtractEmailsFromDirectories, "iToolExtractEmailsFromDirectories")
         Me.iToolExtractEmailsFromDirectories.Id = 29
         Me.iToolExtractEmailsFromDirectories.Name = "iToolExtractEmailsFromDirectories"
         AddHandler Me.iToolExtractEmailsFromDirectories.ItemClick, AddressOf Me.iToolExtractEmailsFromDirectories_ItemClick
@@ -517,77 +519,77 @@ Partial Public Class frmMain
         '
         'iSaveAllAddressCSV
         '
-        Me.iSaveAllAddressCSV.Caption = "All addresses as &CSV..."
+        resources.ApplyResources(Me.iSaveAllAddressCSV, "iSaveAllAddressCSV")
         Me.iSaveAllAddressCSV.Id = 37
         Me.iSaveAllAddressCSV.Name = "iSaveAllAddressCSV"
         AddHandler Me.iSaveAllAddressCSV.ItemClick, AddressOf Me.iSaveAllAddressCSV_ItemClick
         '
         'iSaveSelectedAddressCSV
         '
-        Me.iSaveSelectedAddressCSV.Caption = "Selected addresses as C&SV..."
+        resources.ApplyResources(Me.iSaveSelectedAddressCSV, "iSaveSelectedAddressCSV")
         Me.iSaveSelectedAddressCSV.Id = 38
         Me.iSaveSelectedAddressCSV.Name = "iSaveSelectedAddressCSV"
         AddHandler Me.iSaveSelectedAddressCSV.ItemClick, AddressOf Me.iSaveSelectedAddressCSV_ItemClick
         '
         'iSaveXML
         '
-        Me.iSaveXML.Caption = "&XML..."
+        resources.ApplyResources(Me.iSaveXML, "iSaveXML")
         Me.iSaveXML.Id = 39
         Me.iSaveXML.Name = "iSaveXML"
         AddHandler Me.iSaveXML.ItemClick, AddressOf Me.iSaveXML_ItemClick
         '
         'iSaveHTML
         '
-        Me.iSaveHTML.Caption = "&HTML..."
+        resources.ApplyResources(Me.iSaveHTML, "iSaveHTML")
         Me.iSaveHTML.Id = 40
         Me.iSaveHTML.Name = "iSaveHTML"
         AddHandler Me.iSaveHTML.ItemClick, AddressOf Me.iSaveHTML_ItemClick
         '
         'uSavePDF
         '
-        Me.uSavePDF.Caption = "&PDF..."
+        resources.ApplyResources(Me.uSavePDF, "uSavePDF")
         Me.uSavePDF.Id = 41
         Me.uSavePDF.Name = "uSavePDF"
         AddHandler Me.uSavePDF.ItemClick, AddressOf Me.uSavePDF_ItemClick
         '
         'iSaveRTF
         '
-        Me.iSaveRTF.Caption = "&RTF..."
+        resources.ApplyResources(Me.iSaveRTF, "iSaveRTF")
         Me.iSaveRTF.Id = 42
         Me.iSaveRTF.Name = "iSaveRTF"
         AddHandler Me.iSaveRTF.ItemClick, AddressOf Me.iSaveRTF_ItemClick
         '
         'iSaveXLS
         '
-        Me.iSaveXLS.Caption = "&Excel (XLS)..."
+        resources.ApplyResources(Me.iSaveXLS, "iSaveXLS")
         Me.iSaveXLS.Id = 43
         Me.iSaveXLS.Name = "iSaveXLS"
         AddHandler Me.iSaveXLS.ItemClick, AddressOf Me.iSaveXLS_ItemClick
         '
         'iSaveEmailAddreOnlyAll
         '
-        Me.iSaveEmailAddreOnlyAll.Caption = "Addresses only, &all..."
+        resources.ApplyResources(Me.iSaveEmailAddreOnlyAll, "iSaveEmailAddreOnlyAll")
         Me.iSaveEmailAddreOnlyAll.Id = 44
         Me.iSaveEmailAddreOnlyAll.Name = "iSaveEmailAddreOnlyAll"
         AddHandler Me.iSaveEmailAddreOnlyAll.ItemClick, AddressOf Me.iSaveEmailAddreOnlyAll_ItemClick
         '
         'iSaveEmailAddreOnlySelected
         '
-        Me.iSaveEmailAddreOnlySelected.Caption = "Addresses only, s&elected..."
+        resources.ApplyResources(Me.iSaveEmailAddreOnlySelected, "iSaveEmailAddreOnlySelected")
         Me.iSaveEmailAddreOnlySelected.Id = 45
         Me.iSaveEmailAddreOnlySelected.Name = "iSaveEmailAddreOnlySelected"
         AddHandler Me.iSaveEmailAddreOnlySelected.ItemClick, AddressOf Me.iSaveEmailAddreOnlySelected_ItemClick
         '
         'iSaveEmailAddreOnlyChecked
         '
-        Me.iSaveEmailAddreOnlyChecked.Caption = "Addresses only, chec&ked..."
+        resources.ApplyResources(Me.iSaveEmailAddreOnlyChecked, "iSaveEmailAddreOnlyChecked")
         Me.iSaveEmailAddreOnlyChecked.Id = 46
         Me.iSaveEmailAddreOnlyChecked.Name = "iSaveEmailAddreOnlyChecked"
         AddHandler Me.iSaveEmailAddreOnlyChecked.ItemClick, AddressOf Me.iSaveEmailAddreOnlyChecked_ItemClick
         '
         'iHelpTopics
         '
-        Me.iHelpTopics.Caption = "Help &topics"
+        resources.ApplyResources(Me.iHelpTopics, "iHelpTopics")
         Me.iHelpTopics.ItemShortcut = New DevExpress.XtraBars.BarShortcut(System.Windows.Forms.Keys.F1)
         Me.iHelpTopics.Id = 47
         Me.iHelpTopics.Name = "iHelpTopics"
@@ -595,35 +597,35 @@ Partial Public Class frmMain
         '
         'iHelpSupportRequest
         '
-        Me.iHelpSupportRequest.Caption = "&Support request"
+        resources.ApplyResources(Me.iHelpSupportRequest, "iHelpSupportRequest")
         Me.iHelpSupportRequest.Id = 48
         Me.iHelpSupportRequest.Name = "iHelpSupportRequest"
         AddHandler Me.iHelpSupportRequest.ItemClick, AddressOf Me.iHelpSupportRequest_ItemClick
         '
         'iHelpProductHomePage
         '
-        Me.iHelpProductHomePage.Caption = "&Home page"
+        resources.ApplyResources(Me.iHelpProductHomePage, "iHelpProductHomePage")
         Me.iHelpProductHomePage.Id = 49
         Me.iHelpProductHomePage.Name = "iHelpProductHomePage"
         AddHandler Me.iHelpProductHomePage.ItemClick, AddressOf Me.iHelpProductHomePage_ItemClick
         '
         'iHelpBuyNow
         '
-        Me.iHelpBuyNow.Caption = "&Buy now"
+        resources.ApplyResources(Me.iHelpBuyNow, "iHelpBuyNow")
         Me.iHelpBuyNow.Id = 50
         Me.iHelpBuyNow.Name = "iHelpBuyNow"
         AddHandler Me.iHelpBuyNow.ItemClick, AddressOf Me.iHelpBuyNow_ItemClick
         '
         'iHelpRegister
         '
-        Me.iHelpRegister.Caption = "&Register..."
+        resources.ApplyResources(Me.iHelpRegister, "iHelpRegister")
         Me.iHelpRegister.Id = 51
         Me.iHelpRegister.Name = "iHelpRegister"
         AddHandler Me.iHelpRegister.ItemClick, AddressOf Me.iHelpRegister_ItemClick
         '
         'iHelpTransferLicense
         '
-        Me.iHelpTransferLicense.Caption = "&Transfer the licence..."
+        resources.ApplyResources(Me.iHelpTransferLicense, "iHelpTransferLicense")
         Me.iHelpTransferLicense.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         Me.iHelpTransferLicense.Id = 52
         Me.iHelpTransferLicense.Name = "iHelpTransferLicense"
@@ -631,21 +633,21 @@ Partial Public Class frmMain
         '
         'iHelpAboutUs
         '
-        Me.iHelpAboutUs.Caption = "&About..."
+        resources.ApplyResources(Me.iHelpAboutUs, "iHelpAboutUs")
         Me.iHelpAboutUs.Id = 53
         Me.iHelpAboutUs.Name = "iHelpAboutUs"
         AddHandler Me.iHelpAboutUs.ItemClick, AddressOf Me.iHelpAboutUs_ItemClick
         '
         'btnstart
         '
-        Me.btnstart.Caption = "Start"
+        resources.ApplyResources(Me.btnstart, "btnstart")
         Me.btnstart.Id = 54
         Me.btnstart.Name = "btnstart"
         AddHandler Me.btnstart.ItemClick, AddressOf Me.btnstart_ItemClick
         '
         'btnPause
         '
-        Me.btnPause.Caption = "Pause"
+        resources.ApplyResources(Me.btnPause, "btnPause")
         Me.btnPause.Enabled = False
         Me.btnPause.Id = 55
         Me.btnPause.Name = "btnPause"
@@ -653,7 +655,7 @@ Partial Public Class frmMain
         '
         'btnstop
         '
-        Me.btnstop.Caption = "Stop"
+        resources.ApplyResources(Me.btnstop, "btnstop")
         Me.btnstop.Enabled = False
         Me.btnstop.Id = 56
         Me.btnstop.Name = "btnstop"
@@ -661,7 +663,7 @@ Partial Public Class frmMain
         '
         'ibtnImportCancel
         '
-        Me.ibtnImportCancel.Caption = "Cancel import"
+        resources.ApplyResources(Me.ibtnImportCancel, "ibtnImportCancel")
         Me.ibtnImportCancel.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         Me.ibtnImportCancel.Id = 57
         Me.ibtnImportCancel.Name = "ibtnImportCancel"
@@ -669,14 +671,14 @@ Partial Public Class frmMain
         '
         'iStatusTotalURL
         '
-        Me.iStatusTotalURL.Caption = "Ready"
+        resources.ApplyResources(Me.iStatusTotalURL, "iStatusTotalURL")
         Me.iStatusTotalURL.TextAlignment = System.Drawing.StringAlignment.Near
         Me.iStatusTotalURL.Id = 58
         Me.iStatusTotalURL.Name = "iStatusTotalURL"
         '
         'iStatusTotalURLDone
         '
-        Me.iStatusTotalURLDone.Caption = "0 URLs done"
+        resources.ApplyResources(Me.iStatusTotalURLDone, "iStatusTotalURLDone")
         Me.iStatusTotalURLDone.TextAlignment = System.Drawing.StringAlignment.Near
         Me.iStatusTotalURLDone.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         Me.iStatusTotalURLDone.Id = 59
@@ -684,7 +686,7 @@ Partial Public Class frmMain
         '
         'iStatusTotalExtractedEmail
         '
-        Me.iStatusTotalExtractedEmail.Caption = "0 addresses found"
+        resources.ApplyResources(Me.iStatusTotalExtractedEmail, "iStatusTotalExtractedEmail")
         Me.iStatusTotalExtractedEmail.TextAlignment = System.Drawing.StringAlignment.Near
         Me.iStatusTotalExtractedEmail.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         Me.iStatusTotalExtractedEmail.Id = 60
@@ -761,14 +763,14 @@ Partial Public Class frmMain
         Me.xtraTabPageSearchEngine.Controls.Add(Me.hyperLinkEditKeywordIdeas)
         Me.xtraTabPageSearchEngine.Name = "xtraTabPageSearchEngine"
         Me.xtraTabPageSearchEngine.Size = New System.Drawing.Size(893, 211)
-        Me.xtraTabPageSearchEngine.Text = "Search engine"
+        resources.ApplyResources(Me.xtraTabPageSearchEngine, "xtraTabPageSearchEngine")
         '
         'label1
         '
         Me.label1.AutoSize = True
         Me.label1.Location = New System.Drawing.Point(10, 13)
         Me.label1.Name = "label1"
-        Me.label1.Text = "Keyword:"
+        resources.ApplyResources(Me.label1, "label1")
         '
         'txtkeyword
         '
@@ -783,7 +785,7 @@ Partial Public Class frmMain
         Me.label2.AutoSize = True
         Me.label2.Location = New System.Drawing.Point(10, 41)
         Me.label2.Name = "label2"
-        Me.label2.Text = "At least one of the words:"
+        resources.ApplyResources(Me.label2, "label2")
         '
         'txtKeywordWithAtLeast
         '
@@ -797,7 +799,7 @@ Partial Public Class frmMain
         Me.label3.AutoSize = True
         Me.label3.Location = New System.Drawing.Point(10, 69)
         Me.label3.Name = "label3"
-        Me.label3.Text = "The exact phrase:"
+        resources.ApplyResources(Me.label3, "label3")
         '
         'txtKeywordExactPhrase
         '
@@ -811,7 +813,7 @@ Partial Public Class frmMain
         Me.label4.AutoSize = True
         Me.label4.Location = New System.Drawing.Point(10, 97)
         Me.label4.Name = "label4"
-        Me.label4.Text = "Without the words:"
+        resources.ApplyResources(Me.label4, "label4")
         '
         'txtKeywordWithoutWords
         '
@@ -825,7 +827,7 @@ Partial Public Class frmMain
         Me.label5.AutoSize = True
         Me.label5.Location = New System.Drawing.Point(460, 13)
         Me.label5.Name = "label5"
-        Me.label5.Text = "Search engine:"
+        resources.ApplyResources(Me.label5, "label5")
         '
         'SearchEngineList
         '
@@ -842,7 +844,7 @@ Partial Public Class frmMain
         Me.label6.AutoSize = True
         Me.label6.Location = New System.Drawing.Point(460, 41)
         Me.label6.Name = "label6"
-        Me.label6.Text = "Language:"
+        resources.ApplyResources(Me.label6, "label6")
         '
         'comboBoxEditLanguageList
         '
@@ -858,7 +860,7 @@ Partial Public Class frmMain
         Me.label7.AutoSize = True
         Me.label7.Location = New System.Drawing.Point(460, 69)
         Me.label7.Name = "label7"
-        Me.label7.Text = "Google country:"
+        resources.ApplyResources(Me.label7, "label7")
         '
         'comboBoxEditCountryListForGoogle
         '
@@ -875,7 +877,7 @@ Partial Public Class frmMain
         Me.label8.AutoSize = True
         Me.label8.Location = New System.Drawing.Point(460, 97)
         Me.label8.Name = "label8"
-        Me.label8.Text = "Maximum links:"
+        resources.ApplyResources(Me.label8, "label8")
         '
         'cmbmaxnooflinks
         '
@@ -893,7 +895,7 @@ Partial Public Class frmMain
         '
         Me.checkEditSearchUsingKeywordList.Location = New System.Drawing.Point(8, 122)
         Me.checkEditSearchUsingKeywordList.Name = "checkEditSearchUsingKeywordList"
-        Me.checkEditSearchUsingKeywordList.Properties.Caption = "Search with a keyword list (one keyword a line):"
+        Me.checkEditSearchUsingKeywordList.Properties.Caption = resources.GetString("checkEditSearchUsingKeywordList.Properties.Caption")
         Me.checkEditSearchUsingKeywordList.Size = New System.Drawing.Size(424, 19)
         Me.checkEditSearchUsingKeywordList.TabIndex = 8
         AddHandler Me.checkEditSearchUsingKeywordList.CheckedChanged, AddressOf Me.checkEditSearchUsingKeywordList_CheckedChanged
@@ -910,14 +912,14 @@ Partial Public Class frmMain
         '
         Me.checkEditSearchEngineFollowFoundURLs.Location = New System.Drawing.Point(458, 122)
         Me.checkEditSearchEngineFollowFoundURLs.Name = "checkEditSearchEngineFollowFoundURLs"
-        Me.checkEditSearchEngineFollowFoundURLs.Properties.Caption = "Follow the found URLs and read phone numbers"
+        Me.checkEditSearchEngineFollowFoundURLs.Properties.Caption = resources.GetString("checkEditSearchEngineFollowFoundURLs.Properties.Caption")
         Me.checkEditSearchEngineFollowFoundURLs.Size = New System.Drawing.Size(320, 19)
         Me.checkEditSearchEngineFollowFoundURLs.TabIndex = 10
         AddHandler Me.checkEditSearchEngineFollowFoundURLs.CheckedChanged, AddressOf Me.checkEditSearchEngineFollowFoundURLs_CheckedChanged
         '
         'hyperLinkEditKeywordIdeas
         '
-        Me.hyperLinkEditKeywordIdeas.EditValue = "Keyword ideas"
+        Me.hyperLinkEditKeywordIdeas.EditValue = resources.GetString("hyperLinkEditKeywordIdeas.EditValue")
         Me.hyperLinkEditKeywordIdeas.Location = New System.Drawing.Point(460, 150)
         Me.hyperLinkEditKeywordIdeas.Name = "hyperLinkEditKeywordIdeas"
         Me.hyperLinkEditKeywordIdeas.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
@@ -949,13 +951,13 @@ Partial Public Class frmMain
         Me.xtraTabPageStartURL.Controls.Add(Me.textEdit1)
         Me.xtraTabPageStartURL.Name = "xtraTabPageStartURL"
         Me.xtraTabPageStartURL.Size = New System.Drawing.Size(893, 211)
-        Me.xtraTabPageStartURL.Text = "Start page or URL list"
+        resources.ApplyResources(Me.xtraTabPageStartURL, "xtraTabPageStartURL")
         '
         'radioGroupSearchOptions
         '
         Me.radioGroupSearchOptions.Location = New System.Drawing.Point(10, 10)
         Me.radioGroupSearchOptions.Name = "radioGroupSearchOptions"
-        Me.radioGroupSearchOptions.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Single start page"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "List of URLs (one a line)")})
+        Me.radioGroupSearchOptions.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupSearchOptions.Properties.Items")), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupSearchOptions.Properties.Items1"))})
         Me.radioGroupSearchOptions.Size = New System.Drawing.Size(200, 56)
         Me.radioGroupSearchOptions.TabIndex = 0
         AddHandler Me.radioGroupSearchOptions.SelectedIndexChanged, AddressOf Me.radioGroup2_SelectedIndexChanged
@@ -965,7 +967,7 @@ Partial Public Class frmMain
         Me.label9.AutoSize = True
         Me.label9.Location = New System.Drawing.Point(220, 13)
         Me.label9.Name = "label9"
-        Me.label9.Text = "Start page:"
+        resources.ApplyResources(Me.label9, "label9")
         '
         'cbStartURLSpecificPage
         '
@@ -982,7 +984,7 @@ Partial Public Class frmMain
         Me.label10.AutoSize = True
         Me.label10.Location = New System.Drawing.Point(220, 41)
         Me.label10.Name = "label10"
-        Me.label10.Text = "URL list:"
+        resources.ApplyResources(Me.label10, "label10")
         '
         'memoEditURLList
         '
@@ -995,7 +997,7 @@ Partial Public Class frmMain
         '
         Me.checkEditFollowFoundURLsSpecificPage.Location = New System.Drawing.Point(698, 10)
         Me.checkEditFollowFoundURLsSpecificPage.Name = "checkEditFollowFoundURLsSpecificPage"
-        Me.checkEditFollowFoundURLsSpecificPage.Properties.Caption = "Follow the found URLs"
+        Me.checkEditFollowFoundURLsSpecificPage.Properties.Caption = resources.GetString("checkEditFollowFoundURLsSpecificPage.Properties.Caption")
         Me.checkEditFollowFoundURLsSpecificPage.Size = New System.Drawing.Size(190, 19)
         Me.checkEditFollowFoundURLsSpecificPage.TabIndex = 3
         AddHandler Me.checkEditFollowFoundURLsSpecificPage.CheckedChanged, AddressOf Me.checkEditFollowFoundURLsSpecificPage_CheckedChanged
@@ -1004,7 +1006,7 @@ Partial Public Class frmMain
         '
         Me.checkEditPhone2.Location = New System.Drawing.Point(698, 35)
         Me.checkEditPhone2.Name = "checkEditPhone2"
-        Me.checkEditPhone2.Properties.Caption = "Read the phone numbers"
+        Me.checkEditPhone2.Properties.Caption = resources.GetString("checkEditPhone2.Properties.Caption")
         Me.checkEditPhone2.Size = New System.Drawing.Size(190, 19)
         Me.checkEditPhone2.TabIndex = 4
         '
@@ -1013,7 +1015,7 @@ Partial Public Class frmMain
         Me.label11.AutoSize = True
         Me.label11.Location = New System.Drawing.Point(700, 64)
         Me.label11.Name = "label11"
-        Me.label11.Text = "Maximum URLs:"
+        resources.ApplyResources(Me.label11, "label11")
         '
         'comboBoxEditMaxURLStart
         '
@@ -1031,7 +1033,7 @@ Partial Public Class frmMain
         '
         Me.radioGroupUrlType.Location = New System.Drawing.Point(10, 118)
         Me.radioGroupUrlType.Name = "radioGroupUrlType"
-        Me.radioGroupUrlType.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Normal addresses"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Numbered pages (<N> in the address)")})
+        Me.radioGroupUrlType.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupUrlType.Properties.Items")), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupUrlType.Properties.Items1"))})
         Me.radioGroupUrlType.Size = New System.Drawing.Size(200, 56)
         Me.radioGroupUrlType.TabIndex = 6
         AddHandler Me.radioGroupUrlType.SelectedIndexChanged, AddressOf Me.radioGroupUrlType_SelectedIndexChanged
@@ -1041,7 +1043,7 @@ Partial Public Class frmMain
         Me.label12.AutoSize = True
         Me.label12.Location = New System.Drawing.Point(220, 121)
         Me.label12.Name = "label12"
-        Me.label12.Text = "First number:"
+        resources.ApplyResources(Me.label12, "label12")
         '
         'txtFirstNumber
         '
@@ -1057,7 +1059,7 @@ Partial Public Class frmMain
         Me.label13.AutoSize = True
         Me.label13.Location = New System.Drawing.Point(385, 121)
         Me.label13.Name = "label13"
-        Me.label13.Text = "Total pages:"
+        resources.ApplyResources(Me.label13, "label13")
         '
         'txtTotalPages
         '
@@ -1072,7 +1074,7 @@ Partial Public Class frmMain
         Me.label14.AutoSize = True
         Me.label14.Location = New System.Drawing.Point(540, 121)
         Me.label14.Name = "label14"
-        Me.label14.Text = "Step:"
+        resources.ApplyResources(Me.label14, "label14")
         '
         'txtStepSize
         '
@@ -1087,7 +1089,7 @@ Partial Public Class frmMain
         Me.label15.AutoSize = True
         Me.label15.Location = New System.Drawing.Point(220, 149)
         Me.label15.Name = "label15"
-        Me.label15.Text = "Leading zeros:"
+        resources.ApplyResources(Me.label15, "label15")
         '
         'cbLeadingZeros
         '
@@ -1103,7 +1105,7 @@ Partial Public Class frmMain
         Me.label16.AutoSize = True
         Me.label16.Location = New System.Drawing.Point(220, 177)
         Me.label16.Name = "label16"
-        Me.label16.Text = "Preview:"
+        resources.ApplyResources(Me.label16, "label16")
         '
         'textEdit1
         '
@@ -1199,7 +1201,7 @@ Partial Public Class frmMain
         '
         'colColumnEmailAddress
         '
-        Me.colColumnEmailAddress.Caption = "E-mail address"
+        resources.ApplyResources(Me.colColumnEmailAddress, "colColumnEmailAddress")
         Me.colColumnEmailAddress.FieldName = "EmailAddress"
         Me.colColumnEmailAddress.Name = "colColumnEmailAddress"
         Me.colColumnEmailAddress.Visible = True
@@ -1208,7 +1210,7 @@ Partial Public Class frmMain
         '
         'colColumnURL
         '
-        Me.colColumnURL.Caption = "URL"
+        resources.ApplyResources(Me.colColumnURL, "colColumnURL")
         Me.colColumnURL.FieldName = "URL"
         Me.colColumnURL.Name = "colColumnURL"
         Me.colColumnURL.Visible = True
@@ -1217,7 +1219,7 @@ Partial Public Class frmMain
         '
         'colColumnGroup
         '
-        Me.colColumnGroup.Caption = "Group"
+        resources.ApplyResources(Me.colColumnGroup, "colColumnGroup")
         Me.colColumnGroup.FieldName = "Group"
         Me.colColumnGroup.Name = "colColumnGroup"
         Me.colColumnGroup.Visible = True
@@ -1226,7 +1228,7 @@ Partial Public Class frmMain
         '
         'colColumnPhone
         '
-        Me.colColumnPhone.Caption = "Phone"
+        resources.ApplyResources(Me.colColumnPhone, "colColumnPhone")
         Me.colColumnPhone.FieldName = "Phone"
         Me.colColumnPhone.Name = "colColumnPhone"
         Me.colColumnPhone.Visible = True
@@ -1235,7 +1237,7 @@ Partial Public Class frmMain
         '
         'colColumnReference
         '
-        Me.colColumnReference.Caption = "Reference"
+        resources.ApplyResources(Me.colColumnReference, "colColumnReference")
         Me.colColumnReference.FieldName = "Reference"
         Me.colColumnReference.Name = "colColumnReference"
         Me.colColumnReference.Visible = True
@@ -1244,7 +1246,7 @@ Partial Public Class frmMain
         '
         'colColumnPageTitle
         '
-        Me.colColumnPageTitle.Caption = "Page title"
+        resources.ApplyResources(Me.colColumnPageTitle, "colColumnPageTitle")
         Me.colColumnPageTitle.FieldName = "PageTitle"
         Me.colColumnPageTitle.Name = "colColumnPageTitle"
         Me.colColumnPageTitle.Visible = True
@@ -1253,7 +1255,7 @@ Partial Public Class frmMain
         '
         'colColumnDateAdded
         '
-        Me.colColumnDateAdded.Caption = "Date added"
+        resources.ApplyResources(Me.colColumnDateAdded, "colColumnDateAdded")
         Me.colColumnDateAdded.FieldName = "DateAdded"
         Me.colColumnDateAdded.Name = "colColumnDateAdded"
         Me.colColumnDateAdded.Visible = True
@@ -1262,7 +1264,7 @@ Partial Public Class frmMain
         '
         'colColumnSource
         '
-        Me.colColumnSource.Caption = "Source"
+        resources.ApplyResources(Me.colColumnSource, "colColumnSource")
         Me.colColumnSource.FieldName = "Source"
         Me.colColumnSource.Name = "colColumnSource"
         Me.colColumnSource.Visible = True
@@ -1277,7 +1279,7 @@ Partial Public Class frmMain
         Me.groupControl1.Name = "groupControl1"
         Me.groupControl1.Size = New System.Drawing.Size(900, 104)
         Me.groupControl1.TabIndex = 1
-        Me.groupControl1.Text = "Log"
+        resources.ApplyResources(Me.groupControl1, "groupControl1")
         AddHandler Me.groupControl1.MouseDown, AddressOf Me.groupControl1_MouseDown
         '
         'imageListBoxControlLog
@@ -1349,7 +1351,7 @@ Partial Public Class frmMain
         Me.Controls.Add(Me.barDockControlTop)
         Me.Name = "frmMain"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Email Address Finder"
+        resources.ApplyResources(Me, "$this")
         AddHandler Me.Load, AddressOf Me.frmMain_Load
         AddHandler Me.Activated, AddressOf Me.frmMain_Activated
         AddHandler Me.FormClosing, AddressOf Me.frmMain_FormClosing

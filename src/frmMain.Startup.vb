@@ -21,22 +21,13 @@ Partial Public Class frmMain
     Private TotalURLsDone As String
 
     ''' <summary>
-    ''' Start-up: settings, interface language and texts, download helpers, recent profiles, licence
-    ''' and edition, the starting state of the boxes and the auto-save timer. The window opens as an
-    ''' untitled profile with no unsaved changes.
+    ''' Start-up (New has read the settings and the interface language): the language item and the
+    ''' texts, download helpers, recent profiles, licence and edition, the starting state of the
+    ''' boxes and the auto-save timer. The window opens as an untitled profile with no unsaved
+    ''' changes.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs)
         appIsOpening = True
-        LoadSettings()
-
-        ' The saved interface language is applied without the save and the message of
-        ' ApplyUISelectedLanguage; Deutsch, Magyar and Polski are saved as "en".
-        Try
-            System.Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(mySetting.ProgramUILanguage)
-        Catch
-        End Try
-        culture = Globalization.CultureInfo.CurrentUICulture
-        Properties.Resources.Culture = culture
         Select Case mySetting.ProgramUILanguage
             Case "fr" : iToolLanguageFrench.Checked = True
             Case "es" : iToolLanguageSpanish.Checked = True
@@ -101,6 +92,21 @@ Partial Public Class frmMain
         fileTitle = ""
         IfDirty = False
         appIsOpening = False
+    End Sub
+
+    ''' <summary>
+    ''' Runs before the window's controls are made, so that they take the texts of the saved
+    ''' interface language. It is applied without the save and the message of
+    ''' ApplyUISelectedLanguage; Deutsch, Magyar and Polski are saved as "en".
+    ''' </summary>
+    Private Sub LoadSettingsAndUILanguage()
+        LoadSettings()
+        Try
+            System.Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(mySetting.ProgramUILanguage)
+        Catch
+        End Try
+        culture = Globalization.CultureInfo.CurrentUICulture
+        Properties.Resources.Culture = culture
     End Sub
 
     ''' <summary>

@@ -281,6 +281,12 @@ Namespace Properties
             End Get
         End Property
 
+        Friend Shared ReadOnly Property FolderNotFound() As String
+            Get
+                Return ResourceManager.GetString("FolderNotFound", resourceCulture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property ImportCompliteted() As String
             Get
                 Return ResourceManager.GetString("ImportCompliteted", resourceCulture)

@@ -93,7 +93,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub TheInterfaceLanguageSwitchesSavesAndComesBackAtTheNextStart()
-        Dim steps As New List(Of String), nextStart = ""
+        Dim steps As New List(Of String), nextStart = "", dialog = ""
         Ui.Run(Sub()
                    Dim main = OpenMain()
                    For Each lang In {"French", "Spanish", "Chinese", "English"}
@@ -102,16 +102,24 @@ Public Class SettingsTests
                        Dim xml As New Xml.XmlDocument : xml.Load(SettingsFile())
                        steps.Add(String.Join(",", Modals.Seen) & "|" & CStr(Ctl(main, "Untitled1")) & "|" & xml.SelectSingleNode("//ProgramUILanguage").InnerText & "|" &
                                  String.Join(",", {"English", "French", "Spanish", "Chinese"}.Where(Function(l) CBool(Ctl(main, "iToolLanguage" & l).Checked))))
+                       If lang = "French" Then
+                           Modals.Handler = Function(f)
+                                                dialog = f.Text : f.DialogResult = DialogResult.Cancel : Return True
+                                            End Function
+                           Click(main, "iSearchSettings")
+                           Modals.Handler = Nothing
+                       End If
                        If lang = "Spanish" Then
                            main.Dispose()
-                           main = OpenMain() : nextStart = main.Text
+                           main = OpenMain() : nextStart = main.Text & "|" & Caption(main, "iFileMenu")
                        End If
                    Next
                End Sub)
-        Assert.Equal({"Langue: La langue a été changée. Les messages du programme utilisent maintenant la nouvelle langue.|Sans titre|fr|French",
-                      "Idioma: El idioma se ha cambiado. Los mensajes del programa usan ahora el nuevo idioma.|Sin título|es|Spanish",
-                      "Language: The language has been changed. The program's messages now use the new language.|Untitled|zh-CN|Chinese",
-                      "Language: The language has been changed. The program's messages now use the new language.|Untitled|en|English"}, steps)
-        Assert.Equal("Email Address Finder edición de prueba - Sin título", nextStart)
+        Dim english = "Language: The language has been changed. The program's messages and the windows that you open from now on use the new language; the main window shows it from the next start."
+        Assert.Equal({"Langue: La langue a été changée. Les messages du programme et les fenêtres que vous ouvrez désormais utilisent la nouvelle langue ; la fenêtre principale l'affichera au prochain démarrage.|Sans titre|fr|French",
+                      "Idioma: El idioma se ha cambiado. Los mensajes del programa y las ventanas que abra a partir de ahora usan el nuevo idioma; la ventana principal lo mostrará a partir del próximo inicio.|Sin título|es|Spanish",
+                      english & "|Untitled|zh-CN|Chinese", english & "|Untitled|en|English"}, steps)
+        Assert.Equal("Paramètres", dialog)
+        Assert.Equal("Email Address Finder edición de prueba - Sin título|&Archivo", nextStart)
     End Sub
 End Class
