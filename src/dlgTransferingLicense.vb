@@ -44,7 +44,8 @@ Public Class dlgTransferingLicense
 
     ''' <summary>
     ''' Falls back to default AppSettings when the file is missing or deserializes to Nothing; on an
-    ''' exception the message is shown and mySetting keeps its earlier value.
+    ''' exception the message is shown and mySetting keeps its earlier value, or the defaults when it
+    ''' had none.
     ''' </summary>
     Private Sub LoadSettings()
         Try
@@ -55,14 +56,14 @@ Public Class dlgTransferingLicense
                 Dim reader As XmlSerializer = New XmlSerializer(GetType(AppSettings))
 
                 ' Create a TextReader to read the file.
-                Dim file As New System.IO.StreamReader(tmpfi)
-                ' Call the Deserialize method and cast to the object type.
-                Dim settingsReader As New Xml.XmlTextReader(file)
-                ' Keeps the reader from resolving external resources referenced in the settings
-                ' XML.
-                settingsReader.XmlResolver = Nothing
-                mySetting = CType(reader.Deserialize(settingsReader), AppSettings)
-                file.Close()
+                Using file As New System.IO.StreamReader(tmpfi)
+                    ' Call the Deserialize method and cast to the object type.
+                    Dim settingsReader As New Xml.XmlTextReader(file)
+                    ' Keeps the reader from resolving external resources referenced in the settings
+                    ' XML.
+                    settingsReader.XmlResolver = Nothing
+                    mySetting = CType(reader.Deserialize(settingsReader), AppSettings)
+                End Using
 
             Else
                 mySetting = New AppSettings
@@ -72,6 +73,7 @@ Public Class dlgTransferingLicense
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            If mySetting Is Nothing Then mySetting = New AppSettings
         End Try
     End Sub
     Private Sub dlgTransferingLicense_Load(ByVal sender As Object, ByVal e As System.EventArgs)

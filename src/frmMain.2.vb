@@ -228,7 +228,8 @@ Partial Public Class frmMain
 
 
                     ' Single-keyword Google path: up to 80 page URLs keyed by the page number j,
-                    ' handed to link in one batch. The loop ends early when CancelJob is set.
+                    ' handed to link in one batch. The loop ends early at the required number of
+                    ' pages or when CancelJob is set.
                     For j As Integer = 0 To 80 - 1
 
                         'reset the result set
@@ -250,6 +251,7 @@ Partial Public Class frmMain
                         searchresultlink += "&hl=" & GetSelectedLanguage() & "&num=100&start=" & startindex
 
                         searchLinks.Add(j, searchresultlink)
+                        linkIndex += 1
 
                         If linkIndex >= totalSearchesRequired OrElse CancelJob Then
                             Exit For
@@ -490,6 +492,7 @@ Partial Public Class frmMain
                         link(searchengine, totalSearchesRequired, keyword)
                         searchLinks.Clear()
                         linkIndex = 0
+                        startindex = 0
                         linkcount = 0
 
                         If CancelJob Then

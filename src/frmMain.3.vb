@@ -153,17 +153,20 @@ Partial Public Class frmMain
 #Region "Search Options"
 
     ''' <summary>
-    ''' ReadUrls runs through Invoke on the form's thread with fixed arguments. The Catch swallows
-    ''' any exception it throws, so a failed crawl ends without a message. A window closed during
-    ''' the crawl was closed inside ReadUrls' message loops, which took the quit message that ends
-    ''' the program, so the program is ended here.
+    ''' ReadUrls runs through Invoke on the form's thread with fixed arguments. An exception it
+    ''' throws, such as a maximum URLs box that holds no number, is shown, and the job is ended as a
+    ''' stopped one. A window closed during the crawl was closed inside ReadUrls' message loops,
+    ''' which took the quit message that ends the program, so the program is ended here.
     ''' </summary>
     Private Sub WebCrawler()
         Try
             Dim UpdateUI As New ReadURLsDeletage(AddressOf ReadUrls)
             Invoke(UpdateUI, iMaxDepth, 0, 5, 1)
-        Catch
-            If IsDisposed Then Application.Exit()
+        Catch ex As Exception
+            If IsDisposed Then Application.Exit() : Return
+            CancelJob = True
+            Invoke(New ShowMessageOnlyDelegate(AddressOf ShowMessageOnly), ex.Message, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Invoke(New SingleTaskDelegate(AddressOf jobIsDone))
         End Try
 
     End Sub
@@ -273,6 +276,7 @@ Partial Public Class frmMain
         ' read.
         If mySetting.UseProxyServer AndAlso currentPageSourceCode = "<html>" & vbCrLf + "<body>" & vbCrLf + "</body>" & vbCrLf + "</html>" & vbCrLf Then
             Invoke(New ShowMessageDelegate(AddressOf showMessage))
+            CancelJob = True : Invoke(New SingleTaskDelegate(AddressOf jobIsDone))
             Exit Sub
         End If
 
@@ -281,21 +285,23 @@ Partial Public Class frmMain
         debug += 1
 
 
+        ' An address that gives no base or host (such as "www.site.com", with no "://") ends the
+        ' job here.
         strBase = strUrlsAdded
         index = strBase.IndexOf("?"c)
 
         If index > (-1) Then strBase = strBase.Substring(0, index)
         If strBase.Chars(strBase.Length - 1) <> "/"c Then
             index = strBase.LastIndexOf("/"c)
-            If index < 0 Then Exit Sub
+            If index < 0 Then Invoke(New SingleTaskDelegate(AddressOf jobIsDone)) : Exit Sub
             strBase = strBase.Substring(0, index + 1)
         End If
 
         currentPageURL = strUrlsAdded
         index = currentPageURL.IndexOf("://")
-        If index < 0 Then Exit Sub
+        If index < 0 Then Invoke(New SingleTaskDelegate(AddressOf jobIsDone)) : Exit Sub
         index = currentPageURL.IndexOf("/"c, index + 3)
-        If index < 0 Then Exit Sub
+        If index < 0 Then Invoke(New SingleTaskDelegate(AddressOf jobIsDone)) : Exit Sub
 
         Dim strHost As String = currentPageURL.Substring(0, index + 1)
         InititializeHtmlSourceRegex()
@@ -400,9 +406,9 @@ Partial Public Class frmMain
 
                     Dim jobIsOverTime As DateTime = DateTime.Now
                     Dim OverTime As TimeSpan = jobIsOverTime - jobStartTime
-                    ' The Minutes part of the elapsed time is compared with MaximunMinutes.
+                    ' The elapsed time in minutes is compared with MaximunMinutes.
                     ' Reaching it sets both CancelJob and jobTimeOut and stops the loop.
-                    If OverTime.Minutes >= mySetting.MaximunMinutes Then
+                    If OverTime.TotalMinutes >= mySetting.MaximunMinutes Then
                         CancelJob = True
                         jobTimeOut = True
                         jobCount = 0
@@ -423,7 +429,7 @@ Partial Public Class frmMain
                     Dim jobStartTimeCHECK As DateTime = DateTime.Now
                     Dim OverTimeCHECK As TimeSpan = jobStartTimeCHECK - jobStartTime
 
-                    If OverTimeCHECK.Minutes >= mySetting.MaximunMinutes Then
+                    If OverTimeCHECK.TotalMinutes >= mySetting.MaximunMinutes Then
 
                         CancelJob = True
                         jobTimeOut = True
@@ -440,7 +446,7 @@ Partial Public Class frmMain
         ' final link is still marked as timed out.
         Dim jobIsOverTimeBeforeLeaving As DateTime = DateTime.Now
         Dim OverTimeBeforeLeaving As TimeSpan = jobIsOverTimeBeforeLeaving - jobStartTime
-        If OverTimeBeforeLeaving.Minutes >= mySetting.MaximunMinutes Then
+        If OverTimeBeforeLeaving.TotalMinutes >= mySetting.MaximunMinutes Then
             CancelJob = True
             jobTimeOut = True
         End If
@@ -459,7 +465,7 @@ Partial Public Class frmMain
             If runningJobTotal = 0 Then jobInProgress = False
             Dim jobIsOverTimeAgain As DateTime = DateTime.Now
             Dim OverTimeAgain As TimeSpan = jobIsOverTimeAgain - jobStartTime
-            If OverTimeAgain.Minutes >= mySetting.MaximunMinutes Then
+            If OverTimeAgain.TotalMinutes >= mySetting.MaximunMinutes Then
                 CancelJob = True
                 jobTimeOut = True
             Else

@@ -403,10 +403,10 @@ Partial Public Class frmMain
                         If strBase(strBase.Length - 1) <> "/"C Then
                             iIndex = strBase.LastIndexOf("/"C)
                             If iIndex < 0 Then
-                                ' Return leaves ReadUrls altogether, so the final wait loop and
-                                ' jobIsDone at the end of the method are not reached on this path;
-                                ' the same applies to the two returns below.
-                                Return
+                                ' An address that gives no base or host ends the crawl here, and
+                                ' the final wait loop and jobIsDone still run; the same applies to
+                                ' the two exits below.
+                                Exit Do
                             End If
                             strBase = strBase.Substring(0, iIndex + 1)
 
@@ -414,12 +414,12 @@ Partial Public Class frmMain
 
                         iIndex = urlToscan.IndexOf("://")
                         If iIndex < 0 Then
-                            Return
+                            Exit Do
                         End If
 
                         iIndex = urlToscan.IndexOf("/"C, iIndex + 3)
                         If iIndex < 0 Then
-                            Return
+                            Exit Do
                         End If
 
                         Dim strHostName As String = urlToscan.Substring(0, iIndex + 1)
@@ -521,16 +521,10 @@ Partial Public Class frmMain
                                     iIndex = absoluteURL.IndexOf("../")
                                 End While
 
-                                ' Once 200 entries are held, the whole dictionary is emptied. This
-                                ' also forgets earlier URLs for the duplicate test below, and the
-                                ' outer Do loop then compares iNumber with the new, smaller Count.
-                                If Me.searchLinks.Count >= 200 Then
-                                    searchLinks.Clear()
-                                End If
-
                                 ' A link is taken only if it is not already stored, canAddTheURL
-                                ' accepts it and it is not empty. ContainsValue scans every value,
-                                ' which is one reason the size limit above exists.
+                                ' accepts it and it is not empty. ContainsValue scans every value;
+                                ' the list holds no more than the start pages and the totalSteps
+                                ' links dispatched.
                                 If Not (searchLinks.ContainsValue(absoluteURL)) AndAlso canAddTheURL(absoluteURL) AndAlso absoluteURL <> "" Then
                                     linkcount = linkcount + 1
                                     linkCounter = linkCounter + 1
@@ -551,7 +545,7 @@ Partial Public Class frmMain
                                                 If u.Host.Contains(".") Then
 
                                                     'AVOID DUPLICATE ENTRIES
-                                                    searchLinks.Add(searchLinks.Count + 1, absoluteURL)
+                                                    searchLinks.Add(searchLinks.Count, absoluteURL)
 
                                                 End If
                                             End If
@@ -605,9 +599,9 @@ Partial Public Class frmMain
                                     ' Check the time and exit 
                                     Dim now As DateTime = DateTime.Now
                                     Dim therichtime As TimeSpan = now - startTime
-                                    ' TimeSpan.Minutes is only the minutes part of the elapsed
-                                    ' time, from 0 to 59, so 1 hour 5 minutes compares as 5.
-                                    If therichtime.Minutes >= mySetting.MaximunMinutes Then ' if enough time
+                                    ' The whole elapsed time in minutes is compared, so 1 hour 5
+                                    ' minutes compares as 65.
+                                    If therichtime.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
                                         ' markup the app as unresponsive
 
                                         CancelJob = True
@@ -635,7 +629,7 @@ Partial Public Class frmMain
                                     ' Check the time and exit 
                                     Dim now As DateTime = DateTime.Now
                                     Dim therichtime As TimeSpan = now - startTime
-                                    If therichtime.Minutes >= mySetting.MaximunMinutes Then ' if enough time
+                                    If therichtime.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
                                         ' markup the app as unresponsive
 
                                         CancelJob = True
@@ -671,7 +665,7 @@ Partial Public Class frmMain
 
         ' Runs the time check once more after the loop, because the loop may have ended for
         ' another reason after the limit had passed.
-        If therichtime1.Minutes >= mySetting.MaximunMinutes Then ' if enough time
+        If therichtime1.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
             ' markup the app as unresponsive
 
             CancelJob = True
@@ -698,7 +692,7 @@ Partial Public Class frmMain
             Dim checktime As DateTime = DateTime.Now
             Dim timeDif As TimeSpan = checktime - startTime
 
-            If timeDif.Minutes >= mySetting.MaximunMinutes Then
+            If timeDif.TotalMinutes >= mySetting.MaximunMinutes Then
                 CancelJob = True
                 jobTimeOut = True
             Else

@@ -116,12 +116,12 @@ Partial Public Class frmMain
 
                         writer.WriteLine(WriteDelimitedExportLine(separator, row))
 
-                        Dim test As Integer = row * 100 \ gridViewEmailList.SelectedRowsCount
+                        Dim test As Integer = TotalEmailSavedCounter * 100 \ gridViewEmailList.SelectedRowsCount
                         y += 1
                         TotalEmailSavedCounter += 1
-                        If y = 200 Or (gridViewEmailList.SelectedRowsCount - row <= 199) Then
+                        If y = 200 Or (gridViewEmailList.SelectedRowsCount - TotalEmailSavedCounter < 199) Then
                             Invoke(New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject), iStatusProgressBar, test)
-                            Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, (row + 1), gridViewEmailList.SelectedRowsCount))
+                            Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, TotalEmailSavedCounter, gridViewEmailList.SelectedRowsCount))
                             y = 0
                         End If
                     Next
@@ -435,7 +435,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub iToolColumnChooser_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs)
-        gridViewEmailList.ShowEditor()
+        gridViewEmailList.ShowCustomization()
     End Sub
 
 #End Region

@@ -184,6 +184,7 @@ Partial Public Class frmMain
             results = CType(serializer.Deserialize(xmlReader), ClassFile)
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             ' When the file cannot be read or parsed, the method shows the error and drops the
             ' path from the recent-files list. It then puts the form back into its idle state:
             ' grid bound again, menus and Start enabled, Pause and Stop disabled. It then exits
@@ -249,7 +250,7 @@ Partial Public Class frmMain
             'New Code
             totalRecord = 0 : totlaRecordRead = 0
         Catch ex As Exception
-            MessageBox.Show(ex.Message & " Contact ID that caused the Error:" & totlaRecordRead & 1, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(ex.Message & " Contact ID that caused the Error:" & (totlaRecordRead + 1), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' Runs after both a full load and a row error. AcceptChanges marks the loaded rows as
             ' unchanged, and the file name and a clean title are set, so an error partway through
@@ -302,9 +303,9 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' A job counts as running when jobInProgress is set and Start is disabled. Yes saves, then
-        ' stops the jobs and lets the form close; No cancels the close.
+        ' stops the jobs and lets the form close; No cancels the close, and is the default button.
         If jobInProgress AndAlso Not btnstart.Enabled Then
-            Dim ans As DialogResult = MessageBox.Show(String.Format(My.Resources.BeforeCloseStopSending, Application.ProductName), My.Resources.StopAllJobTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button3)
+            Dim ans As DialogResult = MessageBox.Show(String.Format(My.Resources.BeforeCloseStopSending, Application.ProductName), My.Resources.StopAllJobTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
             Select Case ans
                 Case Windows.Forms.DialogResult.Yes
                     'Give USer the oportunity to register right away now or wait until the next time he/she uses the software
@@ -312,12 +313,11 @@ Partial Public Class frmMain
                         If (MessageBox.Show(UnsaveDataWillBeLost, FeatureNotAvailalbeTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes) Then
                             If RegisterNow() Then
                                 If fileTitle = "" Then
-                                    ' If Save As is cancelled or fails, the handler returns before
-                                    ' StopJobs, the recent-files save and the folder removal.
-                                    ' e.Cancel stays False here.
-                                    If Not SaveFile(True) Then Exit Sub
+                                    ' If Save As is cancelled or fails, the close is cancelled
+                                    ' and the jobs go on.
+                                    If Not SaveFile(True) Then e.Cancel = True : Exit Sub
                                 Else
-                                    If Not SaveFile(False) Then Exit Sub
+                                    If Not SaveFile(False) Then e.Cancel = True : Exit Sub
                                 End If
                                 'Save the most recent list
                                 SaveMostRecentFiles(liMostRecentFiles)
@@ -325,9 +325,9 @@ Partial Public Class frmMain
                         End If
                     Else
                         If fileTitle = "" Then
-                            If Not SaveFile(True) Then Exit Sub
+                            If Not SaveFile(True) Then e.Cancel = True : Exit Sub
                         Else
-                            If Not SaveFile(False) Then Exit Sub
+                            If Not SaveFile(False) Then e.Cancel = True : Exit Sub
                         End If
                     End If
 
@@ -344,9 +344,9 @@ Partial Public Class frmMain
                     If (MessageBox.Show(UnsaveDataWillBeLost, FeatureNotAvailalbeTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes) Then
                         If RegisterNow() Then
                             If fileTitle = "" Then
-                                SaveFile(True)
+                                If Not SaveFile(True) Then e.Cancel = True : Exit Sub
                             Else
-                                SaveFile(False)
+                                If Not SaveFile(False) Then e.Cancel = True : Exit Sub
                             End If
                             'Save the most recent list
                             SaveMostRecentFiles(liMostRecentFiles)
@@ -355,10 +355,11 @@ Partial Public Class frmMain
                 Else
                     'Give User the Oportunity to Save the Profile Or Contact list Edited
                     If MessageBox.Show(SaveBeforeExit, SaveBeforeExitTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+                        ' A cancelled Save As or a failed save cancels the close.
                         If fileTitle = "" Then
-                            SaveFile(True)
-                        ElseIf MessageBox.Show(SaveBeforeExit, SaveBeforeExitTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                            SaveFile(False)
+                            If Not SaveFile(True) Then e.Cancel = True : Exit Sub
+                        Else
+                            If Not SaveFile(False) Then e.Cancel = True : Exit Sub
                         End If
                         'Save the most recent list
                         SaveMostRecentFiles(liMostRecentFiles)

@@ -324,6 +324,7 @@ Partial Public Class frmMain
 
 
         End If
+        dlG.Dispose()
         Cursor.Current = Cursors.Default
         '
         'procces will continue on background
@@ -535,9 +536,10 @@ Partial Public Class frmMain
             ' and "*.eml".
             Dim allType As String() = fileType.Split(","c)
 
+            ' A subfolder's files were already added by the loop below in the call for its parent.
             For Each ftType As String In allType
                 For Each f As String In Directory.GetFiles(sDir, "*." & ftType.Trim)
-                    files.Add(f)
+                    If Not files.Contains(f) Then files.Add(f)
                 Next
             Next
 

@@ -129,8 +129,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Turns the stored auto-save setting into a timer interval. For example, setting 2 gives 15 ×
-    ''' 60000 = 900000 ms. Setting 5 gives 25 minutes and setting 6 gives 30 minutes. Any value with
-    ''' no case, 4 included, leaves the result at Integer's default of 0.
+    ''' 60000 = 900000 ms. Setting 4 gives 25 minutes and setting 5 gives 30 minutes. Any value with
+    ''' no case leaves the result at Integer's default of 0.
     ''' </summary>
     Private Function AutoSaveMilliSeconds() As Integer
         Select Case mySetting.AutoSaveFreqency
@@ -142,9 +142,9 @@ Partial Public Class frmMain
                 AutoSaveMilliSeconds = 15 * 60000
             Case 3
                 AutoSaveMilliSeconds = 20 * 60000
-            Case 5
+            Case 4
                 AutoSaveMilliSeconds = 25 * 60000
-            Case 6
+            Case 5
                 AutoSaveMilliSeconds = 30 * 60000
 
         End Select
@@ -187,8 +187,8 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Returns True if a save already in progress is skipped, and False if the dialog is cancelled
-    ''' or an exception is caught. A new path is stored in fileTitle and put at the top of the
+    ''' Returns True if a save already in progress is skipped, and False if the dialog is cancelled,
+    ''' the write fails or an exception is caught. A new path is stored in fileTitle and put at the top of the
     ''' recent-files list before anything is written.
     ''' </summary>
     Private Function SaveFile(ByVal saveAS As Boolean) As Boolean
@@ -218,7 +218,7 @@ Partial Public Class frmMain
             ' The flag is set here before the write, and SaveFilePart2 clears it again in its
             ' Finally block.
             savingIsInProgress = True
-            SaveFilePart2(fileTitle)
+            If Not SaveFilePart2(fileTitle) Then Return False
 
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, Properties.Resources.SavingMailingListErrorTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -229,13 +229,13 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' DirectCast on an Object succeeds only when the value is a boxed Integer. Any other boxed
-    ''' type, such as a Decimal or the string "5", throws and gives False, so a non-Integer edit
-    ''' value leaves the matching profile field unset.
+    ''' CInt takes a boxed Integer or Decimal, such as a spin edit's value, or a numeric string.
+    ''' Anything else throws and gives False, so such an edit value leaves the matching profile
+    ''' field unset.
     ''' </summary>
     Private Function IsInteger(ByVal value As Object) As Boolean
         Try
-            Dim number As Integer = DirectCast(value, Integer)
+            Dim number As Integer = CInt(value)
 
             Return True
         Catch
@@ -262,7 +262,7 @@ Partial Public Class frmMain
             cF.KeuwordList = memoKeywordList.Text
 
             If IsInteger(cmbmaxnooflinks.EditValue) Then _
-                cF.maxLinks = DirectCast(cmbmaxnooflinks.EditValue, Integer)
+                cF.maxLinks = CInt(cmbmaxnooflinks.EditValue)
 
             cF.SearchWithKeyWordList = checkEditSearchUsingKeywordList.Checked
 
@@ -270,7 +270,7 @@ Partial Public Class frmMain
 
             cF.StartURL = cbStartURLSpecificPage.Text
             If IsInteger(comboBoxEditMaxURLStart.EditValue) Then _
-                cF.StartURLMaxLinkToGet = DirectCast(comboBoxEditMaxURLStart.EditValue, Integer)
+                cF.StartURLMaxLinkToGet = CInt(comboBoxEditMaxURLStart.EditValue)
 
             cF.StartURLOption = radioGroupSearchOptions.SelectedIndex
 
@@ -619,7 +619,7 @@ Partial Public Class frmMain
     ''' Engines 5 and 6 get only the URL-encoded main keyword, and the three extra keyword boxes are
     ''' ignored. For the other engines the main keyword is not encoded, commas are dropped, and
     ''' spaces become + joins. Example: main "plumber", at-least "london paris", exact "contact us"
-    ''' and without "jobs ads" give "plumber+london+OR+paris+OR+%22contact+us%22+-jobs+-ads". %22 is
+    ''' and without "jobs ads" give "plumber+london+OR+paris+%22contact+us%22+-jobs+-ads". %22 is
     ''' the encoded double quote.
     ''' </summary>
     Private Function GenerateSearchQuery(ByVal mainKeyword As String) As String
@@ -637,9 +637,9 @@ Partial Public Class frmMain
 
         Dim keywordWithAtLeast As String = ""
         If txtKeywordWithAtLeast.Text.Trim() <> String.Empty Then
-            ' The "+OR" at the end joins this group to whatever follows. If nothing follows, the
-            ' check below trims it.
-            keywordWithAtLeast = Convert.ToString(txtKeywordWithAtLeast.Text.Trim().Replace(",", "").Replace(" ", "+OR+")) & "+OR"
+            ' The words are joined by "+OR+" among themselves only, so the phrase and the words
+            ' that follow stay required.
+            keywordWithAtLeast = Convert.ToString(txtKeywordWithAtLeast.Text.Trim().Replace(",", "").Replace(" ", "+OR+"))
         End If
 
         Dim keywordwithoutword As String = ""
@@ -660,8 +660,8 @@ Partial Public Class frmMain
             finalSearchQuery = Convert.ToString(finalSearchQuery & "+") & keywordwithoutword
         End If
 
-        ' This only matches when the at-least group is the last part of the query. Example:
-        ' "plumber+london+OR+paris+OR" becomes "plumber+london+OR+paris".
+        ' A query whose last word is OR loses it. Example: "plumber+london+OR+paris+OR" becomes
+        ' "plumber+london+OR+paris".
         If finalSearchQuery.EndsWith("+OR") Then
             finalSearchQuery = finalSearchQuery.Substring(0, finalSearchQuery.Length - 3)
 

@@ -583,10 +583,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
         End Property
 
-        Public Sub ShowEditor()
-            Grid?.BeginEdit(True)
-        End Sub
-
         Public Sub Focus()
             Grid?.Focus()
         End Sub
@@ -629,6 +625,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Using f As New FilterEditorForm(Me, column)
                 f.ShowDialog(_control?.FindForm())
             End Using
+        End Sub
+
+        Private customization As Form
+
+        ''' <summary>The column chooser: a tool window whose check boxes show and hide the view's columns.</summary>
+        Public Sub ShowCustomization()
+            If customization IsNot Nothing AndAlso Not customization.IsDisposed Then customization.Activate() : Return
+            Dim list As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True, .DisplayMember = "Key"}
+            For Each c In Columns
+                list.Items.Add(New KeyValuePair(Of String, GridColumn)(c.GetCaption(), c), c.Visible)
+            Next
+            AddHandler list.ItemCheck, Sub(s, e) DirectCast(list.Items(e.Index), KeyValuePair(Of String, GridColumn)).Value.Visible = (e.NewValue = CheckState.Checked)
+            customization = New Form With {.Text = "Customization", .FormBorderStyle = FormBorderStyle.SizableToolWindow, .ShowInTaskbar = False,
+                .StartPosition = FormStartPosition.CenterParent, .ClientSize = New Size(200, 220)}
+            customization.Controls.Add(list)
+            customization.Show(_control?.FindForm())
         End Sub
 
         ''' <summary>A small dialog: a column, a condition and a value; only matching rows stay shown.</summary>

@@ -51,12 +51,19 @@ Public Class CrawlJobTests
                        Ctl(main, "checkEditFollowFoundURLsSpecificPage").Checked = True
                        Click(main, "btnstart")
                        Assert.True(WaitForJobEnd(main))
-                       rows = GridColumn(main, 0) : seen = Modals.Seen.ToArray()
+                       rows = GridColumn(main, 0)
                        expected = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax")
+                       ' A maximum URLs box left empty is reported, and the job ends.
+                       Ctl(main, "comboBoxEditMaxURLStart").Text = ""
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main, 10000))
+                       seen = Modals.Seen.ToArray()
                    End Sub)
         End Using
         Assert.Equal({"one@cap.example", "two@cap.example"}, rows)
-        Assert.Equal({expected}, seen)
+        Assert.Equal(2, seen.Length)
+        Assert.Equal(expected, seen(0))
+        Assert.StartsWith(Res("Error") & ": ", seen(1))
     End Sub
 
     <Fact>
@@ -109,7 +116,7 @@ Public Class CrawlJobTests
 
     <Fact>
     Public Sub ReadingOneWebSiteCountsItsNewLinksInTheStatusBar()
-        Dim links = "", expected = ""
+        Dim links = "", expected = "", seen As String() = Nothing, ended = False
         Using web As New Web()
             web.Page("http://site.example/dir/index.html", Page("Site", "<a href=""/a.html"">a</a><a href=""b.html"">b</a><a href=""/dir/b.html"">b</a>" &
                      "<a href=""http://other.example/c.html"">c</a><a href=""mailto:x@site.example"">x</a>"))
@@ -121,8 +128,16 @@ Public Class CrawlJobTests
                        Pump(Function() Caption(main, "iStatusTotalURL") = expected, 20000)
                        Pump(1000)
                        links = Caption(main, "iStatusTotalURL")
+                       Assert.True(Pump(Function() Modals.Seen.Count = 2))
+                       ' An address with no "http://" gives no base or host: the job ends at once.
+                       ReadLinksOf(main, "www.site.example")
+                       ended = Pump(Function() Modals.Seen.Count = 4, 10000) AndAlso Not CBool(Ctl(main, "jobInProgress"))
+                       seen = Modals.Seen.ToArray()
                    End Sub)
         End Using
         Assert.Equal(expected, links)
+        Assert.True(ended)
+        Dim done = Res("Success") & ": " & Res("JobCompletedMSG")
+        Assert.Equal({"dlgURLAddress", done, "dlgURLAddress", done}, seen)
     End Sub
 End Class

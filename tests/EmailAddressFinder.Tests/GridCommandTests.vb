@@ -100,7 +100,7 @@ Public Class GridCommandTests
                    Dim view = Ctl(main, "gridViewEmailList")
                    For i = 1 To 3
                        view.FocusedRowHandle = 0
-                       Click(main, "iToolColumnChooser") : states.Add(CBool(view.IsEditing)) : Grid(main).EndEdit()
+                       Grid(main).BeginEdit(True) : states.Add(CBool(view.IsEditing)) : Grid(main).EndEdit()
                        If i < 3 Then Click(main, "iToolsEnableTAbleEditing")
                    Next
                End Sub)
@@ -108,8 +108,8 @@ Public Class GridCommandTests
     End Sub
 
     <Fact>
-    Public Sub FilterEditorFiltersTheAddressColumnAndColumnEditorEditsACell()
-        Dim shown As String() = Nothing, editing = False, seen As String() = Nothing
+    Public Sub FilterEditorFiltersTheAddressColumnAndTheColumnChooserHidesAColumn()
+        Dim shown As String() = Nothing, phoneShown = True, seen As String() = Nothing
         Ui.Run(Sub()
                    Dim main = OpenMain()
                    AddRows(main, "ann@a.test|http://bob.test/", "bob@b.test", "carl@c.test")
@@ -120,12 +120,15 @@ Public Class GridCommandTests
                    Click(main, "iToolFilterEditor")
                    Dim view = Ctl(main, "gridViewEmailList")
                    shown = Enumerable.Range(0, CInt(view.RowCount)).Select(Function(i) CStr(view.GetRowCellDisplayText(i, "EmailAddress"))).ToArray()
-                   Click(main, "iToolsEnableTAbleEditing") : view.FocusedRowHandle = 0
-                   Click(main, "iToolColumnChooser") : editing = view.IsEditing
+                   Click(main, "iToolColumnChooser")
+                   Dim chooser = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Customization")
+                   Dim list = chooser.Controls.OfType(Of CheckedListBox).Single()
+                   list.SetItemChecked(list.Items.Cast(Of Object).ToList().FindIndex(Function(i) CStr(i.Key) = CStr(Ctl(main, "colColumnPhone").GetCaption())), False)
+                   phoneShown = CBool(Ctl(main, "colColumnPhone").Visible)
                    seen = Modals.Seen.ToArray()
                End Sub)
         Assert.Equal({"bob@b.test"}, shown)
-        Assert.True(editing)
+        Assert.False(phoneShown)
         Assert.Equal({"FilterEditorForm"}, seen)
     End Sub
 

@@ -116,17 +116,29 @@ Public Class MenuCommandTests
 
     <Fact>
     Public Sub ExitAsksToSaveTheChangedListAndSavesItOnYes()
-        Dim file = NewFile("onexit.eaf"), closed = False, seen As String() = Nothing
+        Dim file = NewFile("onexit.eaf"), keptOnCancel = False, closed = False, first = "", seen As String() = Nothing
         Ui.Run(Sub()
                    Dim main = Licensed(OpenMain())
                    AddRows(main, "a@x.test") : SetMember(main, "IfDirty", True)
+                   Modals.Answers.Enqueue(DialogResult.Yes)
+                   Click(main, "iFileExit") ' Yes, then Save As cancelled
+                   keptOnCancel = Not main.IsDisposed
                    Modals.Answers.Enqueue(DialogResult.Yes) : Modals.Path = file
                    Click(main, "iFileExit")
-                   closed = main.IsDisposed : seen = Modals.Seen.ToArray()
+                   closed = main.IsDisposed : first = IO.File.ReadAllText(file)
+                   main = Licensed(OpenMain()) ' the profile opened again has its file: Yes saves to it
+                   Click(main, "iOpenFile")
+                   AddRows(main, "b@x.test") : SetMember(main, "IfDirty", True)
+                   Modals.Answers.Enqueue(DialogResult.Yes)
+                   Click(main, "iFileExit")
+                   closed = closed AndAlso main.IsDisposed : seen = Modals.Seen.ToArray()
                End Sub)
+        Dim ask = "Save before closing: The e-mail list has changed. Do you want to save it before closing?"
+        Assert.True(keptOnCancel)
         Assert.True(closed)
-        Assert.Equal({"Save before closing: The e-mail list has changed. Do you want to save it before closing?", "DialogForm"}, seen)
-        Assert.Contains("a@x.test", IO.File.ReadAllText(file))
+        Assert.Equal({ask, "DialogForm", ask, "DialogForm", "DialogForm", ask}, seen)
+        Assert.Contains("a@x.test", first)
+        Assert.Contains("b@x.test", IO.File.ReadAllText(file))
     End Sub
 
     <Fact>

@@ -71,7 +71,7 @@ Public Class ProfileTests
 
     <Fact>
     Public Sub UnsavedChangesAreAskedAboutBeforeNewAndOpen()
-        Dim afterCancel = 0, afterOpenCancel = 0, afterNo = -1, seen As String() = Nothing
+        Dim file = NewFile("gone.eaf"), afterCancel = 0, afterOpenCancel = 0, afterFailedSave = 0, afterNo = -1, seen As String() = Nothing
         Ui.Run(Sub()
                    Dim main = Licensed(OpenMain())
                    AddRows(main, "a@x.test")
@@ -80,13 +80,20 @@ Public Class ProfileTests
                    Click(main, "iFileNew") : afterCancel = Ctl(main, "gridViewEmailList").RowCount
                    Modals.Answers.Enqueue(DialogResult.Cancel)
                    Click(main, "iOpenFile") : afterOpenCancel = Ctl(main, "gridViewEmailList").RowCount
+                   ' Yes, but the profile's folder is gone, so the save fails and the list stays.
+                   Modals.Path = file : Click(main, "iSaveProfileAs")
+                   Directory.Delete(Path.GetDirectoryName(file), True) : SetMember(main, "IfDirty", True)
+                   Modals.Answers.Enqueue(DialogResult.Yes)
+                   Click(main, "iFileNew") : afterFailedSave = Ctl(main, "gridViewEmailList").RowCount
                    Modals.Answers.Enqueue(DialogResult.No)
                    Click(main, "iFileNew") : afterNo = Ctl(main, "gridViewEmailList").RowCount
                    seen = Modals.Seen.ToArray()
                End Sub)
-        Assert.Equal({1, 1, 0}, {afterCancel, afterOpenCancel, afterNo})
-        Assert.Equal(3, seen.Length)
-        Assert.All(seen, Sub(s) Assert.EndsWith("The profile has changed. Do you want to save the changes?", s))
+        Assert.Equal({1, 1, 1, 0}, {afterCancel, afterOpenCancel, afterFailedSave, afterNo})
+        Assert.Equal(6, seen.Length)
+        Assert.All({seen(0), seen(1), seen(3), seen(5)}, Sub(s) Assert.EndsWith("The profile has changed. Do you want to save the changes?", s))
+        Assert.Equal("DialogForm", seen(2))
+        Assert.Contains("gone.eaf", seen(4))
     End Sub
 
     <Fact>
@@ -124,7 +131,9 @@ Public Class ProfileTests
         Dim file = NewFile("auto.eaf"), trialTick = "", licensedTick = "", interval = 0, enabled = False
         Ui.Run(Sub()
                    Dim main = Licensed(OpenMain())
-                   Web.Settings(main, Sub(s) s.AutoSave = True)
+                   Web.Settings(main, Sub(s)
+                                          s.AutoSave = True : s.AutoSaveFreqency = 4
+                                      End Sub)
                    Modals.Path = file : Click(main, "iSaveProfileAs")
                    Dim timer = CType(Ctl(main, "timerAutoSave"), Timer)
                    interval = timer.Interval : enabled = timer.Enabled
@@ -132,7 +141,7 @@ Public Class ProfileTests
                    Licensed(main, 0) : CallMember(timer, "OnTick", EventArgs.Empty) : trialTick = IO.File.ReadAllText(file)
                    Licensed(main, 1) : CallMember(timer, "OnTick", EventArgs.Empty) : licensedTick = IO.File.ReadAllText(file)
                End Sub)
-        Assert.Equal(5 * 60000, interval)
+        Assert.Equal(25 * 60000, interval)
         Assert.True(enabled)
         Assert.DoesNotContain("late@x.test", trialTick)
         Assert.Contains("late@x.test", licensedTick)

@@ -2,8 +2,9 @@
 Public Class SearchJobTests
     <Fact>
     Public Sub OneKeywordSearchFillsTheGridFromTheSitesOfTheResultPages()
-        Dim rows As String() = Nothing, found = "", done = "", links = "", seen As String() = Nothing, maxMsg = ""
+        Dim rows As String() = Nothing, found = "", done = "", links = "", seen As String() = Nothing, maxMsg = "", doneMsg = "", resultPages = 0
         Using web As New Web()
+            web.Page("http://www.nophrase.example/p.html", Page("No phrase", "plumber paris x@nophrase.example"))
             web.Page("http://www.pipes.example/team.html", Page("Pipes", "plumber paris contact us team@pipes.example <a href=""/staff.html"">staff</a>"))
             web.Page("http://www.pipes.example/staff.html", Page("Staff", "boss@pipes.example call +33 1 45 67 89 10"))
             web.Page("http://www.plumbers.example/contact.html", Page("Plumbers", "plumber london contact us info@plumbers.example Tel +44 20 7946 0958"))
@@ -21,16 +22,22 @@ Public Class SearchJobTests
                        Ctl(main, "txtkeyword").Text = "plumber"
                        PressKey(Ctl(main, "txtkeyword"), Keys.Enter)
                        Assert.True(WaitForJobEnd(main))
-                       rows = GridRows(main) : seen = Modals.Seen.ToArray() : maxMsg = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax")
+                       rows = GridRows(main) : maxMsg = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSGMax") : doneMsg = Ctl(main, "Success") & ": " & Ctl(main, "JobCompletedMSG")
                        found = Caption(main, "iStatusTotalExtractedEmail") : links = Caption(main, "iStatusTotalURL") : done = Caption(main, "iStatusTotalURLDone")
+                       ' Fewer sites than the maximum: as many result pages are read as the maximum asks for.
+                       Ctl(main, "cmbmaxnooflinks").Text = "5"
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main))
+                       seen = Modals.Seen.ToArray() : resultPages = web.Requests.Count(Function(r) r.StartsWith("GET http://www.google.com/search"))
                    End Sub)
         End Using
-        Dim result = "http://www.google.com/search?q=plumber+london+OR+paris+OR+%22contact+us%22+-jobs&hl=fr&num=100&start=0"
+        Dim result = "http://www.google.com/search?q=plumber+london+OR+paris+%22contact+us%22+-jobs&hl=fr&num=100&start=0"
         Assert.Equal(String.Join(vbLf, {"boss@pipes.example|http://www.pipes.example/staff.html|Staff|pipes.example|SearchEngine|http://www.pipes.example/team.html|+33 1 45 67 89 10",
                       "info@plumbers.example|http://www.plumbers.example/contact.html|Plumbers|plumbers.example|SearchEngine|" & result & "|+44 20 7946 0958",
                       "team@pipes.example|http://www.pipes.example/team.html|Pipes|pipes.example|SearchEngine|" & result & "|"}), String.Join(vbLf, rows))
         Assert.Equal({"3 e-mail addresses found", "3 URLs found", "3 URLs done"}, {found, links, done})
-        Assert.Equal({maxMsg}, seen)
+        Assert.Equal({maxMsg, doneMsg}, seen)
+        Assert.Equal(1 + 5, resultPages)
     End Sub
 
     <Fact>
@@ -46,7 +53,7 @@ Public Class SearchJobTests
                        Ctl(main, "checkEditSearchUsingKeywordList").Checked = True
                        memoOn = Ctl(main, "memoKeywordList").Enabled : keywordOff = Not Ctl(main, "txtkeyword").Enabled
                        Ctl(main, "memoKeywordList").Text = "roofer" & vbCrLf & "baker"
-                       Ctl(main, "cmbmaxnooflinks").Text = "1"
+                       Ctl(main, "cmbmaxnooflinks").Text = "2"
                        Click(main, "btnstart")
                        Assert.True(WaitForJobEnd(main))
                        rows = GridRows(main)
@@ -97,7 +104,7 @@ Public Class SearchJobTests
 
     <Fact>
     Public Sub ClosingTheWindowWhileAJobRunsAsksThenStopsIt()
-        Dim keptOpen, closed As Boolean, before, after As Integer, seen As String() = Nothing
+        Dim keptOpen, keptOnCancel, closed As Boolean, before, after As Integer, seen As String() = Nothing
         Using web As New Web()
             Widgets(web)
             Ui.Run(Sub()
@@ -108,7 +115,10 @@ Public Class SearchJobTests
                        main.Close()
                        Dim n = GridColumn(main, 0).Length
                        keptOpen = main.Visible AndAlso Pump(Function() GridColumn(main, 0).Length > n)
-                       Modals.Answers.Enqueue(DialogResult.Yes) : Modals.Answers.Enqueue(DialogResult.No)
+                       Licensed(main) : Modals.Answers.Enqueue(DialogResult.Yes)
+                       main.Close() ' Yes, then Save As cancelled
+                       keptOnCancel = Not main.IsDisposed AndAlso CBool(Ctl(main, "jobInProgress"))
+                       Licensed(main, 0) : Modals.Answers.Enqueue(DialogResult.Yes) : Modals.Answers.Enqueue(DialogResult.No)
                        main.Close()
                        closed = main.IsDisposed
                        Pump(1000) : before = web.Requests.Length : Pump(1500) : after = web.Requests.Length
@@ -117,8 +127,9 @@ Public Class SearchJobTests
         End Using
         Dim ask = Res("StopAllJobTitle") & ": " & String.Format(Res("BeforeCloseStopSending"), "EmailAddressFinder")
         Assert.True(keptOpen)
+        Assert.True(keptOnCancel)
         Assert.True(closed)
         Assert.Equal(before, after)
-        Assert.Equal({ask, ask, Res("FeatureNotAvailalbeTitle") & ": " & Res("UnsaveDataWillBeLost")}, seen)
+        Assert.Equal({ask, ask, "DialogForm", ask, Res("FeatureNotAvailalbeTitle") & ": " & Res("UnsaveDataWillBeLost")}, seen)
     End Sub
 End Class
