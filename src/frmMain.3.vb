@@ -165,7 +165,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             If IsDisposed Then Application.Exit() : Return
             CancelJob = True
-            Invoke(New ShowMessageOnlyDelegate(AddressOf ShowMessageOnly), ex.Message, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Invoke(New ShowMessageOnlyDelegate(AddressOf ShowMessageOnly), If(ex.InnerException, ex).Message, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Invoke(New SingleTaskDelegate(AddressOf jobIsDone))
         End Try
 

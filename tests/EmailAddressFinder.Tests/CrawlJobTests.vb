@@ -63,7 +63,7 @@ Public Class CrawlJobTests
         Assert.Equal({"one@cap.example", "two@cap.example"}, rows)
         Assert.Equal(2, seen.Length)
         Assert.Equal(expected, seen(0))
-        Assert.StartsWith(Res("Error") & ": ", seen(1))
+        Assert.Equal(Res("Error") & ": " & Assert.Throws(Of FormatException)(Function() Integer.Parse("")).Message, seen(1))
     End Sub
 
     <Fact>
