@@ -188,8 +188,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Returns True if a save already in progress is skipped, and False if the dialog is cancelled,
-    ''' the write fails or an exception is caught. A new path is stored in fileTitle and put at the top of the
-    ''' recent-files list before anything is written.
+    ''' the write fails or an exception is caught. A new path is stored in fileTitle and put at the
+    ''' top of the recent-files list before anything is written.
     ''' </summary>
     Private Function SaveFile(ByVal saveAS As Boolean) As Boolean
 
