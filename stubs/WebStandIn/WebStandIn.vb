@@ -27,7 +27,13 @@ Module WebStandIn
         listener.Start()
         Console.WriteLine("Web stand-in on 127.0.0.1:" & Port & ", sites in " & SiteFolder)
         Do
-            Dim worker As New Thread(AddressOf Serve)
+            Dim worker As New Thread(Sub(state)
+                                         Try
+                                             Serve(state)
+                                         Catch ex As IOException
+                                             ' A client that drops its connection loses only its own answer.
+                                         End Try
+                                     End Sub)
             worker.IsBackground = True
             worker.Start(listener.AcceptTcpClient())
         Loop
@@ -36,7 +42,6 @@ Module WebStandIn
     ' One request per connection (Connection: close).
     Private Sub Serve(ByVal state As Object)
         Using client As TcpClient = DirectCast(state, TcpClient)
-            client.ReceiveTimeout = 15000
             Dim stream As NetworkStream = client.GetStream()
             Dim parts As String() = If(ReadLine(stream), "").Split(" "c)
             If parts.Length < 3 Then Return

@@ -67,6 +67,28 @@ Public Class CrawlJobTests
     End Sub
 
     <Fact>
+    Public Sub AStartPageOfOver200LinksStillHasTheLinksOfItsFirstFoundPageFollowed()
+        Dim rows As String() = Nothing
+        Using web As New Web()
+            web.Page("http://www.big.example/index.html", Page("Start", String.Concat(Enumerable.Range(1, 201).Select(Function(n) "<a href=""p" & n & ".html"">" & n & "</a>"))))
+            web.Page("http://www.big.example/p1.html", Page("P1", "<a href=""deep.html"">deep</a>"))
+            web.Page("http://www.big.example/deep.html", Page("Deep", "deep@big.example"))
+            Ui.Run(Sub()
+                       Dim main = OpenMain()
+                       web.Use(main, Sub(s) s.MaxThreads = 50)
+                       Ctl(main, "xtraTabControlSearchOption").SelectedTabPageIndex = 1
+                       Ctl(main, "cbStartURLSpecificPage").Text = "http://www.big.example/index.html"
+                       Ctl(main, "checkEditFollowFoundURLsSpecificPage").Checked = True
+                       Ctl(main, "comboBoxEditMaxURLStart").Text = "500"
+                       Click(main, "btnstart")
+                       Assert.True(WaitForJobEnd(main, 60000))
+                       rows = GridColumn(main, 0)
+                   End Sub)
+        End Using
+        Assert.Equal({"deep@big.example"}, rows)
+    End Sub
+
+    <Fact>
     Public Sub UrlListReadsEachAddress()
         Dim rows As String() = Nothing
         Using web As New Web()

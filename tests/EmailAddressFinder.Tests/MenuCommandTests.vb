@@ -89,8 +89,9 @@ Public Class MenuCommandTests
         Using l As New Launches(ideas)
             Ui.Run(Sub()
                        Dim main = OpenMain()
+                       Dim n = 0
                        For Each item In {"iHelpTopics", "iHelpSupportRequest", "iHelpProductHomePage", "iHelpBuyNow"}
-                           Click(main, item) : l.Log(1)
+                           Click(main, item) : n += 1 : l.Log(n)
                        Next
                        Ctl(main, "hyperLinkEditKeywordIdeas").PerformOpenLink()
                        log = l.Log(5)
