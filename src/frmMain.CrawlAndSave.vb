@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
                 ' This prefix is joined in front of the page number wherever <N> or <n> appears in
                 ' a list line.
-                Dim NumberedFromToExtract As String = getToNumberedZeros()
+                Dim NumberedFromToExtract As String = GetLeadingZeros()
 
                 Dim startPage As Integer = 1
                 Integer.TryParse(txtFirstNumber.Text, startPage)

@@ -960,7 +960,7 @@ Partial Public Class frmMain
         Me.radioGroupSearchOptions.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupSearchOptions.Properties.Items")), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, resources.GetString("radioGroupSearchOptions.Properties.Items1"))})
         Me.radioGroupSearchOptions.Size = New System.Drawing.Size(200, 56)
         Me.radioGroupSearchOptions.TabIndex = 0
-        AddHandler Me.radioGroupSearchOptions.SelectedIndexChanged, AddressOf Me.radioGroup2_SelectedIndexChanged
+        AddHandler Me.radioGroupSearchOptions.SelectedIndexChanged, AddressOf Me.radioGroupSearchOptions_SelectedIndexChanged
         '
         'label9
         '

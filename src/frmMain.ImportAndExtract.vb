@@ -41,8 +41,7 @@ Partial Public Class frmMain
             Dim info As GridHitInfo = view.CalcHitInfo(grid.PointToClient(e.Position))
             e.Cancel = info.InColumnPanel OrElse info.InGroupPanel
         ElseIf gridViewEmailList.IsEditing Then
-            Dim view As GridControl = gridControlEmailList
-            Dim info As GridHitInfo = gridViewEmailList.CalcHitInfo(view.PointToClient(e.Position))
+            Dim info As GridHitInfo = gridViewEmailList.CalcHitInfo(gridControlEmailList.PointToClient(e.Position))
             e.Cancel = info.InColumnPanel OrElse info.InGroupPanel OrElse info.InRowCell
         End If
     End Sub
@@ -72,9 +71,9 @@ Partial Public Class frmMain
 
         ' True when the click came from any item other than iToolAddGroupBatch; that item itself
         ' gets the "All" variant of the question.
-        Dim SelectedHelpFileType As Boolean = False
-        If e.Item IsNot iToolAddGroupBatch Then SelectedHelpFileType = True
-        If SelectedHelpFileType = True Then
+        Dim onlySelectedRows As Boolean = False
+        If e.Item IsNot iToolAddGroupBatch Then onlySelectedRows = True
+        If onlySelectedRows = True Then
             ' Button2 (No) is the default, so pressing Enter declines the batch change.
             If MessageBox.Show(Properties.Resources.BatchGroupAddMSG, Properties.Resources.BatchGroupAddTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
@@ -114,7 +113,7 @@ Partial Public Class frmMain
         iStatusProgressBar.EditValue = 0
 
         ' The Boolean reaches the worker as e.Argument.
-        worker.RunWorkerAsync(SelectedHelpFileType)
+        worker.RunWorkerAsync(onlySelectedRows)
 
 
     End Sub
@@ -401,7 +400,7 @@ Partial Public Class frmMain
 
         ' With an empty list, importfilelist(0) throws. BackgroundWorker catches that into
         ' e.Error, and the completion handler still runs and shows its message.
-        Dim bigNr As Integer = importfilelist.Count
+        Dim fileCount As Integer = importfilelist.Count
         Dim currentNR As Integer
         CancelJob = False
         ' Only the first path is checked; if it is missing, the run ends with no progress reports
@@ -435,17 +434,16 @@ Partial Public Class frmMain
             Dim f As New FileInfo(filename)
             Try
                 Dim streamContent As String
-                Dim files As String = filename
                 Using sr As StreamReader = New StreamReader(filename)
 
                     streamContent = sr.ReadToEnd
                     streamContent = GetTheCleanHtmlSource(streamContent)
 
-                    exractmails(streamContent, files, ENUMSEARCHTYPE.ExtractFromFiles, f.Name)
+                    exractmails(streamContent, filename, ENUMSEARCHTYPE.ExtractFromFiles, f.Name)
                 End Using
                 ' Integer division: with 3 files, the reports are 100\3 = 33, 200\3 = 66 and 300\3
                 ' = 100.
-                worker.ReportProgress(currentNR * 100 \ bigNr)
+                worker.ReportProgress(currentNR * 100 \ fileCount)
             Catch
             End Try
             ' Cancellation is checked only after a file is finished, so a large file already being
@@ -605,7 +603,7 @@ Partial Public Class frmMain
     ''' characters when concatenated. The zeros are a fixed prefix, not padding to a width: with
     ''' index 2, "12" becomes "0012".
     ''' </summary>
-    Private Function getToNumberedZeros() As String
+    Private Function GetLeadingZeros() As String
         Select Case Me.cbLeadingZeros.SelectedIndex
             Case 0
                 Return Nothing
@@ -642,13 +640,13 @@ Partial Public Class frmMain
     ''' gives "page005.html".
     ''' </summary>
     Private Function GenerateTheLinkForNumberedURl(ByVal currentNumber As String, ByVal currentIndex As Integer) As String
-        Dim val As String = getToNumberedZeros()
+        Dim zeroPrefix As String = GetLeadingZeros()
 
         ' Invoke runs GetStartURL on the UI thread and waits for it, so this method can also be
         ' called from a worker thread.
         Me.strStartBase = Me.Invoke(New GetTextdelegate(AddressOf GetStartURL)).ToString
 
-        Dim strx As String = ""
+        Dim generatedLink As String = ""
 
         If Me.radioGroupSearchOptions.SelectedIndex = 0 Then
 
@@ -663,45 +661,45 @@ Partial Public Class frmMain
 
                 ' Only the exact forms <N> and <n> are recognised.
                 If Me.strStartBase.Contains("<N>") OrElse Me.strStartBase.Contains("<n>") Then
-                    strx = Me.strStartBase.Replace("<N>", val & currentNumber).Replace("<n>", val & currentNumber)
+                    generatedLink = Me.strStartBase.Replace("<N>", zeroPrefix & currentNumber).Replace("<n>", zeroPrefix & currentNumber)
 
 
                 Else
-                    strx = Me.strStartBase
+                    generatedLink = Me.strStartBase
                 End If
 
             Else
-                strx = "Please enter an URL into the URL field"
+                generatedLink = "Please enter an URL into the URL field"
             End If
         Else
 
             If Me.strStartBase.Trim <> String.Empty Then
 
-                ' Lines are split on line feed only; each entry keeps every other character of its
+                ' Lines are split on line feed only; each entry keeps the carriage return of its
                 ' line.
                 Dim allList = Me.strStartBase.Split(ControlChars.Lf)
                 '//
                 '//make sure that the current URL are exists on the list
                 '//
                 If allList.Length > currentIndex Then
-                    ' An index beyond the last line leaves strx as an empty string, which is what
+                    ' An index beyond the last line leaves generatedLink as an empty string, which is what
                     ' gets returned.
                     If allList(currentIndex).Contains("<N>") OrElse allList(currentIndex).Contains("<n>") Then
-                        strx = allList(currentIndex).Replace("<N>", val & currentNumber).Replace("<n>", val & currentNumber)
+                        generatedLink = allList(currentIndex).Replace("<N>", zeroPrefix & currentNumber).Replace("<n>", zeroPrefix & currentNumber)
 
 
                     Else
-                        strx = allList(currentIndex)
+                        generatedLink = allList(currentIndex)
                     End If
                 End If
 
             Else
-                strx = "Please add one or many URLs into the list"
+                generatedLink = "Please add one or many URLs into the list"
             End If
         End If
 
 
-        Return strx
+        Return generatedLink
 
     End Function
 
@@ -746,10 +744,9 @@ Partial Public Class frmMain
         ' Delete removes index 0 over and over until the list is empty, so the whole log is
         ' cleared whatever is selected.
         If e.KeyCode = Keys.Delete Then
-            Dim i As Integer = 0
             Do
                 If Me.imageListBoxControlLog.Items.Count > 0 Then
-                    Me.imageListBoxControlLog.Items.RemoveAt(i)
+                    Me.imageListBoxControlLog.Items.RemoveAt(0)
                 Else
                     Exit Sub
                 End If

@@ -172,7 +172,7 @@ Partial Public Class frmMain
         ' never mixes old rows with the loaded profile.
         UnEnableAllMenuItemsBridge() : Cursor.Current = Cursors.WaitCursor : iStatusProgressBar.Visibility = BarItemVisibility.Always : iStatusProgressBar.EditValue = 0 : dataSetEmailList.Clear()
 
-        '1) Load the file
+        'Load the file
         Dim results As ClassFile
         Dim serializer As New Xml.Serialization.XmlSerializer(GetType(ClassFile))
         Dim reader As TextReader
@@ -224,7 +224,7 @@ Partial Public Class frmMain
             Me.checkEditPhone2.Checked = results.GetPhoneNumberSpecificWebPage
             Me.checkEditFollowFoundURLsSpecificPage.Checked = results.FollowFoundURLsStartURL
 
-            '4) Turn of Grid Binding to the database
+            'Turn of Grid Binding to the database
             Me.gridControlEmailList.DataSource = Nothing : beginLoading = DateTime.Now : iStatusProgressBar.EditValue = 0 : Cursor.Current = Cursors.WaitCursor : Dim totalRecord As Integer = 0 : numberOfContact = results.Addresses.Length
             For Each AddInProfile As Address In results.Addresses
                 ' Each Address becomes one row of the first table, filled by column position: 0
@@ -232,7 +232,6 @@ Partial Public Class frmMain
                 ' group and 7 phone. Column 6 is left unset.
                 Dim newRow = dataSetEmailList.Tables(0).NewRow : newRow(0) = AddInProfile.EmailAddress : newRow(1) = AddInProfile.URLSourcePageTitle : newRow(2) = AddInProfile.URLSourcePageTitle 'PageTitle
                 newRow(3) = AddInProfile.URLSourceDateAdd : newRow(4) = AddInProfile.URLSourceForMailingList : newRow(5) = AddInProfile.URLSourceGroupClassification : newRow(7) = AddInProfile.URLSourcePhone : dataSetEmailList.Tables(0).Rows.Add(newRow)
-                'New Code
                 totalRecord += 1
                 ' Progress is pushed every 500 rows. On the 500th row of a 1200-address file,
                 ' totlaRecordRead is still 499, so the bar gets 499*100\1200 = 41 by integer
@@ -247,7 +246,6 @@ Partial Public Class frmMain
                 ' zero-based position of the address that failed.
                 totlaRecordRead += 1
             Next
-            'New Code
             totalRecord = 0 : totlaRecordRead = 0
         Catch ex As Exception
             MessageBox.Show(ex.Message & " Contact ID that caused the Error:" & (totlaRecordRead + 1), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -466,7 +464,7 @@ Partial Public Class frmMain
         Me.textEdit1.Text = GenerateTheLinkForNumberedURl(Me.txtFirstNumber.Text, 0) : IfDirty = True
     End Sub
 
-    Private Sub radioGroup2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub radioGroupSearchOptions_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
         ' Option 0 uses the single start-page box and any other option uses the URL list memo, so
         ' only one of the two can be edited at a time.
         If radioGroupSearchOptions.SelectedIndex = 0 Then
@@ -503,7 +501,7 @@ Partial Public Class frmMain
     Private Sub SetGridViewEmailEditable(ByVal theGridview As DevExpress.XtraGrid.Views.Grid.GridView, ByVal canEdit As Boolean)
         ' Edit rights are set on every column and also on the view as a whole. Both must allow
         ' editing before a cell opens an editor.
-        For cptGrid As Integer = 0 To CType(theGridview, DevExpress.XtraGrid.Views.Base.ColumnView).Columns.Count - 1
+        For cptGrid As Integer = 0 To theGridview.Columns.Count - 1
             theGridview.Columns.Item(cptGrid).OptionsColumn.AllowEdit = canEdit
         Next
         ' The view-level switch always targets gridViewEmailList, whatever view is passed in.
@@ -522,24 +520,23 @@ Partial Public Class frmMain
 
     Private Sub SearchEngineList_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
         'Check Searching User Search Engine 
-        Dim selectedUserSearchEngine As Integer = SearchEngineList.SelectedIndex
-        ' Index 0 enables every keyword field, including the country list. Indexes 1 to 4 enable
-        ' the same fields except the country list. Indexes 5 and 6 leave only the main keyword box
-        ' enabled. Any other index changes nothing.
-        Select Case selectedUserSearchEngine
-            Case 0
+        ' Google enables every keyword field, including the country list. Yahoo, Bing, Altavista
+        ' and Ask enable the same fields except the country list. Baidu and Dmoz leave only the
+        ' main keyword box enabled. Any other index changes nothing.
+        Select Case SearchEngineList.SelectedIndex
+            Case EnumSearchEngine.Google
                 Me.EnableFields(True)
-            Case 1
+            Case EnumSearchEngine.Yahoo
                 Me.EnableFields(True) : comboBoxEditCountryListForGoogle.Enabled = False
-            Case 2
+            Case EnumSearchEngine.Bing
                 Me.EnableFields(True) : comboBoxEditCountryListForGoogle.Enabled = False
-            Case 3
+            Case EnumSearchEngine.Altavista
                 Me.EnableFields(True) : comboBoxEditCountryListForGoogle.Enabled = False
-            Case 4
+            Case EnumSearchEngine.Ask
                 Me.EnableFields(True) : comboBoxEditCountryListForGoogle.Enabled = False
-            Case 5
+            Case EnumSearchEngine.Baidu
                 Me.EnableFields(False) : comboBoxEditCountryListForGoogle.Enabled = False : txtkeyword.Enabled = True
-            Case 6
+            Case EnumSearchEngine.Dmoz
                 Me.EnableFields(False) : comboBoxEditCountryListForGoogle.Enabled = False : txtkeyword.Enabled = True
         End Select
     End Sub
@@ -558,8 +555,8 @@ Partial Public Class frmMain
         End If
         ' The keyword list and the single keyword box exclude each other: exactly one of them is
         ' enabled after every change.
-        memoKeywordList.Enabled = CBool(checkEditSearchUsingKeywordList.Checked)
-        txtkeyword.Enabled = Not CBool(checkEditSearchUsingKeywordList.Checked)
+        memoKeywordList.Enabled = checkEditSearchUsingKeywordList.Checked
+        txtkeyword.Enabled = Not checkEditSearchUsingKeywordList.Checked
     End Sub
 
     Private Sub checkEditFollowFoundURLsSpecificPage_CheckedChanged(sender As System.Object, e As System.EventArgs)
