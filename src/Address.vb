@@ -15,13 +15,13 @@ Public Class Address
     Public Sub New()
     End Sub
 
-    Public Sub New(ByVal name As String, ByVal state As String, ByVal street As String, ByVal postalCode As String, ByVal country As String, ByVal email As String)
-        EmailAddress = name
-        URLSourceForMailingList = state
-        URLSourcePageTitle = street
-        URLSourceGroupClassification = postalCode
-        URLSourceDateAdd = country
-        URLSourcePhone = email
+    Public Sub New(ByVal email As String, ByVal source As String, ByVal pageTitle As String, ByVal group As String, ByVal dateAdded As String, ByVal phone As String)
+        EmailAddress = email
+        URLSourceForMailingList = source
+        URLSourcePageTitle = pageTitle
+        URLSourceGroupClassification = group
+        URLSourceDateAdd = dateAdded
+        URLSourcePhone = phone
     End Sub
 
 End Class

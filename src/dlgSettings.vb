@@ -218,7 +218,7 @@ Public Class dlgSettings
                 mySetting.AddHTMlToReplaceBY(New HTMLSourceToReplace(item.SubItems(0).Text, item.SubItems(1).Text, item.Checked))
             Next
 
-            Dim MyFilename As String = Application.UserAppDataPath + "\..\EmailAddressFinderSettings.xml"
+            Dim MyFilename As String = Application.UserAppDataPath + Global.EmailAddressFinder.Properties.Settings.Default.AppLocalSettingsXMLFileName
 
             Dim x As XmlSerializer = New XmlSerializer(GetType(AppSettings))
             ' StreamWriter overwrites an existing file with the new serialized content.

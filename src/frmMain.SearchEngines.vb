@@ -895,7 +895,7 @@ Partial Public Class frmMain
             Invoke(New ShowMessageOnlyDelegate(AddressOf ShowMessageOnly), JobCompletedMSGMax, Success, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         Try
-            t2 = Nothing
+            crawlerThread = Nothing
         Catch
         End Try
 

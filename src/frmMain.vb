@@ -19,7 +19,7 @@ Partial Public Class frmMain
     ''' and the auto-save timer keep two saves from overlapping. GenerateSearchQuery builds the
     ''' query string.
     ''' </summary>
-    Dim t2 As Thread
+    Dim crawlerThread As Thread
     ''' <summary>
     ''' idcount, linkcount and procount are set to zero at the start of each job in StartJob.
     ''' </summary>
@@ -248,7 +248,7 @@ Partial Public Class frmMain
     Private Function SaveFilePart2(ByVal fileName As String) As Boolean
 
         savingIsInProgress = True
-        Dim dict As TextWriter = Nothing
+        Dim writer As TextWriter = Nothing
 
         Try
             ' The auto-save timer is stopped during the write so a tick cannot start a second save
@@ -300,41 +300,39 @@ Partial Public Class frmMain
             cF.GetPhoneNumberSpecificWebPage = checkEditPhone2.Checked
 
             Dim contact As Address
-            Dim Name As String = ""
-            Dim StreetAddress As String = ""
-            Dim city As String = ""
-            Dim country As String = ""
-            Dim state As String = ""
-            Dim postal_code As String = ""
+            Dim emailAddress As String = ""
+            Dim url As String = ""
+            Dim dateAdded As String = ""
+            Dim source As String = ""
+            Dim group As String = ""
 
             'Export the dataset
             dataSetEmailList.AcceptChanges()
             Dim i As Integer
             'Saving the dataset
             For i = 0 To dataSetEmailList.Tables(0).Rows.Count - 1
-                ' Columns are read by position: 0 name, 1 street, 2 city, 3 country, 4 state, 5
-                ' postal code and 7 email. Column 6 is not read. Changing the grid's column order
+                ' Columns are read by position: 0 e-mail address, 1 URL, 3 date added, 4 source, 5
+                ' group and 7 phone. Columns 2 and 6 are not read. Changing the grid's column order
                 ' changes what is saved.
-                Name = dataSetEmailList.Tables(0).Rows(i).Item(0).ToString
-                StreetAddress = dataSetEmailList.Tables(0).Rows(i).Item(1).ToString
-                city = dataSetEmailList.Tables(0).Rows(i).Item(2).ToString
-                country = dataSetEmailList.Tables(0).Rows(i).Item(3).ToString
-                state = dataSetEmailList.Tables(0).Rows(i).Item(4).ToString
-                postal_code = dataSetEmailList.Tables(0).Rows(i).Item(5).ToString
-                Dim email As String = dataSetEmailList.Tables(0).Rows(i).Item(7).ToString
+                emailAddress = dataSetEmailList.Tables(0).Rows(i).Item(0).ToString
+                url = dataSetEmailList.Tables(0).Rows(i).Item(1).ToString
+                dateAdded = dataSetEmailList.Tables(0).Rows(i).Item(3).ToString
+                source = dataSetEmailList.Tables(0).Rows(i).Item(4).ToString
+                group = dataSetEmailList.Tables(0).Rows(i).Item(5).ToString
+                Dim phone As String = dataSetEmailList.Tables(0).Rows(i).Item(7).ToString
 
-                ' The Address constructor takes its arguments in this order: name, state, street,
-                ' postal code, country, email.
-                contact = New Address(Name, state, StreetAddress, postal_code, country, email)
+                ' The Address constructor takes its arguments in this order: e-mail address,
+                ' source, page title (here the URL), group, date added, phone.
+                contact = New Address(emailAddress, source, url, group, dateAdded, phone)
                 cF.AddAddress(contact)
             Next
 
             Dim ser As New XmlSerializer(GetType(ClassFile))
-            ' The stream is opened on fileTitle. dict is closed after Serialize and again in
+            ' The stream is opened on fileTitle. writer is closed after Serialize and again in
             ' Finally, so a failed Serialize still releases the file.
-            dict = New StreamWriter(fileTitle)
-            ser.Serialize(dict, cF)
-            dict.Close()
+            writer = New StreamWriter(fileTitle)
+            ser.Serialize(writer, cF)
+            writer.Close()
             ' The dirty flag is cleared only after serialization has fully succeeded.
             IfDirty = False
             Return True
@@ -342,7 +340,7 @@ Partial Public Class frmMain
             MessageBox.Show(ex.Message)
             Return False
         Finally
-            If dict IsNot Nothing Then dict.Close()
+            If writer IsNot Nothing Then writer.Close()
 
             savingIsInProgress = False
             'turn back on autosave if enabled
@@ -525,11 +523,11 @@ Partial Public Class frmMain
             ' The regular expressions are set up before the thread starts, so WebCrawler has them
             ' ready from its first page.
             Me.InititializeHtmlSourceRegex()
-            t2 = New Thread(New ThreadStart(AddressOf Me.WebCrawler))
-            t2.Name = "single"
+            crawlerThread = New Thread(New ThreadStart(AddressOf Me.WebCrawler))
+            crawlerThread.Name = "single"
             ' A background thread does not keep the process alive after the form closes.
-            t2.IsBackground = True
-            t2.Start()
+            crawlerThread.IsBackground = True
+            crawlerThread.Start()
 
         End If
     End Sub
@@ -624,9 +622,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function GenerateSearchQuery(ByVal mainKeyword As String) As String
 
-        Dim finalSearchQuery As String = Nothing
-        finalSearchQuery = mainKeyword
-        If SearchEngineList.SelectedIndex = 5 OrElse SearchEngineList.SelectedIndex = 6 Then
+        Dim finalSearchQuery As String = mainKeyword
+        If SearchEngineList.SelectedIndex = EnumSearchEngine.Baidu OrElse SearchEngineList.SelectedIndex = EnumSearchEngine.Dmoz Then
             Return HttpUtility.UrlEncode(finalSearchQuery)
         End If
         Dim keywordExactPhrase As String = ""
@@ -639,7 +636,7 @@ Partial Public Class frmMain
         If txtKeywordWithAtLeast.Text.Trim() <> String.Empty Then
             ' The words are joined by "+OR+" among themselves only, so the phrase and the words
             ' that follow stay required.
-            keywordWithAtLeast = Convert.ToString(txtKeywordWithAtLeast.Text.Trim().Replace(",", "").Replace(" ", "+OR+"))
+            keywordWithAtLeast = txtKeywordWithAtLeast.Text.Trim().Replace(",", "").Replace(" ", "+OR+")
         End If
 
         Dim keywordwithoutword As String = ""
@@ -649,15 +646,15 @@ Partial Public Class frmMain
 
 
         If keywordWithAtLeast <> String.Empty Then
-            finalSearchQuery = Convert.ToString(finalSearchQuery & "+") & keywordWithAtLeast
+            finalSearchQuery = finalSearchQuery & "+" & keywordWithAtLeast
         End If
 
         If keywordExactPhrase <> String.Empty Then
-            finalSearchQuery = Convert.ToString(finalSearchQuery & "+") & keywordExactPhrase
+            finalSearchQuery = finalSearchQuery & "+" & keywordExactPhrase
         End If
 
         If keywordwithoutword <> String.Empty Then
-            finalSearchQuery = Convert.ToString(finalSearchQuery & "+") & keywordwithoutword
+            finalSearchQuery = finalSearchQuery & "+" & keywordwithoutword
         End If
 
         ' A query whose last word is OR loses it. Example: "plumber+london+OR+paris+OR" becomes
