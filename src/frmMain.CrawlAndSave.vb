@@ -43,7 +43,7 @@ Partial Public Class frmMain
 
         ' Counts links in crawl mode that were already known or were refused; every tenth one
         ' pauses the reading thread for 2.25 seconds.
-        Dim totalURLToCall As Integer = 0
+        Dim sleepCount As Integer = 0
         lblScanning.Visible = True
 
         'keep track of runing jobs
@@ -71,7 +71,7 @@ Partial Public Class frmMain
         ' Reads the page cap through the UI thread, bounded by the settings' maximum of URLs to
         ' visit. Integer.Parse throws if the text is not a number. Once linkcount reaches this
         ' value, maximunSetExtractionReached is set and crawling stops.
-        Dim totalSteps As Integer = Math.Min(Integer.Parse(Me.Invoke(New GetTextdelegate(AddressOf GetMaxLink)).ToString()), mySetting.MaxinumURLToFound)
+        Dim linkLimit As Integer = Math.Min(Integer.Parse(Me.Invoke(New GetTextdelegate(AddressOf GetMaxLink)).ToString()), mySetting.MaxinumURLToFound)
         Dim iNumber As Integer = 0
         Dim linkCounter As Integer = 0
 
@@ -97,9 +97,9 @@ Partial Public Class frmMain
                     ' below.
                     Integer.TryParse(txtFirstNumber.Text, startPage)
 
-                    Dim nextNumberPage As Integer = 1
+                    Dim totalPages As Integer = 1
 
-                    Integer.TryParse(txtTotalPages.Text, nextNumberPage)
+                    Integer.TryParse(txtTotalPages.Text, totalPages)
 
                     Dim itep As Integer = 1
                     Integer.TryParse(txtStepSize.Text, itep)
@@ -109,7 +109,7 @@ Partial Public Class frmMain
                     ' Builds one link per page under keys 0 to n-1. For example, a first number of
                     ' 10, total pages of 3 and step of 5 pass 10, 15 and 20 to
                     ' GenerateTheLinkForNumberedURl.
-                    For i As Integer = 0 To nextNumberPage - 1
+                    For i As Integer = 0 To totalPages - 1
                         NextLink = GenerateTheLinkForNumberedURl(startPage.ToString(), 0)
 
                         searchLinks.Add(i, NextLink)
@@ -143,14 +143,14 @@ Partial Public Class frmMain
 
                 ' This prefix is joined in front of the page number wherever <N> or <n> appears in
                 ' a list line.
-                Dim NumberedFromToExtract As String = GetLeadingZeros()
+                Dim zeroPrefix As String = GetLeadingZeros()
 
                 Dim startPage As Integer = 1
                 Integer.TryParse(txtFirstNumber.Text, startPage)
 
-                Dim nextNumberPage As Integer = 1
+                Dim totalPages As Integer = 1
 
-                Integer.TryParse(txtTotalPages.Text, nextNumberPage)
+                Integer.TryParse(txtTotalPages.Text, totalPages)
 
                 Dim itep As Integer = 1
                 Integer.TryParse(txtStepSize.Text, itep)
@@ -182,7 +182,7 @@ Partial Public Class frmMain
                             ' If the prefix were "00" and startPage were 7, "page<N>.html" would
                             ' become "page007.html". The number advances by the step once per list
                             ' line, not once per page.
-                            url = url.Replace("<N>", String.Concat((NumberedFromToExtract), startPage)).Replace("<n>", String.Concat((NumberedFromToExtract), startPage))
+                            url = url.Replace("<N>", String.Concat(zeroPrefix, startPage)).Replace("<n>", String.Concat(zeroPrefix, startPage))
                         End If
                         searchLinks.Add(iNumber, url)
 
@@ -267,8 +267,7 @@ Partial Public Class frmMain
                     Me.runningJobTotal = runningJobTotal + 1
 
                     'BACKGROUND WORKER EXTRACTION
-                    Dim cOM As String = urlToscan + ";" + urlToscan
-                    bw.RunWorkerAsync(cOM)
+                    bw.RunWorkerAsync(urlToscan + ";" + urlToscan)
 
                     'AVOID RUNNING TOO MANY THREADS
                     While runningJobTotal >= mySetting.MaxThreads
@@ -284,7 +283,7 @@ Partial Public Class frmMain
                         Exit Do
                     End If
 
-                    If linkcount >= totalSteps Then
+                    If linkcount >= linkLimit Then
                         maximunSetExtractionReached = True
                         If numOfLink > 0 Then
                             numOfLink = 0
@@ -317,8 +316,7 @@ Partial Public Class frmMain
                     Me.runningJobTotal = runningJobTotal + 1
 
                     'BACKGROUND WORKER EXTRACTION
-                    Dim cOM As String = urlToscan + ";" + urlToscan
-                    bw.RunWorkerAsync(cOM)
+                    bw.RunWorkerAsync(urlToscan + ";" + urlToscan)
 
                     'AVOID RUNNING TOO MANY THREADS
                     While runningJobTotal >= mySetting.MaxThreads
@@ -523,7 +521,7 @@ Partial Public Class frmMain
 
                                 ' A link is taken only if it is not already stored, canAddTheURL
                                 ' accepts it and it is not empty. ContainsValue scans every value;
-                                ' the list holds no more than the start pages and the totalSteps
+                                ' the list holds no more than the start pages and the linkLimit
                                 ' links dispatched.
                                 If Not (searchLinks.ContainsValue(absoluteURL)) AndAlso canAddTheURL(absoluteURL) AndAlso absoluteURL <> "" Then
                                     linkcount = linkcount + 1
@@ -568,8 +566,7 @@ Partial Public Class frmMain
                                     ' Pairs the page where the link was found with the link
                                     ' itself. The worker is started even when the Uri check above
                                     ' kept the link out of searchLinks.
-                                    Dim cOM As String = urlToscan + ";" + absoluteURL
-                                    bw.RunWorkerAsync(cOM)
+                                    bw.RunWorkerAsync(urlToscan + ";" + absoluteURL)
 
                                     While runningJobTotal >= mySetting.MaxThreads
                                         System.Threading.Thread.Sleep(250)
@@ -586,9 +583,9 @@ Partial Public Class frmMain
                                     End If
 
                                     ' linkcount counts every URL dispatched in the run, so with
-                                    ' totalSteps at 100 the 100th dispatch leaves this For loop,
+                                    ' linkLimit at 100 the 100th dispatch leaves this For loop,
                                     ' and the set flag then ends the Do loop.
-                                    If linkcount >= totalSteps Then
+                                    If linkcount >= linkLimit Then
                                         maximunSetExtractionReached = True
                                         If numOfLink > 0 Then
                                             numOfLink = 0
@@ -597,11 +594,10 @@ Partial Public Class frmMain
                                     End If
 
                                     ' Check the time and exit 
-                                    Dim now As DateTime = DateTime.Now
-                                    Dim therichtime As TimeSpan = now - startTime
+                                    Dim elapsed As TimeSpan = DateTime.Now - startTime
                                     ' The whole elapsed time in minutes is compared, so 1 hour 5
                                     ' minutes compares as 65.
-                                    If therichtime.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
+                                    If elapsed.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
                                         ' markup the app as unresponsive
 
                                         CancelJob = True
@@ -620,16 +616,15 @@ Partial Public Class frmMain
                                     ' This path is for links that were already stored or were
                                     ' refused. After every tenth one, the thread sleeps 2.25
                                     ' seconds and the counter resets.
-                                    totalURLToCall += 1
-                                    If totalURLToCall = 10 Then
+                                    sleepCount += 1
+                                    If sleepCount = 10 Then
                                         System.Threading.Thread.Sleep(2250)
-                                        totalURLToCall = 0
+                                        sleepCount = 0
                                     End If
 
                                     ' Check the time and exit 
-                                    Dim now As DateTime = DateTime.Now
-                                    Dim therichtime As TimeSpan = now - startTime
-                                    If therichtime.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
+                                    Dim elapsed As TimeSpan = DateTime.Now - startTime
+                                    If elapsed.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
                                         ' markup the app as unresponsive
 
                                         CancelJob = True
@@ -660,12 +655,11 @@ Partial Public Class frmMain
 
         'all jobs done or stopped
         ' so do a final check 
-        Dim endtime As DateTime = DateTime.Now
-        Dim therichtime1 As TimeSpan = endtime - startTime
+        Dim totalElapsed As TimeSpan = DateTime.Now - startTime
 
         ' Runs the time check once more after the loop, because the loop may have ended for
         ' another reason after the limit had passed.
-        If therichtime1.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
+        If totalElapsed.TotalMinutes >= mySetting.MaximunMinutes Then ' if enough time
             ' markup the app as unresponsive
 
             CancelJob = True
@@ -689,8 +683,7 @@ Partial Public Class frmMain
                 jobInProgress = False
 
             End If
-            Dim checktime As DateTime = DateTime.Now
-            Dim timeDif As TimeSpan = checktime - startTime
+            Dim timeDif As TimeSpan = DateTime.Now - startTime
 
             If timeDif.TotalMinutes >= mySetting.MaximunMinutes Then
                 CancelJob = True
@@ -790,7 +783,7 @@ Partial Public Class frmMain
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Application.DoEvents()
             Me.Cursor = Cursors.WaitCursor
-            Dim jobTracker As Integer = 0
+            Dim rowsSinceUpdate As Integer = 0
 
             If File.Exists(SaveFileDialog1.FileName) Then
                 ' The StreamWriter below opens in append mode, so deleting the file first keeps
@@ -820,7 +813,7 @@ Partial Public Class frmMain
                             ' Rows with blank display text are not written, but they still count
                             ' toward the progress interval.
                             If line = "" Then
-                                jobTracker = jobTracker + 1
+                                rowsSinceUpdate = rowsSinceUpdate + 1
                                 Continue For
 
                             End If
@@ -829,9 +822,9 @@ Partial Public Class frmMain
 
                             'progress here
                             Dim value As Integer = i * 100 \ gridViewEmailList.RowCount
-                            jobTracker = jobTracker + 1
+                            rowsSinceUpdate = rowsSinceUpdate + 1
 
-                            If jobTracker = 200 OrElse gridViewEmailList.RowCount - i <= 199 Then
+                            If rowsSinceUpdate = 200 OrElse gridViewEmailList.RowCount - i <= 199 Then
                                 Dim myFunc As New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject)
                                 Dim pars As Object() = {iStatusProgressBar, value}
                                 Me.Invoke(myFunc, pars)
@@ -840,7 +833,7 @@ Partial Public Class frmMain
                                 Dim myFunc2 As New UpdateUIDelegate(AddressOf UpdateControlText)
                                 Dim pars2 As Object() = {iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, i + 1, gridViewEmailList.RowCount)}
                                 Me.Invoke(myFunc2, pars2)
-                                jobTracker = 0
+                                rowsSinceUpdate = 0
                             End If
 
                         Next
@@ -855,9 +848,9 @@ Partial Public Class frmMain
                             sw.WriteLine(gridViewEmailList.GetRowCellDisplayText(selectedRows(i), colColumnEmailAddress))
                             'progress here
                             Dim value As Integer = i * 100 \ gridViewEmailList.SelectedRowsCount
-                            jobTracker = jobTracker + 1
+                            rowsSinceUpdate = rowsSinceUpdate + 1
 
-                            If jobTracker = 200 OrElse gridViewEmailList.SelectedRowsCount - i <= 199 Then
+                            If rowsSinceUpdate = 200 OrElse gridViewEmailList.SelectedRowsCount - i <= 199 Then
                                 Dim myFunc As New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject)
                                 Dim pars As Object() = {iStatusProgressBar, value}
                                 Me.Invoke(myFunc, pars)
@@ -866,7 +859,7 @@ Partial Public Class frmMain
                                 Dim myFunc2 As New UpdateUIDelegate(AddressOf UpdateControlText)
                                 Dim pars2 As Object() = {iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, i + 1, gridViewEmailList.SelectedRowsCount)}
                                 Me.Invoke(myFunc2, pars2)
-                                jobTracker = 0
+                                rowsSinceUpdate = 0
                             End If
 
                         Next
@@ -890,7 +883,7 @@ Partial Public Class frmMain
                         ' ";" is kept if the separator dialog is cancelled. A spliter value of 0
                         ' gives ",", 1 gives ";" and 2 gives "|", and any other value falls back
                         ' to ";".
-                        Dim msp As String = ";"
+                        Dim separator As String = ";"
                         Dim dlg As dlgCSVSeparatorOptions = New dlgCSVSeparatorOptions
                         If dlg.ShowDialog() = DialogResult.OK Then
 
@@ -898,22 +891,22 @@ Partial Public Class frmMain
 
                             'RETURN SELECTED OPTION
                             If dlg.spliter = 0 Then
-                                msp = ","
+                                separator = ","
                             ElseIf dlg.spliter = 1 Then
-                                msp = ";"
+                                separator = ";"
                             ElseIf dlg.spliter = 2 Then
-                                msp = "|"
+                                separator = "|"
 
                             Else
-                                msp = ";"
+                                separator = ";"
                             End If
 
                         End If
 
                         If options = EnumSavingOption.AllAddresses Then
-                            DoDelimitedExport(SaveFileDialog1.FileName, msp, EnumSavingOption.AllAddresses)
+                            DoDelimitedExport(SaveFileDialog1.FileName, separator, EnumSavingOption.AllAddresses)
                         ElseIf EnumSavingOption.SelectedAddress = options Then
-                            DoDelimitedExport(SaveFileDialog1.FileName, msp, EnumSavingOption.SelectedAddress)
+                            DoDelimitedExport(SaveFileDialog1.FileName, separator, EnumSavingOption.SelectedAddress)
 
                         End If
                         ' isSuccess stays False for delimited export, so no saved-file message is

@@ -61,7 +61,7 @@ Partial Public Class frmMain
 
             ' With a proxy, an empty html/body skeleton is the proxy's failure, as in ReadUrls.
             If mySetting.UseProxyServer AndAlso html = "<html>" & vbCrLf + "<body>" & vbCrLf + "</body>" & vbCrLf + "</html>" & vbCrLf Then
-                Invoke(New ShowMessageDelegate(AddressOf showMessage))
+                Invoke(New ShowMessageDelegate(AddressOf ShowProxyErrorMessage))
                 CancelJob = True
                 Exit For
             End If

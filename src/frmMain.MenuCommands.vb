@@ -70,7 +70,7 @@ Partial Public Class frmMain
     ''' addresses writes the header only and returns 0.
     ''' </summary>
     Private Function DoDelimitedExport(fn As String, separator As String, options As EnumSavingOption) As Integer
-        Dim y As Integer = 0
+        Dim rowsSinceUpdate As Integer = 0
         Dim TotalEmailSavedCounter As Integer = 0
         If File.Exists(fn) Then
             File.Delete(fn)
@@ -95,16 +95,16 @@ Partial Public Class frmMain
                     ' Integer division gives a whole percentage; for 1000 rows, row 500 gives 500
                     ' * 100 \ 1000 = 50.
                     Dim perc As Integer = row * 100 \ gridViewEmailList.RowCount
-                    y += 1
+                    rowsSinceUpdate += 1
                     ' The UI is refreshed every 200 rows and on every row of the last 199. For
-                    ' 1000 rows, y reaches 200 at rows 199, 399, 599 and 799, and rows 801 to 999
-                    ' each refresh because 1000 - row is 199 or less.
-                    If y = 200 Or (gridViewEmailList.RowCount - row <= 199) Then
+                    ' 1000 rows, rowsSinceUpdate reaches 200 at rows 199, 399, 599 and 799, and
+                    ' rows 801 to 999 each refresh because 1000 - row is 199 or less.
+                    If rowsSinceUpdate = 200 Or (gridViewEmailList.RowCount - row <= 199) Then
                         ' Both updates go through Invoke so the bar and caption are changed on the
                         ' thread that owns the form.
                         Invoke(New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject), iStatusProgressBar, perc)
                         Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, (row + 1), gridViewEmailList.RowCount))
-                        y = 0
+                        rowsSinceUpdate = 0
                     End If
                 Next
 
@@ -116,13 +116,13 @@ Partial Public Class frmMain
 
                         writer.WriteLine(WriteDelimitedExportLine(separator, row))
 
-                        Dim test As Integer = TotalEmailSavedCounter * 100 \ gridViewEmailList.SelectedRowsCount
-                        y += 1
+                        Dim perc As Integer = TotalEmailSavedCounter * 100 \ gridViewEmailList.SelectedRowsCount
+                        rowsSinceUpdate += 1
                         TotalEmailSavedCounter += 1
-                        If y = 200 Or (gridViewEmailList.SelectedRowsCount - TotalEmailSavedCounter < 199) Then
-                            Invoke(New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject), iStatusProgressBar, test)
+                        If rowsSinceUpdate = 200 Or (gridViewEmailList.SelectedRowsCount - TotalEmailSavedCounter < 199) Then
+                            Invoke(New UpdateBarEditItemDelegate(AddressOf UpdateBarEditItemObject), iStatusProgressBar, perc)
                             Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Properties.Resources.TotalEmailExported, TotalEmailSavedCounter, gridViewEmailList.SelectedRowsCount))
-                            y = 0
+                            rowsSinceUpdate = 0
                         End If
                     Next
                 End If
@@ -310,11 +310,11 @@ Partial Public Class frmMain
     Private Sub BackgroundWorkerSearchForDuplicated_DoWork(sender As Object, e As DoWorkEventArgs)
         Dim worker As BackgroundWorker = TryCast(sender, BackgroundWorker)
         Dim TotalContentForRemoveDuplicateTasks As Integer
-        Dim RowCount As Integer
+        Dim rowsSinceReport As Integer
         Dim perc As Integer = 0
 
         TotalContentForRemoveDuplicateTasks = gridViewEmailList.RowCount
-        RowCount = 0
+        rowsSinceReport = 0
 
         ' Only the keys matter; the values are always Nothing, so the table acts as a set of
         ' addresses already seen.
@@ -331,17 +331,17 @@ Partial Public Class frmMain
                 ht.Add(gridViewEmailList.GetRowCellDisplayText(row, colColumnEmailAddress), Nothing)
             End If
 
-            ' RowCount starts at 0 and is reset to 0 before the increment, so progress is reported
-            ' at rows 250, 500, 750 and so on. For 1000 rows, row 250 reports 250 * 100 \ 1000 =
-            ' 25.
-            If RowCount = 250 Then
+            ' rowsSinceReport starts at 0 and is reset to 0 before the increment, so progress is
+            ' reported at rows 250, 500, 750 and so on. For 1000 rows, row 250 reports
+            ' 250 * 100 \ 1000 = 25.
+            If rowsSinceReport = 250 Then
                 perc = row * 100 \ TotalContentForRemoveDuplicateTasks
                 Dim theItem As String = String.Format(Properties.Resources.CurrentItem, (row + 1))
                 worker.ReportProgress(perc, theItem)
-                RowCount = 0
+                rowsSinceReport = 0
                 Application.DoEvents()
             End If
-            RowCount += 1
+            rowsSinceReport += 1
 
             ' Checked after every row, so a cancel request stops the scan within one row and
             ' leaves the earlier selections in place.

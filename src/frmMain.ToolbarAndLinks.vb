@@ -39,13 +39,12 @@ Partial Public Class frmMain
 
     'ask to save the current results before a new job is started
     'returns True when the user cancels
-    Private Function SaveBeforeStartJobIsAutoSave() As Boolean
+    Private Function SaveBeforeStartJobIsCancelled() As Boolean
         ' The save prompt appears only when AutoSave is on, APP_CURRENT_EDITION is not zero and no
         ' run is paused. In every other case the method returns False, so the caller starts or
         ' resumes without asking.
         If mySetting.AutoSave AndAlso APP_CURRENT_EDITION <> 0 AndAlso Not JobIsPaused Then
-            Dim Result As DialogResult = MessageBox.Show(Me, Resources.AutoSaveIsEnableMSG, Application.ProductName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-            Select Case Result
+            Select Case MessageBox.Show(Me, Resources.AutoSaveIsEnableMSG, Application.ProductName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 Case DialogResult.Cancel
                     Return True
                 Case DialogResult.Yes
@@ -71,14 +70,11 @@ Partial Public Class frmMain
     Private Sub btnstart_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
 
         InitUserAgents()
-        Dim Result As Boolean
-
-        Result = SaveBeforeStartJobIsAutoSave()
-        If Result = True Then Exit Sub
+        If SaveBeforeStartJobIsCancelled() Then Exit Sub
 
         ' Resuming only clears JobIsPaused and puts back the running state of the toolbar.
         ' StartJob is not called again, so the paused run carries on instead of starting over.
-        ' SaveBeforeStartJobIsAutoSave never prompts while JobIsPaused is set.
+        ' SaveBeforeStartJobIsCancelled never prompts while JobIsPaused is set.
         If JobIsPaused = True Then
 
             btnstart.Enabled = False
@@ -113,10 +109,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub StartJobFromKeydown()
 
-        Dim Result As Boolean
-
-        Result = SaveBeforeStartJobIsAutoSave()
-        If Result = True Then Exit Sub
+        If SaveBeforeStartJobIsCancelled() Then Exit Sub
 
         StartJob()
     End Sub
@@ -160,8 +153,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub WebCrawler()
         Try
-            Dim UpdateUI As New ReadURLsDeletage(AddressOf ReadUrls)
-            Invoke(UpdateUI, iMaxDepth, 0, 5, 1)
+            Invoke(New ReadURLsDeletage(AddressOf ReadUrls), iMaxDepth, 0, 5, 1)
         Catch ex As Exception
             If IsDisposed Then Application.Exit() : Return
             CancelJob = True
@@ -217,11 +209,11 @@ Partial Public Class frmMain
         Return False
     End Function
 
-    Private Sub showMessage()
+    Private Sub ShowProxyErrorMessage()
         Me.ShowMessageOnly(Resources.ProxyServerErrorMSG, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
-    Protected Sub ReadUrls(ByVal strUrlsAdded As String, ByVal e As System.ComponentModel.DoWorkEventArgs, ByRef referenceKeywordOrURL As String)
+    Protected Sub ReadUrls(ByVal startURL As String, ByVal e As System.ComponentModel.DoWorkEventArgs, ByRef referenceKeywordOrURL As String)
         Dim sleepCount As Integer = 0
 
         ' Turns off the cross-thread check for all controls, so this method can set control
@@ -262,20 +254,19 @@ Partial Public Class frmMain
 
 
         Dim jobStartTime As DateTime = DateTime.Now
-        Dim UpdateUI As New getsourceDelegate(AddressOf getsource)
 
         ' The page source is fetched through Invoke on the UI thread. The result is needed before
         ' any links can be parsed.
         ' A site address without a path ("http://host") gets its "/", so base and host can be taken.
-        Dim startUri As Uri = Nothing : If Uri.TryCreate(strUrlsAdded, UriKind.Absolute, startUri) Then strUrlsAdded = startUri.AbsoluteUri
-        currentPageSourceCode = DirectCast(Invoke(UpdateUI, strUrlsAdded), String)
+        Dim startUri As Uri = Nothing : If Uri.TryCreate(startURL, UriKind.Absolute, startUri) Then startURL = startUri.AbsoluteUri
+        currentPageSourceCode = DirectCast(Invoke(New getsourceDelegate(AddressOf getsource), startURL), String)
         strBase = strStartBase
 
         ' With a proxy turned on, a page whose source is exactly an empty html/body skeleton is
         ' treated as a proxy failure. A warning is shown and the run ends before any links are
         ' read.
         If mySetting.UseProxyServer AndAlso currentPageSourceCode = "<html>" & vbCrLf + "<body>" & vbCrLf + "</body>" & vbCrLf + "</html>" & vbCrLf Then
-            Invoke(New ShowMessageDelegate(AddressOf showMessage))
+            Invoke(New ShowMessageDelegate(AddressOf ShowProxyErrorMessage))
             CancelJob = True : Invoke(New SingleTaskDelegate(AddressOf jobIsDone))
             Exit Sub
         End If
@@ -287,7 +278,7 @@ Partial Public Class frmMain
 
         ' An address that gives no base or host (such as "www.site.com", with no "://") ends the
         ' job here.
-        strBase = strUrlsAdded
+        strBase = startURL
         index = strBase.IndexOf("?"c)
 
         If index > (-1) Then strBase = strBase.Substring(0, index)
@@ -297,7 +288,7 @@ Partial Public Class frmMain
             strBase = strBase.Substring(0, index + 1)
         End If
 
-        currentPageURL = strUrlsAdded
+        currentPageURL = startURL
         index = currentPageURL.IndexOf("://")
         If index < 0 Then Invoke(New SingleTaskDelegate(AddressOf jobIsDone)) : Exit Sub
         index = currentPageURL.IndexOf("/"c, index + 3)
@@ -341,7 +332,7 @@ Partial Public Class frmMain
 
         ' Holds every URL already counted in this run. A resolved URL that is already in it is
         ' sent to the rejected branch instead of being counted twice.
-        Dim leakedEmail As New List(Of String)
+        Dim countedURLs As New List(Of String)
         For Each key In dictHref.Keys
 
             ' While a save is running, the crawl waits, checking every 250 ms and pumping
@@ -393,19 +384,18 @@ Partial Public Class frmMain
                 ' A URL is counted only if it is new for this run, passes canAddTheURL and is not
                 ' empty. The status bar then shows the updated linkcount through
                 ' TotalNumberOfFoundLink.
-                If leakedEmail.Contains(newURLString) = False AndAlso canAddTheURL(newURLString) AndAlso newURLString <> "" Then
+                If countedURLs.Contains(newURLString) = False AndAlso canAddTheURL(newURLString) AndAlso newURLString <> "" Then
                     linkcount += 1
                     jobCount += 1
 
-                    leakedEmail.Add(newURLString)
+                    countedURLs.Add(newURLString)
                     Invoke(New UpdateUIDelegate(AddressOf UpdateControlText), iStatusTotalURL, String.Format(Me.TotalNumberOfFoundLink, linkcount))
 
                     debug += 1
 
                     If CancelJob Then Exit For
 
-                    Dim jobIsOverTime As DateTime = DateTime.Now
-                    Dim OverTime As TimeSpan = jobIsOverTime - jobStartTime
+                    Dim OverTime As TimeSpan = DateTime.Now - jobStartTime
                     ' The elapsed time in minutes is compared with MaximunMinutes.
                     ' Reaching it sets both CancelJob and jobTimeOut and stops the loop.
                     If OverTime.TotalMinutes >= mySetting.MaximunMinutes Then
@@ -426,8 +416,7 @@ Partial Public Class frmMain
                         sleepCount = 0
                     End If
 
-                    Dim jobStartTimeCHECK As DateTime = DateTime.Now
-                    Dim OverTimeCHECK As TimeSpan = jobStartTimeCHECK - jobStartTime
+                    Dim OverTimeCHECK As TimeSpan = DateTime.Now - jobStartTime
 
                     If OverTimeCHECK.TotalMinutes >= mySetting.MaximunMinutes Then
 
@@ -444,8 +433,7 @@ Partial Public Class frmMain
 
         ' The time limit is checked once more after the loop, so a run that ran out of time on its
         ' final link is still marked as timed out.
-        Dim jobIsOverTimeBeforeLeaving As DateTime = DateTime.Now
-        Dim OverTimeBeforeLeaving As TimeSpan = jobIsOverTimeBeforeLeaving - jobStartTime
+        Dim OverTimeBeforeLeaving As TimeSpan = DateTime.Now - jobStartTime
         If OverTimeBeforeLeaving.TotalMinutes >= mySetting.MaximunMinutes Then
             CancelJob = True
             jobTimeOut = True
@@ -463,8 +451,7 @@ Partial Public Class frmMain
                 Threading.Thread.Sleep(2000)
             End If
             If runningJobTotal = 0 Then jobInProgress = False
-            Dim jobIsOverTimeAgain As DateTime = DateTime.Now
-            Dim OverTimeAgain As TimeSpan = jobIsOverTimeAgain - jobStartTime
+            Dim OverTimeAgain As TimeSpan = DateTime.Now - jobStartTime
             If OverTimeAgain.TotalMinutes >= mySetting.MaximunMinutes Then
                 CancelJob = True
                 jobTimeOut = True
@@ -475,8 +462,8 @@ Partial Public Class frmMain
             Application.DoEvents()
         Loop
 
-        leakedEmail.Clear()
-        leakedEmail = Nothing
+        countedURLs.Clear()
+        countedURLs = Nothing
 
         ' A last pause check runs before jobIsDone, so a paused run does not finish until it is
         ' resumed.

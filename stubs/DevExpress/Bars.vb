@@ -333,8 +333,7 @@ Namespace DevExpress.XtraBars
             If TypeOf Edit Is RepositoryItemMarqueeProgressBar Then
                 Return New ToolStripProgressBar With {.Style = ProgressBarStyle.Marquee, .AutoSize = False, .Width = Width}
             End If
-            Dim pb = TryCast(Edit, RepositoryItemProgressBar)
-            If pb IsNot Nothing Then
+            If TypeOf Edit Is RepositoryItemProgressBar Then
                 Return New ToolStripProgressBar With {.Minimum = 0, .Maximum = 100, .AutoSize = False, .Width = Width}
             End If
             Dim box As New TextBox

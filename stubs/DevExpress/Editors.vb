@@ -1,25 +1,25 @@
 ' Stands in for DevExpress (XtraEditors, Utils, LookAndFeel, XtraTab): its editors, drawn with System.Windows.Forms controls.
-' Written from the calls the program makes; only the members it uses.
+' Only the members the program uses.
 Imports XC = DevExpress.XtraEditors.Controls
 
 Namespace DevExpress.Utils
     Public Class AppearanceOptions
         Friend Owner As AppearanceObject
-        Private _f, _b As Boolean
+        Private _useFont, _useBackColor As Boolean
         Public Property UseFont As Boolean
             Get
-                Return _f
+                Return _useFont
             End Get
             Set(value As Boolean)
-                _f = value : Owner?.OnChanged()
+                _useFont = value : Owner?.OnChanged()
             End Set
         End Property
         Public Property UseBackColor As Boolean
             Get
-                Return _b
+                Return _useBackColor
             End Get
             Set(value As Boolean)
-                _b = value : Owner?.OnChanged()
+                _useBackColor = value : Owner?.OnChanged()
             End Set
         End Property
     End Class
