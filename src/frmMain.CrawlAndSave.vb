@@ -138,8 +138,7 @@ Partial Public Class frmMain
                 ' Splits only on line feeds, so lines typed with CRLF keep a trailing carriage
                 ' return; the main loop strips it with Replace(vbCr).
                 Dim arReturns As Char() = New Char() {ControlChars.Lf}
-                Dim arlist As String() = New String(0) {}
-                arlist = Me.Invoke(New GetTextdelegate(AddressOf GetStartURL)).ToString.Split(arReturns)
+                Dim arlist As String() = Me.Invoke(New GetTextdelegate(AddressOf GetStartURL)).ToString.Split(arReturns)
 
                 ' This prefix is joined in front of the page number wherever <N> or <n> appears in
                 ' a list line.

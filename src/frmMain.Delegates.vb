@@ -25,7 +25,7 @@ Partial Public Class frmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
 
-#Region "I) Global variables"
+#Region "Delegates"
 
 
 ''' <summary>
@@ -70,7 +70,7 @@ Protected Delegate Sub AddNewEmailDelegaite(ByVal emailAddress As String, ByVal 
     ''' Identifies a cell by grid control, view, column and row index; the value is typed Object, so
     ''' any column type fits.
     ''' </summary>
-    Protected Delegate Sub SetGridviewRowCellValueDelegate(ByVal theGridControl As DevExpress.XtraGrid.GridControl, ByVal theGridview As DevExpress.XtraGrid.Views.Grid.GridView, ByVal columnName As DevExpress.XtraGrid.Columns.GridColumn, ByVal row As Integer, ByVal columnValue As Object)
+    Protected Delegate Sub SetGridviewRowCellValueDelegate(ByVal theGridControl As DevExpress.XtraGrid.GridControl, ByVal theGridview As DevExpress.XtraGrid.Views.Grid.GridView, ByVal column As DevExpress.XtraGrid.Columns.GridColumn, ByVal row As Integer, ByVal columnValue As Object)
 
     ''' <summary>
     ''' Private, unlike the Protected delegates, so only this class can name it.

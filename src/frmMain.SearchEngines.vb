@@ -139,23 +139,23 @@ Partial Public Class frmMain
         Dim noOfKeywordList As Integer = 1
         Dim totalSearchToPerform As Integer = TotalSearchToDO()
         Dim startindex As Integer = 0
-        Dim searchQueryUndercode As String = ""
+        Dim searchEngineURL As String = ""
         Dim linkIndex As Integer = 0
 
         Select Case SearchEngineList.SelectedIndex
 
-            Case 0
+            Case EnumSearchEngine.Google
                 searchengine = "Google.com"
 
                 ' Indexes 0 and 1 both mean the default google.com address. Any other country
                 ' index gives its own address, which also becomes the engine label passed to link.
                 If comboBoxEditCountryListForGoogle.SelectedIndex = 0 OrElse comboBoxEditCountryListForGoogle.SelectedIndex = 1 Then
-                    searchQueryUndercode = "http://www.google.com/"
+                    searchEngineURL = "http://www.google.com/"
                 Else
 
                     Dim addressByCountry = New SearchEngineAddressByCountry()
-                    searchQueryUndercode = addressByCountry.GetSearchEngineURL(comboBoxEditCountryListForGoogle.SelectedIndex, EnumSearchEngine.Google)
-                    searchengine = searchQueryUndercode
+                    searchEngineURL = addressByCountry.GetSearchEngineURL(comboBoxEditCountryListForGoogle.SelectedIndex, EnumSearchEngine.Google)
+                    searchengine = searchEngineURL
                 End If
 
                 If checkEditSearchUsingKeywordList.Checked Then
@@ -163,9 +163,7 @@ Partial Public Class frmMain
                     Dim newline As Char() = {ControlChars.Lf}
 
 
-                    Dim lines As String() = New String(0) {}
-
-                    lines = memoKeywordList.Text.Split(newline)
+                    Dim lines As String() = memoKeywordList.Text.Split(newline)
                     noOfKeywordList = lines.Length
                     ' Loop through the lines
                     For Each line As String In lines
@@ -183,7 +181,7 @@ Partial Public Class frmMain
                             End If
                             searchresultlink = Nothing
 
-                            searchresultlink = searchQueryUndercode + "search?q="
+                            searchresultlink = searchEngineURL + "search?q="
 
                             keyword = GenerateSearchQuery(line.Replace(vbCr, "").Replace(vbLf, ""))
                             searchresultlink += keyword
@@ -244,7 +242,7 @@ Partial Public Class frmMain
                         End If
 
 
-                        searchresultlink = searchQueryUndercode + "search?q="
+                        searchresultlink = searchEngineURL + "search?q="
 
                         searchresultlink += keyword
 
@@ -265,7 +263,7 @@ Partial Public Class frmMain
 
                 Exit Select
 
-            Case 1
+            Case EnumSearchEngine.Yahoo
                 searchengine = "Yahoo.com"
 
                 totalSearchToPerform = 90
@@ -293,9 +291,7 @@ Partial Public Class frmMain
                         Dim newline As Char() = {ControlChars.Lf}
 
 
-                        Dim lines As String() = New String(0) {}
-
-                        lines = memoKeywordList.Text.Split(newline)
+                        Dim lines As String() = memoKeywordList.Text.Split(newline)
                         noOfKeywordList = lines.Length
                         ' Loop through the lines
                         For Each line As String In lines
@@ -354,10 +350,10 @@ Partial Public Class frmMain
                 Next
 
                 Exit Select
-            Case 2
+            Case EnumSearchEngine.Bing
 
                 searchengine = "Bing"
-                searchQueryUndercode = "http://www.bing.com/search?q="
+                searchEngineURL = "http://www.bing.com/search?q="
 
                 ' Bing is walked for 11 pages.
                 totalSearchToPerform = 11
@@ -383,15 +379,13 @@ Partial Public Class frmMain
                         Dim newline As Char() = {ControlChars.Lf}
 
 
-                        Dim lines As String() = New String(0) {}
-
-                        lines = memoKeywordList.Text.Split(newline)
+                        Dim lines As String() = memoKeywordList.Text.Split(newline)
                         noOfKeywordList = lines.Length
                         ' Loop through the lines
                         For Each line As String In lines
                             searchresultlink = Nothing
                             keyword = GenerateSearchQuery(line.Replace(vbCr, "").Replace(vbLf, ""))
-                            searchresultlink = searchQueryUndercode + keyword
+                            searchresultlink = searchEngineURL + keyword
 
                             searchresultlink += "&FORM=QBRE&count=100&first=" & startindex & "&FORM=PERE"
 
@@ -420,7 +414,7 @@ Partial Public Class frmMain
                     Else
 
 
-                        searchresultlink = searchQueryUndercode + keyword
+                        searchresultlink = searchEngineURL + keyword
                         ' Maps offset 0 to 1, so the first single-keyword page asks for first=1.
                         ' Later pages pass 101 to 1001 unchanged.
                         Dim actualIndex As Integer = 1
@@ -440,7 +434,7 @@ Partial Public Class frmMain
 
                 Next
 
-            Case 3
+            Case EnumSearchEngine.Altavista
                 searchengine = "Altavista"
                 searchresultlink = Nothing
                 ' Base URL for the single-keyword branch. The list branch rebuilds it for each
@@ -453,9 +447,7 @@ Partial Public Class frmMain
                     Dim newline As Char() = {ControlChars.Lf}
 
 
-                    Dim lines As String() = New String(0) {}
-
-                    lines = memoKeywordList.Text.Split(newline)
+                    Dim lines As String() = memoKeywordList.Text.Split(newline)
                     noOfKeywordList = lines.Length
                     ' Loop through the lines
                     For Each line As String In lines
@@ -521,7 +513,7 @@ Partial Public Class frmMain
 
 
                 Exit Select
-            Case 4
+            Case EnumSearchEngine.Ask
                 searchengine = "Ask"
 
                 ' TotalSearchToDO's value only picks the page count here: 1 or less means 10 Ask
@@ -554,9 +546,7 @@ Partial Public Class frmMain
                         Dim newline As Char() = {ControlChars.Lf}
 
 
-                        Dim lines As String() = New String(0) {}
-
-                        lines = memoKeywordList.Text.Split(newline)
+                        Dim lines As String() = memoKeywordList.Text.Split(newline)
                         noOfKeywordList = lines.Length
                         ' Loop through the lines
                         For Each line As String In lines
@@ -607,13 +597,13 @@ Partial Public Class frmMain
 
                 Exit Select
 
-            Case 5
+            Case EnumSearchEngine.Baidu
 
                 searchengine = "Baidu.com"
 
                 ' Placeholders {0} for the query and {1} for the result offset are filled by
                 ' String.Format below.
-                searchQueryUndercode = "http://www.baidu.com/s?wd={0}&pn={1}&usm=2"
+                searchEngineURL = "http://www.baidu.com/s?wd={0}&pn={1}&usm=2"
 
                 If checkEditSearchUsingKeywordList.Checked Then
 
@@ -621,9 +611,7 @@ Partial Public Class frmMain
                     Dim newline As Char() = {ControlChars.Lf}
 
 
-                    Dim lines As String() = New String(0) {}
-
-                    lines = memoKeywordList.Text.Split(newline)
+                    Dim lines As String() = memoKeywordList.Text.Split(newline)
                     noOfKeywordList = lines.Length
                     ' Loop through the lines
                     For Each line As String In lines
@@ -644,7 +632,7 @@ Partial Public Class frmMain
 
                             ' String.Format puts the encoded keyword into {0}. This replaces the
                             ' string built from keyword on the lines just above.
-                            searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
+                            searchresultlink = String.Format(searchEngineURL, keyword, startindex)
 
                             If String.IsNullOrEmpty(searchresultlink) Then
                                 searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -694,7 +682,7 @@ Partial Public Class frmMain
                             startindex = 0
                         End If
 
-                        searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
+                        searchresultlink = String.Format(searchEngineURL, keyword, startindex)
 
                         If String.IsNullOrEmpty(searchresultlink) Then
                             searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -713,11 +701,11 @@ Partial Public Class frmMain
 
                 Exit Select
 
-            Case 6
+            Case EnumSearchEngine.Dmoz
                 searchengine = "Dmoz.org"
 
                 ' Dmoz pages step by 20 results through the start parameter.
-                searchQueryUndercode = "http://www.dmoz.org/search?q={0}&start={1}&type=next&all=no&cat=all"
+                searchEngineURL = "http://www.dmoz.org/search?q={0}&start={1}&type=next&all=no&cat=all"
 
                 If checkEditSearchUsingKeywordList.Checked Then
 
@@ -725,9 +713,7 @@ Partial Public Class frmMain
                     Dim newline As Char() = {ControlChars.Lf}
 
 
-                    Dim lines As String() = New String(0) {}
-
-                    lines = memoKeywordList.Text.Split(newline)
+                    Dim lines As String() = memoKeywordList.Text.Split(newline)
                     noOfKeywordList = lines.Length
                     ' Loop through the lines
                     For Each line As String In lines
@@ -747,7 +733,7 @@ Partial Public Class frmMain
 
                             searchresultlink += keyword
 
-                            searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
+                            searchresultlink = String.Format(searchEngineURL, keyword, startindex)
 
                             If String.IsNullOrEmpty(searchresultlink) Then
                                 searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -795,7 +781,7 @@ Partial Public Class frmMain
                             startindex = 0
                         End If
 
-                        searchresultlink = String.Format(searchQueryUndercode, keyword, startindex)
+                        searchresultlink = String.Format(searchEngineURL, keyword, startindex)
 
                         If String.IsNullOrEmpty(searchresultlink) Then
                             searchresultlink = searchresultlink.Replace(vbCr, "")
@@ -821,7 +807,7 @@ Partial Public Class frmMain
                 ' engine list back to its first entry.
                 searchengine = "Google Search"
                 'We change here our selection
-                SearchEngineList.SelectedIndex = 0
+                SearchEngineList.SelectedIndex = EnumSearchEngine.Google
 
                 searchresultlink = "http://www.google.com/search?q="
                 searchresultlink += keyword
@@ -908,13 +894,13 @@ Partial Public Class frmMain
     ''' Invoke with the same arguments so the write happens on the control's thread. Exceptions are
     ''' swallowed on both paths, so a bad row or column leaves the grid unchanged without notice.
     ''' </summary>
-    Private Sub SetGridviewRowCellValue(ByVal theGridControl As DevExpress.XtraGrid.GridControl, ByVal theGridview As DevExpress.XtraGrid.Views.Grid.GridView, ByVal columnName As DevExpress.XtraGrid.Columns.GridColumn, ByVal row As Integer, ByVal columnValue As Object)
+    Private Sub SetGridviewRowCellValue(ByVal theGridControl As DevExpress.XtraGrid.GridControl, ByVal theGridview As DevExpress.XtraGrid.Views.Grid.GridView, ByVal column As DevExpress.XtraGrid.Columns.GridColumn, ByVal row As Integer, ByVal columnValue As Object)
 
         If theGridControl.InvokeRequired Then
 
             Try
 
-                theGridControl.Invoke(New SetGridviewRowCellValueDelegate(AddressOf SetGridviewRowCellValue), theGridControl, theGridview, columnName, row, columnValue)
+                theGridControl.Invoke(New SetGridviewRowCellValueDelegate(AddressOf SetGridviewRowCellValue), theGridControl, theGridview, column, row, columnValue)
             Catch
 
             End Try
@@ -923,7 +909,7 @@ Partial Public Class frmMain
 
             Try
 
-                theGridview.SetRowCellValue(row, columnName, columnValue)
+                theGridview.SetRowCellValue(row, column, columnValue)
 
             Catch
 
@@ -974,7 +960,7 @@ Partial Public Class frmMain
         Dim isProxyServerCredentialSupplied As Boolean = False
         Dim webReq As HttpWebRequest = Nothing
         Dim myUri As Uri
-        Dim base64decoded As String
+        Dim proxyPassword As String
         Try
 
             'This part of code checks if the string contains a site address and tries to create a valid uri
@@ -1038,8 +1024,8 @@ Partial Public Class frmMain
                     ' The flag is True only while the stored password is being decrypted and the
                     ' credential built. If that step throws, the catch below shows the proxy error
                     ' message. Failures after this point do not show it.
-                    base64decoded = QUARITIX.Crypto.QUARITIXStringAndFileCrypto.Decrypt(mySetting.ProxySertverPassword, Properties.Settings.Default.SettingsPasswordPass)
-                    webReq.Credentials = New NetworkCredential(mySetting.ProxySertverUserName, base64decoded)
+                    proxyPassword = QUARITIX.Crypto.QUARITIXStringAndFileCrypto.Decrypt(mySetting.ProxySertverPassword, Properties.Settings.Default.SettingsPasswordPass)
+                    webReq.Credentials = New NetworkCredential(mySetting.ProxySertverUserName, proxyPassword)
                     isProxyServerCredentialSupplied = False
                 Else
                     webReq.Credentials = CredentialCache.DefaultCredentials
@@ -1085,7 +1071,7 @@ Partial Public Class frmMain
 
 
                 If webresponse IsNot Nothing Then
-                    CType(webresponse, IDisposable).Dispose()
+                    webresponse.Dispose()
                 End If
 
 
@@ -1096,9 +1082,6 @@ Partial Public Class frmMain
             Return pageHtml
 
         Catch myException As Exception
-            ' The exception message is kept in a local only. The caller sees just the empty
-            ' string.
-            Dim data As String = myException.Message
             If isProxyServerCredentialSupplied Then
                 MessageBox.Show(Me, Properties.Resources.ProxyServerErrorMSG, Properties.Resources.[Error], MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
@@ -1203,8 +1186,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function getHtmlSource() As String
         Dim myElement As HtmlElement = webBrowser1.Document.GetElementsByTagName("html")(0)
-        Dim strHTML As String = myElement.InnerHtml
-        Return strHTML
+        Return myElement.InnerHtml
     End Function
 
     ''' <summary>
